@@ -1,0 +1,49 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuBangGiaBanHangHoa As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDM_BoPhan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDatMuaHang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHoaDonMuaHang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTraHangNCC As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMuaNoiBo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuThanhToanNCC As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPhieuChiNCC As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPhieuThuNCC As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuChiHoaDon As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPhieuBanHang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBaoGia_KhachHang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPhieuDatHang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBanLe As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBanBuon As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBanNoiBo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHangTraLai As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuThanhToanKH As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPhieuThuKH As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPhieuChiKH As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPhieuThuHoaDon As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuQLKhachHang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDiaDanh As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHoSoKhachHang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator36 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuDSKhachHang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuQLGiaoDich As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPhanTichDatHang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBC_PhanTichBanHang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBC_TH_BanHang_TheoNgay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBC_HangBanChay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBC_TH_BanHang_TheoThang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator37 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuTH_ChungTu_TheoCuaHang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuThuBaoHanh As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBC_NganLuu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCanDoiKeToan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuThuChiKhac As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBC_DS_TienThuong As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDanhMucTaiChinh As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDM_NguoiChoVay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDM_NguoiVay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDM_NguonTaiChinh As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuNhom_DoiTuong As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBaoCao_CongNo_ChungTu As System.Windows.Forms.ToolStripMenuItem
+End Class

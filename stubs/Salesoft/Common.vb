@@ -1,0 +1,143 @@
+' Replaces: the shared plumbing inside the maker's Salesoft library (its session connection,
+' current user and settings, and plain data access). Stand-in written from the callers in src.
+Imports System.Data.SqlClient
+Imports System.Reflection
+
+Namespace Salesoft
+    Friend Module Zz_SS
+        ''' <summary>Connection of the session, set by every member that is given one.</summary>
+        Friend sConn As String = ""
+        Friend oUser As clsUser
+        Friend oSys As clsSystem
+        Friend ReadOnly vt As New Vtsoft.VtS
+
+        Friend Sub SetConn(ByVal conn As String)
+            If Not String.IsNullOrEmpty(conn) Then sConn = conn
+        End Sub
+
+        ''' <summary>Runs sql with @p0, @p1 ... bound to pars and returns the rows.</summary>
+        Friend Function GetTable(ByVal conn As String, ByVal sql As String, ByVal ParamArray pars() As Object) As DataTable
+            Dim dt As New DataTable
+            Using cn As New SqlConnection(conn)
+                cn.Open()
+                Using cmd As SqlCommand = MakeCmd(cn, sql, pars)
+                    Using da As New SqlDataAdapter(cmd)
+                        da.Fill(dt)
+                    End Using
+                End Using
+            End Using
+            Return dt
+        End Function
+
+        Friend Function Exec(ByVal conn As String, ByVal sql As String, ByVal ParamArray pars() As Object) As Integer
+            Using cn As New SqlConnection(conn)
+                cn.Open()
+                Using cmd As SqlCommand = MakeCmd(cn, sql, pars)
+                    Return cmd.ExecuteNonQuery()
+                End Using
+            End Using
+        End Function
+
+        Private Function MakeCmd(ByVal cn As SqlConnection, ByVal sql As String, ByVal pars() As Object) As SqlCommand
+            Dim cmd As New SqlCommand(sql, cn)
+            If pars IsNot Nothing Then
+                For i As Integer = 0 To pars.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, If(pars(i), DBNull.Value))
+                Next
+            End If
+            Return cmd
+        End Function
+
+        ''' <summary>Writes one HT_Registry row (Khoa, GiaTri).</summary>
+        Friend Sub SaveReg(ByVal conn As String, ByVal sKhoa As String, ByVal sGiaTri As String)
+            If Exec(conn, "UPDATE HT_Registry SET GiaTri=@p1 WHERE Khoa=@p0", sKhoa, sGiaTri) = 0 Then
+                Exec(conn, "INSERT INTO HT_Registry(Khoa,GiaTri) VALUES(@p0,@p1)", sKhoa, sGiaTri)
+            End If
+        End Sub
+
+        Friend Function GetReg(ByVal conn As String, ByVal sKhoa As String) As String
+            Dim dt As DataTable = GetTable(conn, "SELECT GiaTri FROM HT_Registry WHERE Khoa=@p0", sKhoa)
+            If dt.Rows.Count = 0 Then Return ""
+            Return NzS(dt.Rows(0)(0))
+        End Function
+
+        Friend Function NzS(ByVal v As Object) As String
+            If v Is Nothing OrElse IsDBNull(v) Then Return ""
+            Return v.ToString
+        End Function
+
+        ''' <summary>Converts a stored value to the type of a field: Boolean, numbers, Date or String.</summary>
+        Friend Function ToType(ByVal v As Object, ByVal t As Type) As Object
+            If v Is Nothing OrElse IsDBNull(v) Then
+                If t Is GetType(String) Then Return ""
+                Return If(t.IsValueType, Activator.CreateInstance(t), Nothing)
+            End If
+            If t Is GetType(String) Then Return v.ToString
+            If t Is GetType(Boolean) Then
+                If TypeOf v Is Boolean Then Return v
+                Dim s As String = v.ToString.Trim
+                If IsNumeric(s) Then Return CDbl(s) <> 0
+                Return String.Equals(s, "True", StringComparison.OrdinalIgnoreCase)
+            End If
+            If t Is GetType(Date) Then
+                If TypeOf v Is Date Then Return v
+                Dim d As Date
+                If Date.TryParse(v.ToString, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, d) Then Return d
+                If Date.TryParse(v.ToString, d) Then Return d
+                Return Date.MinValue
+            End If
+            If t.IsEnum Then Return [Enum].ToObject(t, CInt(Val(v.ToString)))
+            If t.IsPrimitive OrElse t Is GetType(Decimal) Then
+                Dim s As String = v.ToString.Trim
+                If String.Equals(s, "True", StringComparison.OrdinalIgnoreCase) Then s = "1"
+                If String.Equals(s, "False", StringComparison.OrdinalIgnoreCase) Then s = "0"
+                Return Convert.ChangeType(Val(s), t)
+            End If
+            Return v
+        End Function
+
+        ''' <summary>Sets each public field of obj whose name is a column of row.</summary>
+        Friend Sub FillFields(ByVal obj As Object, ByVal row As DataRow, ByVal map As Dictionary(Of String, String))
+            For Each kv As KeyValuePair(Of String, String) In map
+                If row.Table.Columns.Contains(kv.Value) Then SetMember(obj, kv.Key, row(kv.Value))
+            Next
+        End Sub
+
+        Friend Sub SetMember(ByVal obj As Object, ByVal sName As String, ByVal v As Object)
+            Dim f As FieldInfo = obj.GetType.GetField(sName, BindingFlags.Public Or BindingFlags.Instance)
+            If f IsNot Nothing Then f.SetValue(obj, ToType(v, f.FieldType)) : Return
+            Dim p As PropertyInfo = obj.GetType.GetProperty(sName, BindingFlags.Public Or BindingFlags.Instance)
+            If p IsNot Nothing AndAlso p.CanWrite Then p.SetValue(obj, ToType(v, p.PropertyType), Nothing)
+        End Sub
+
+        ''' <summary>Creates a screen class of this library (or of the namespaces it also holds) by its full name.</summary>
+        Friend Function NewScreen(ByVal sFullName As String) As Control
+            Dim t As Type = GetType(Zz_SS).Assembly.GetType(sFullName, False, True)
+            If t Is Nothing Then Return Nothing
+            Return CType(Activator.CreateInstance(t), Control)
+        End Function
+
+        ''' <summary>Calls a public method by name when the object has it (screen stand-ins).</summary>
+        Friend Function CallIf(ByVal obj As Object, ByVal sName As String, ByVal ParamArray args() As Object) As Boolean
+            If obj Is Nothing Then Return False
+            For Each m As MethodInfo In obj.GetType.GetMethods(BindingFlags.Public Or BindingFlags.Instance)
+                If String.Equals(m.Name, sName, StringComparison.OrdinalIgnoreCase) AndAlso m.GetParameters.Length = args.Length Then
+                    m.Invoke(obj, args) : Return True
+                End If
+            Next
+            Return False
+        End Function
+
+        ''' <summary>Shows a screen in its own window (modal), as the library's viewers do.</summary>
+        Friend Sub ShowScreen(ByVal ctl As Control, ByVal sCaption As String)
+            Using f As New Form
+                f.Text = sCaption
+                f.StartPosition = FormStartPosition.CenterScreen
+                f.Size = New Size(Math.Max(ctl.Width, 640) + 16, Math.Max(ctl.Height, 420) + 40)
+                ctl.Dock = DockStyle.Fill
+                f.Controls.Add(ctl)
+                f.ShowDialog()
+            End Using
+        End Sub
+    End Module
+End Namespace

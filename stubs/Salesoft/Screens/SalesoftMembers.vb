@@ -216,7 +216,7 @@ Namespace Salesoft
     ''' <summary>Alert system (Set_PhienBan, Init_Control(conn, IDQuyen), then bCanhBaoThanhToan).</summary>
     Public Class usHeThongCanhBao
         Inherits ScreenStandIn
-        Public Set_PhienBan As Object
+        Public Set_PhienBan As clsSystem.PhienBan
         Public bCanhBaoThanhToan As Boolean
         Public Sub Init_Control(ByVal sConnect As String, ByVal IDQuyen As Integer)
             Ghi("Init_Control", sConnect, IDQuyen, Set_PhienBan)

@@ -1,0 +1,288 @@
+' Replaces DevExpress.XtraTab (DevExpress WinForms, not available here): XtraTabControl, XtraTabPage and
+' ClosePageButtonEventArgs, on System.Windows.Forms. Each page header carries a close button that raises
+' CloseButtonClick with the page; a page with PageVisible = False shows neither header nor content.
+Imports System.ComponentModel
+
+Namespace DevExpress.XtraTab
+
+    Public Enum ClosePageButtonShowMode
+        [Default] = 0
+        InAllTabPageHeaders = 1
+        InActiveTabPageHeader = 2
+        InAllTabPagesAndTabControlHeader = 3
+    End Enum
+
+    Public Interface IXtraTabPage
+        ReadOnly Property TabControl As XtraTabControl
+        Property Text As String
+        Property PageVisible As Boolean
+    End Interface
+
+    ''' <summary>A page of an XtraTabControl: a Panel that holds the screen.</summary>
+    Public Class XtraTabPage
+        Inherits Panel
+        Implements IXtraTabPage
+
+        Private bPageVisible As Boolean = True
+        Friend oTabControl As XtraTabControl
+        Friend WithEvents pnlHeader As New Panel
+        Friend WithEvents lblCaption As New Label
+        Friend WithEvents lblClose As New Label
+
+        Public Sub New()
+            MyBase.New()
+            MyBase.Visible = False
+            Dock = DockStyle.Fill
+            lblCaption.AutoSize = True
+            lblCaption.Padding = New Padding(6, 4, 2, 4)
+            lblCaption.Dock = DockStyle.Left
+            lblClose.Text = "×"
+            lblClose.AutoSize = True
+            lblClose.Padding = New Padding(2, 4, 4, 4)
+            lblClose.Dock = DockStyle.Left
+            lblClose.Cursor = Cursors.Hand
+            pnlHeader.AutoSize = True
+            pnlHeader.AutoSizeMode = AutoSizeMode.GrowAndShrink
+            pnlHeader.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+            pnlHeader.Margin = New Padding(0, 0, 2, 0)
+            pnlHeader.Controls.Add(lblClose)
+            pnlHeader.Controls.Add(lblCaption)
+        End Sub
+
+        Public ReadOnly Property TabControl As XtraTabControl Implements IXtraTabPage.TabControl
+            Get
+                Return oTabControl
+            End Get
+        End Property
+
+        <Browsable(True), EditorBrowsable(EditorBrowsableState.Always)>
+        Public Overrides Property Text As String Implements IXtraTabPage.Text
+            Get
+                Return MyBase.Text
+            End Get
+            Set(ByVal value As String)
+                MyBase.Text = value
+                lblCaption.Text = value
+            End Set
+        End Property
+
+        Public Property PageVisible As Boolean Implements IXtraTabPage.PageVisible
+            Get
+                Return bPageVisible
+            End Get
+            Set(ByVal value As Boolean)
+                If bPageVisible = value Then Return
+                bPageVisible = value
+                If oTabControl IsNot Nothing Then oTabControl.PageVisibleChanged(Me)
+            End Set
+        End Property
+
+        Private Sub Header_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lblCaption.Click, pnlHeader.Click
+            If oTabControl IsNot Nothing Then oTabControl.SelectedTabPage = Me
+        End Sub
+
+        Private Sub lblClose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lblClose.Click
+            If oTabControl IsNot Nothing Then oTabControl.RaiseCloseButtonClick(Me)
+        End Sub
+    End Class
+
+    Public Class XtraTabPageCollection
+        Implements IEnumerable
+
+        Private ReadOnly oOwner As XtraTabControl
+        Private ReadOnly lst As New List(Of XtraTabPage)
+
+        Friend Sub New(ByVal owner As XtraTabControl)
+            oOwner = owner
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return lst.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(ByVal index As Integer) As XtraTabPage
+            Get
+                Return lst(index)
+            End Get
+        End Property
+
+        Public Function Add(ByVal page As XtraTabPage) As XtraTabPage
+            lst.Add(page)
+            oOwner.PageAdded(page)
+            Return page
+        End Function
+
+        Public Function Add(ByVal text As String) As XtraTabPage
+            Dim page As New XtraTabPage
+            page.Text = text
+            Return Add(page)
+        End Function
+
+        Public Sub Remove(ByVal page As XtraTabPage)
+            Dim i As Integer = lst.IndexOf(page)
+            If i < 0 Then Return
+            lst.RemoveAt(i)
+            oOwner.PageRemoved(page, i)
+        End Sub
+
+        Public Sub RemoveAt(ByVal index As Integer)
+            Remove(lst(index))
+        End Sub
+
+        Public Function IndexOf(ByVal page As XtraTabPage) As Integer
+            Return lst.IndexOf(page)
+        End Function
+
+        Public Function Contains(ByVal page As XtraTabPage) As Boolean
+            Return lst.Contains(page)
+        End Function
+
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return lst.ToArray().GetEnumerator()
+        End Function
+    End Class
+
+    ''' <summary>Tab host: a header strip (one caption and close button per visible page) over the selected page.</summary>
+    Public Class XtraTabControl
+        Inherits UserControl
+        Implements ISupportInitialize
+
+        Public ReadOnly Property TabPages As XtraTabPageCollection
+        Public Property ClosePageButtonShowMode As ClosePageButtonShowMode = ClosePageButtonShowMode.InAllTabPageHeaders
+        Public Event CloseButtonClick As EventHandler
+        Public Event SelectedPageChanged As EventHandler
+
+        Private ReadOnly pnlHeaders As New FlowLayoutPanel
+        Private ReadOnly pnlBody As New Panel
+        Private oSelected As XtraTabPage
+
+        Public Sub New()
+            MyBase.New()
+            TabPages = New XtraTabPageCollection(Me)
+            pnlHeaders.Dock = DockStyle.Top
+            pnlHeaders.AutoSize = True
+            pnlHeaders.AutoSizeMode = AutoSizeMode.GrowAndShrink
+            pnlHeaders.WrapContents = True
+            pnlHeaders.MinimumSize = New Size(0, 22)
+            pnlBody.Dock = DockStyle.Fill
+            Controls.Add(pnlBody)
+            Controls.Add(pnlHeaders)
+        End Sub
+
+        Public Property SelectedTabPage As XtraTabPage
+            Get
+                Return oSelected
+            End Get
+            Set(ByVal value As XtraTabPage)
+                If value IsNot Nothing AndAlso Not TabPages.Contains(value) Then Return
+                If value IsNot Nothing AndAlso Not value.PageVisible Then Return
+                If oSelected Is value Then Return
+                oSelected = value
+                ShowSelected()
+                RaiseEvent SelectedPageChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
+
+        Public Property SelectedTabPageIndex As Integer
+            Get
+                If oSelected Is Nothing Then Return -1
+                Return TabPages.IndexOf(oSelected)
+            End Get
+            Set(ByVal value As Integer)
+                If value < 0 OrElse value >= TabPages.Count Then Return
+                SelectedTabPage = TabPages(value)
+            End Set
+        End Property
+
+        Friend Sub RaiseCloseButtonClick(ByVal page As XtraTabPage)
+            RaiseEvent CloseButtonClick(Me, New ViewInfo.ClosePageButtonEventArgs(page))
+        End Sub
+
+        Friend Sub PageAdded(ByVal page As XtraTabPage)
+            page.oTabControl = Me
+            page.pnlHeader.Visible = page.PageVisible
+            pnlHeaders.Controls.Add(page.pnlHeader)
+            page.Visible = False
+            pnlBody.Controls.Add(page)
+            If oSelected Is Nothing AndAlso page.PageVisible Then SelectedTabPage = page
+            UpdateHeaders()
+        End Sub
+
+        Friend Sub PageRemoved(ByVal page As XtraTabPage, ByVal iIndex As Integer)
+            pnlHeaders.Controls.Remove(page.pnlHeader)
+            pnlBody.Controls.Remove(page)
+            page.oTabControl = Nothing
+            If oSelected Is page Then
+                oSelected = Nothing
+                SelectNear(iIndex)
+                RaiseEvent SelectedPageChanged(Me, EventArgs.Empty)
+            End If
+            UpdateHeaders()
+        End Sub
+
+        Friend Sub PageVisibleChanged(ByVal page As XtraTabPage)
+            page.pnlHeader.Visible = page.PageVisible
+            If Not page.PageVisible AndAlso oSelected Is page Then
+                oSelected = Nothing
+                page.Visible = False
+                SelectNear(TabPages.IndexOf(page))
+                RaiseEvent SelectedPageChanged(Me, EventArgs.Empty)
+            ElseIf page.PageVisible AndAlso oSelected Is Nothing Then
+                SelectedTabPage = page
+            End If
+            UpdateHeaders()
+        End Sub
+
+        Private Sub SelectNear(ByVal iIndex As Integer)
+            For i As Integer = Math.Min(iIndex, TabPages.Count - 1) To 0 Step -1
+                If i >= 0 AndAlso TabPages(i).PageVisible Then oSelected = TabPages(i) : Exit For
+            Next
+            If oSelected Is Nothing Then
+                For i As Integer = Math.Max(iIndex, 0) To TabPages.Count - 1
+                    If TabPages(i).PageVisible Then oSelected = TabPages(i) : Exit For
+                Next
+            End If
+            ShowSelected()
+        End Sub
+
+        Private Sub ShowSelected()
+            For Each p As XtraTabPage In TabPages
+                p.Visible = (p Is oSelected)
+            Next
+            If oSelected IsNot Nothing Then oSelected.BringToFront()
+            UpdateHeaders()
+        End Sub
+
+        Private Sub UpdateHeaders()
+            For Each p As XtraTabPage In TabPages
+                p.pnlHeader.BackColor = If(p Is oSelected, SystemColors.Window, SystemColors.Control)
+                p.lblCaption.Font = New Font(Font, If(p Is oSelected, FontStyle.Bold, FontStyle.Regular))
+                p.lblClose.Visible = (ClosePageButtonShowMode <> ClosePageButtonShowMode.Default) AndAlso
+                    (ClosePageButtonShowMode <> ClosePageButtonShowMode.InActiveTabPageHeader OrElse p Is oSelected)
+            Next
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+    End Class
+
+End Namespace
+
+Namespace DevExpress.XtraTab.ViewInfo
+
+    Public Class ClosePageButtonEventArgs
+        Inherits EventArgs
+
+        Public ReadOnly Property Page As IXtraTabPage
+
+        Public Sub New(ByVal page As IXtraTabPage)
+            Me.Page = page
+        End Sub
+    End Class
+
+End Namespace

@@ -213,6 +213,21 @@ Namespace Salesoft
         End Sub
     End Class
 
+    ''' <summary>
+    ''' New customer profile (frmMain.9 mnuHoSoKhachHang: Init_Control(iUser, conn), then
+    ''' KhoiTaoKhachhang). Reached only once that handler writes Salesoft.usKhachHang: unqualified,
+    ''' the name binds to the program's own usKhachHang, which has neither member.
+    ''' </summary>
+    Public Class usKhachHang
+        Inherits ScreenStandIn
+        Public Sub Init_Control(ByVal iUser As Integer, ByVal sConnect As String)
+            Ghi("Init_Control", iUser, sConnect)
+        End Sub
+        Public Sub KhoiTaoKhachhang()
+            Ghi("KhoiTaoKhachhang")
+        End Sub
+    End Class
+
     ''' <summary>Alert system (Set_PhienBan, Init_Control(conn, IDQuyen), then bCanhBaoThanhToan).</summary>
     Public Class usHeThongCanhBao
         Inherits ScreenStandIn

@@ -110,24 +110,6 @@ Namespace Salesoft
             If p IsNot Nothing AndAlso p.CanWrite Then p.SetValue(obj, ToType(v, p.PropertyType), Nothing)
         End Sub
 
-        ''' <summary>Creates a screen class of this library (or of the namespaces it also holds) by its full name.</summary>
-        Friend Function NewScreen(ByVal sFullName As String) As Control
-            Dim t As Type = GetType(Zz_SS).Assembly.GetType(sFullName, False, True)
-            If t Is Nothing Then Return Nothing
-            Return CType(Activator.CreateInstance(t), Control)
-        End Function
-
-        ''' <summary>Calls a public method by name when the object has it (screen stand-ins).</summary>
-        Friend Function CallIf(ByVal obj As Object, ByVal sName As String, ByVal ParamArray args() As Object) As Boolean
-            If obj Is Nothing Then Return False
-            For Each m As MethodInfo In obj.GetType.GetMethods(BindingFlags.Public Or BindingFlags.Instance)
-                If String.Equals(m.Name, sName, StringComparison.OrdinalIgnoreCase) AndAlso m.GetParameters.Length = args.Length Then
-                    m.Invoke(obj, args) : Return True
-                End If
-            Next
-            Return False
-        End Function
-
         ''' <summary>Shows a screen in its own window (modal), as the library's viewers do.</summary>
         Friend Sub ShowScreen(ByVal ctl As Control, ByVal sCaption As String)
             Using f As New Form

@@ -95,9 +95,8 @@ Namespace Salesoft
         Public Sub XemPhieuCongTacPhi(ByVal conn As String, ByVal iUser As Integer, ByVal sChungTu As String)
             Try
                 SetConn(conn)
-                Dim us As Control = NewScreen("Salesoft.usPhieuCongTacPhi")
-                If us Is Nothing Then Exit Sub
-                CallIf(us, "Init_Control", conn, iUser)
+                Dim us As New usPhieuCongTacPhi
+                us.Init_Control(conn, iUser)
                 ShowScreen(us, "Thanh toán công tác phí")
             Catch ex As Exception : vt.Msg1(ex.Message)
             End Try

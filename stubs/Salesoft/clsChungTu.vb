@@ -43,9 +43,8 @@ Namespace Salesoft
                 SetConn(conn)
                 If String.IsNullOrEmpty(sCond) Then
                     If Loai = LoaiChungTu.BanLe Then
-                        Dim us As Control = NewScreen("Salesoft.usBanLe")
-                        If us Is Nothing Then Exit Sub
-                        CallIf(us, "Init_Control")
+                        Dim us As New usBanLe
+                        us.Init_Control()
                         ShowScreen(us, "Hóa đơn bán lẻ")
                     End If
                     Exit Sub

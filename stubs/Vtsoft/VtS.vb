@@ -879,6 +879,8 @@ Namespace Vtsoft
             frm.Controls.Add(content)
             If modal Then
                 frm.ShowDialog()
+                ' The caller reads the control's results afterwards, so it outlives its window.
+                frm.Controls.Remove(content)
                 frm.Dispose()
             Else
                 frm.Show()
@@ -1116,17 +1118,17 @@ Namespace Vtsoft
             End Try
         End Sub
 
-        Public Sub Load_Data_Grid(ByVal grid As Object, ByVal sql As String, ByVal layoutKey As String, ByVal conn As String)
+        Public Sub Load_Data_Grid(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal sql As String, ByVal layoutKey As String, ByVal conn As String)
             Dim dt As DataTable = GetTable(conn, sql, "")
             grid.DataSource = dt
         End Sub
 
-        Public Sub Load_Data_Table(ByVal grid As Object, ByVal table As DataTable, ByVal layoutKey As String)
+        Public Sub Load_Data_Table(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal table As DataTable, ByVal layoutKey As String)
             grid.DataSource = table
         End Sub
 
         ''' <summary>Copies the focused cell of a grid view to the clipboard.</summary>
-        Public Sub CopyOnCell(ByVal view As Object)
+        Public Sub CopyOnCell(ByVal view As DevExpress.XtraGrid.Views.Base.ColumnView)
             Dim v As Object = view.GetRowCellValue(view.FocusedRowHandle, view.FocusedColumn)
             Dim s As String = NullToString(v)
             If s = "" Then Clipboard.Clear() Else Clipboard.SetText(s)
@@ -1214,7 +1216,7 @@ Namespace Vtsoft
         End Sub
 
         ''' <summary>Writes the data of a grid control (its visible columns when its view says which) to an .xlsx file.</summary>
-        Public Sub Export_Excel_xTraGrid(ByVal grid As Object, ByVal fileName As String)
+        Public Sub Export_Excel_xTraGrid(ByVal grid As DevExpress.XtraGrid.GridControl, ByVal fileName As String)
             Try
                 Dim dt As DataTable = Nothing
                 Dim src As Object = grid.DataSource
@@ -1228,19 +1230,18 @@ Namespace Vtsoft
                 End If
                 If dt Is Nothing Then Msg1("Không có dữ liệu !") : Return
                 Dim fields As New List(Of String), headers As New List(Of String)
-                Try
-                    Dim cols As New List(Of Object)
-                    For Each c As Object In grid.MainView.Columns
-                        If CBool(c.Visible) AndAlso dt.Columns.Contains(NullToString(c.FieldName)) Then cols.Add(c)
+                Dim view As DevExpress.XtraGrid.Views.Base.ColumnView = TryCast(grid.MainView, DevExpress.XtraGrid.Views.Base.ColumnView)
+                If view IsNot Nothing Then
+                    Dim cols As New List(Of DevExpress.XtraGrid.Columns.GridColumn)
+                    For Each c As DevExpress.XtraGrid.Columns.GridColumn In view.Columns
+                        If c.Visible AndAlso dt.Columns.Contains(NullToString(c.FieldName)) Then cols.Add(c)
                     Next
-                    cols.Sort(Function(a, b) CInt(a.VisibleIndex).CompareTo(CInt(b.VisibleIndex)))
-                    For Each c As Object In cols
-                        fields.Add(NullToString(c.FieldName))
-                        headers.Add(If(Rong(c.Caption), NullToString(c.FieldName), NullToString(c.Caption)))
+                    cols.Sort(Function(a, b) a.VisibleIndex.CompareTo(b.VisibleIndex))
+                    For Each c As DevExpress.XtraGrid.Columns.GridColumn In cols
+                        fields.Add(c.FieldName)
+                        headers.Add(If(Rong(c.Caption), c.FieldName, c.Caption))
                     Next
-                Catch ex As Exception
-                    fields.Clear() : headers.Clear()
-                End Try
+                End If
                 If fields.Count = 0 Then
                     For Each c As DataColumn In dt.Columns
                         fields.Add(c.ColumnName) : headers.Add(c.ColumnName)

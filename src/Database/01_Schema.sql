@@ -214,7 +214,7 @@ GO
 -- Warranty documents (numbers such as NBH.24.0001).
 CREATE TABLE SoBaoHanh (
     ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Chung_Tu nvarchar(20) NOT NULL UNIQUE,
+    Chung_Tu nvarchar(20) NULL,
     LoaiCT nvarchar(15) NULL,
     Ngay datetime NULL,
     KhachHang nvarchar(20) NULL
@@ -274,7 +274,8 @@ CREATE TABLE DM_ChungTu (
 )
 GO
 
--- Items. IDDaiLy, NuocSanXuat, HangSanXuat, NgayNhap are the columns of the central upload copy.
+-- Items. IDDaiLy, NuocSanXuat, HangSanXuat, NgayNhap are the columns of the central upload copy;
+-- SLTon is the stock figure of the website copy.
 CREATE TABLE DM_HangHoa (
     Ma nvarchar(20) NOT NULL PRIMARY KEY,
     Ten nvarchar(255) NULL,
@@ -305,6 +306,7 @@ CREATE TABLE DM_HangHoa (
     NuocSanXuat nvarchar(100) NULL,
     HangSanXuat nvarchar(100) NULL,
     NgayNhap datetime NULL,
+    SLTon decimal(18,4) NULL,
     User1 int NULL,
     Date1 datetime NULL,
     User2 int NULL,
@@ -621,10 +623,8 @@ GO
 CREATE TABLE HT_NhatKy (
     ID int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Ngay datetime NULL,
-    Gio nvarchar(10) NULL,
     MayTram nvarchar(100) NULL,
-    Ma_User int NOT NULL,
-    PhienBan nvarchar(50) NULL
+    Ma_User int NOT NULL
 )
 GO
 
@@ -719,9 +719,9 @@ CREATE TABLE US_PhanQuyen (
 GO
 
 -- Report bank. Group rows have NhomBC NULL or ''; report rows name their group in NhomBC and show
--- when OK = 1. SQLString = the report's data query ({TuNgay}, {DenNgay}, {strCondition1},
--- {Tmp_BangTrungGian}); TenHam = the host function that builds its work table before it opens;
--- Tmp_BangTrungGian = the name of that work table.
+-- when OK = 1. SQL = the report's data query ({TuNgay}, {DenNgay}, {DieuKien} = a predicate);
+-- TenHam = the host function that builds the report's work table before it opens (CreateTable_...);
+-- Tmp_BangTrungGian = the name of that work table, whose rows are the report's data when SQL is empty.
 CREATE TABLE RB_Main (
     Ma nvarchar(50) NOT NULL PRIMARY KEY,
     Ten nvarchar(255) NULL,
@@ -730,7 +730,7 @@ CREATE TABLE RB_Main (
     OK bit NOT NULL DEFAULT 0,
     TT int NULL,
     TenHam nvarchar(100) NULL,
-    SQLString nvarchar(max) NULL,
+    SQL nvarchar(max) NULL,
     Tmp_BangTrungGian nvarchar(100) NULL
 )
 GO

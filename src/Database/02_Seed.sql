@@ -130,11 +130,11 @@ INSERT INTO RB_Main (Ma,Ten,NhomBC,OK,TT) VALUES (N'NhomBanHang',N'Báo cáo bá
 GO
 INSERT INTO RB_Main (Ma,Ten,NhomBC,OK,TT) VALUES (N'NhomQuy',N'Báo cáo quỹ',NULL,1,2)
 GO
-INSERT INTO RB_Main (Ma,Ten,NhomBC,OK,TT,SQLString) VALUES (N'BC_DoanhThuChungTu',N'Doanh thu theo chứng từ',N'NhomBanHang',1,1,N'SELECT SoCai.Ngay,SoCai.Chung_Tu,SoCai.KhachHang,DM_KhachHang.Ten AS TenKhachHang,SoCai.PsCo AS ThanhTien FROM SoCai INNER JOIN DM_ChungTu ON SoCai.LoaiCT=DM_ChungTu.LoaiCT LEFT OUTER JOIN DM_KhachHang ON SoCai.KhachHang=DM_KhachHang.Ma WHERE DM_ChungTu.BanHang=1 AND SoCai.Ngay>={TuNgay} AND SoCai.Ngay<={DenNgay} {strCondition1} ORDER BY SoCai.Ngay,SoCai.Chung_Tu')
+INSERT INTO RB_Main (Ma,Ten,NhomBC,OK,TT,SQL) VALUES (N'BC_DoanhThuChungTu',N'Doanh thu theo chứng từ',N'NhomBanHang',1,1,N'SELECT SoCai.Ngay,SoCai.Chung_Tu,SoCai.KhachHang,DM_KhachHang.Ten AS TenKhachHang,SoCai.PsCo AS ThanhTien FROM SoCai INNER JOIN DM_ChungTu ON SoCai.LoaiCT=DM_ChungTu.LoaiCT LEFT OUTER JOIN DM_KhachHang ON SoCai.KhachHang=DM_KhachHang.Ma WHERE DM_ChungTu.BanHang=1 AND SoCai.Ngay>={TuNgay} AND SoCai.Ngay<={DenNgay} AND {DieuKien} ORDER BY SoCai.Ngay,SoCai.Chung_Tu')
 GO
-INSERT INTO RB_Main (Ma,Ten,NhomBC,OK,TT,TenHam,SQLString) VALUES (N'BC_DonDatHang',N'Đơn đặt hàng',N'NhomBanHang',1,2,N'CreateTable_DonDatHang',N'SELECT * FROM {Tmp_BangTrungGian}')
+INSERT INTO RB_Main (Ma,Ten,NhomBC,OK,TT,TenHam) VALUES (N'BC_DonDatHang',N'Đơn đặt hàng',N'NhomBanHang',1,2,N'CreateTable_DonDatHang')
 GO
-INSERT INTO RB_Main (Ma,Ten,NhomBC,OK,TT,TenHam,SQLString) VALUES (N'BC_QuiTienMat',N'Sổ quỹ tiền mặt',N'NhomQuy',1,1,N'CreateTable_QuiTienMat',N'SELECT * FROM {Tmp_BangTrungGian}')
+INSERT INTO RB_Main (Ma,Ten,NhomBC,OK,TT,TenHam) VALUES (N'BC_QuiTienMat',N'Sổ quỹ tiền mặt',N'NhomQuy',1,1,N'CreateTable_QuiTienMat')
 GO
 
 -- =====================================================================

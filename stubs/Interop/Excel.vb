@@ -241,7 +241,7 @@ Namespace Microsoft.Office.Interop.Excel
         ''' <summary>The text shown in the cell.</summary>
         Public ReadOnly Property Text As Object
             Get
-                Return Cell().GetFormattedString()
+                Return ExcelFile.CellText(Cell())
             End Get
         End Property
 
@@ -268,6 +268,20 @@ Namespace Microsoft.Office.Interop.Excel
         Private Sub New()
         End Sub
 
+        ''' <summary>A cell as text: dates as dd/MM/yyyy (with HH:mm when they have a time), numbers in invariant form.</summary>
+        Friend Shared Function CellText(ByVal c As IXLCell) As String
+            If c.IsEmpty() Then Return ""
+            Select Case c.DataType
+                Case XLDataType.DateTime
+                    Dim d As Date = c.GetDateTime()
+                    Return d.ToString(If(d.TimeOfDay = TimeSpan.Zero, "dd/MM/yyyy", "dd/MM/yyyy HH:mm"), Globalization.CultureInfo.InvariantCulture)
+                Case XLDataType.Number
+                    Return c.GetDouble().ToString(Globalization.CultureInfo.InvariantCulture)
+                Case Else
+                    Return c.GetString()
+            End Select
+        End Function
+
         ''' <summary>Writes dt to an .xlsx file: column captions in row 1, values from row 2, widths fitted.</summary>
         Public Shared Sub SaveTable(ByVal dt As DataTable, ByVal sPath As String, Optional ByVal sSheet As String = "Sheet1")
             Using wb As New XLWorkbook()
@@ -287,6 +301,7 @@ Namespace Microsoft.Office.Interop.Excel
                             cell.SetValue(CStr(v))
                         ElseIf TypeOf v Is Date Then
                             cell.SetValue(CDate(v))
+                            cell.Style.DateFormat.Format = If(CDate(v).TimeOfDay = TimeSpan.Zero, "dd/MM/yyyy", "dd/MM/yyyy HH:mm")
                         ElseIf TypeOf v Is Boolean Then
                             cell.SetValue(CBool(v))
                         ElseIf IsNumeric(v) AndAlso Not TypeOf v Is Char Then
@@ -299,7 +314,7 @@ Namespace Microsoft.Office.Interop.Excel
                 For c As Integer = 1 To dt.Columns.Count
                     Dim iMax As Integer = 8
                     For r As Integer = 1 To Math.Min(dt.Rows.Count + 1, 500)
-                        iMax = Math.Max(iMax, ws.Cell(r, c).GetFormattedString().Length + 2)
+                        iMax = Math.Max(iMax, CellText(ws.Cell(r, c)).Length + 2)
                     Next
                     ws.Column(c).Width = Math.Min(iMax, 60)
                 Next
@@ -316,14 +331,14 @@ Namespace Microsoft.Office.Interop.Excel
                 If lr Is Nothing Then Return dt
                 Dim nCol As Integer = lc.ColumnNumber()
                 For c As Integer = 1 To nCol
-                    Dim s As String = ws.Cell(1, c).GetFormattedString()
+                    Dim s As String = CellText(ws.Cell(1, c))
                     If s = "" OrElse dt.Columns.Contains(s) Then s = "Column" & c
                     dt.Columns.Add(s, GetType(String))
                 Next
                 For r As Integer = 2 To lr.RowNumber()
                     Dim row As DataRow = dt.NewRow()
                     For c As Integer = 1 To nCol
-                        If Not ws.Cell(r, c).IsEmpty() Then row(c - 1) = ws.Cell(r, c).GetFormattedString()
+                        If Not ws.Cell(r, c).IsEmpty() Then row(c - 1) = CellText(ws.Cell(r, c))
                     Next
                     dt.Rows.Add(row)
                 Next

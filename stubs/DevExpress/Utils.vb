@@ -145,3 +145,13 @@ Namespace DevExpress.Data
     Public Delegate Sub SelectionChangedEventHandler(ByVal sender As Object, ByVal e As SelectionChangedEventArgs)
 
 End Namespace
+
+Namespace DevExpress.LookAndFeel
+
+    ' Imported by RibbonMainForm; nothing of it is used.
+    Public Enum LookAndFeelStyle
+        Flat = 0
+        Skin = 1
+    End Enum
+
+End Namespace

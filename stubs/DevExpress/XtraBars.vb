@@ -204,3 +204,12 @@ Namespace DevExpress.XtraBars.Alerter
     End Class
 
 End Namespace
+
+Namespace DevExpress.XtraBars.Customization
+
+    ' Imported by RibbonMainForm; nothing of it is used.
+    Public Class CustomizationForm
+        Inherits Form
+    End Class
+
+End Namespace

@@ -181,7 +181,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     dc.Tag = c
                     dc.MinimumWidth = Math.Max(2, c.MinWidth)
                     dc.Width = Math.Max(dc.MinimumWidth, c.Width)
-                    dc.ReadOnly = Not c.OptionsColumn.AllowEdit OrElse c.OptionsColumn.ReadOnly OrElse Not OptionsBehavior.Editable
+                    ' Checkbox cells are toggled by the view itself (ToggleCheck), never edited by the DataGridView.
+                    dc.ReadOnly = (t Is GetType(Boolean)) OrElse Not IsEditable(c)
                     dc.SortMode = DataGridViewColumnSortMode.Automatic
                     If c.AppearanceHeader.TextOptions.HAlignment = HorzAlignment.Center Then dc.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                     If t IsNot Nothing AndAlso (t Is GetType(Decimal) OrElse t Is GetType(Double) OrElse t Is GetType(Single) OrElse t Is GetType(Integer) OrElse t Is GetType(Long) OrElse t Is GetType(Short) OrElse t Is GetType(Byte)) Then
@@ -220,6 +221,22 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If Not a.ForeColor.IsEmpty Then dgv.ColumnHeadersDefaultCellStyle.ForeColor = a.ForeColor
             If a.Font IsNot Nothing Then dgv.ColumnHeadersDefaultCellStyle.Font = a.Font
             If Not Appearance.FooterPanel.BackColor.IsEmpty Then pnlFooter.BackColor = Appearance.FooterPanel.BackColor
+        End Sub
+
+        Private Function IsEditable(ByVal c As GridColumn) As Boolean
+            Return c IsNot Nothing AndAlso c.OptionsColumn.AllowEdit AndAlso Not c.OptionsColumn.ReadOnly AndAlso OptionsBehavior.Editable
+        End Function
+
+        ''' <summary>Flips an editable Boolean cell: the value goes into the bound row, then CellValueChanged is raised.</summary>
+        Private Sub ToggleCheck(ByVal rowIndex As Integer, ByVal columnIndex As Integer)
+            If rowIndex < 0 OrElse columnIndex < 0 OrElse columnIndex >= dgv.Columns.Count Then Return
+            If Not TypeOf dgv.Columns(columnIndex) Is DataGridViewCheckBoxColumn Then Return
+            Dim col As GridColumn = TryCast(dgv.Columns(columnIndex).Tag, GridColumn)
+            If Not IsEditable(col) Then Return
+            SetFocusFromDisplay(rowIndex, col)
+            Dim v As Object = GetRowCellValue(rowIndex, col)
+            Dim bNew As Boolean = Not (v IsNot Nothing AndAlso Not IsDBNull(v) AndAlso CBool(v))
+            SetRowCellValue(rowIndex, col, bNew)
         End Sub
 
         Friend Function DisplayColumnOf(ByVal column As GridColumn) As DataGridViewColumn
@@ -304,6 +321,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Private Sub dgv_CellMouseClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles dgv.CellMouseClick
             If e.RowIndex < 0 Then Return
+            If e.Button = MouseButtons.Left Then ToggleCheck(e.RowIndex, e.ColumnIndex)
             Dim pt As Rectangle = dgv.GetCellDisplayRectangle(Math.Max(e.ColumnIndex, 0), e.RowIndex, False)
             RaiseEvent RowClick(Me, New RowClickEventArgs(New MouseEventArgs(e.Button, e.Clicks, pt.X + e.X, pt.Y + e.Y, e.Delta), e.RowIndex))
         End Sub
@@ -324,9 +342,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If oGrid IsNot Nothing Then oGrid.RaiseChildMouseUp(dgv, e)
         End Sub
 
-        Private Sub dgv_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgv.CurrentCellDirtyStateChanged
-            ' A checkbox click is committed at once, as the editable Boolean columns expect.
-            If dgv.IsCurrentCellDirty AndAlso TypeOf dgv.CurrentCell Is DataGridViewCheckBoxCell Then dgv.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        Private Sub dgv_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles dgv.KeyDown
+            If e.KeyCode = Keys.Space AndAlso dgv.CurrentCell IsNot Nothing Then
+                ToggleCheck(dgv.CurrentCell.RowIndex, dgv.CurrentCell.ColumnIndex)
+            End If
         End Sub
 
         Private Sub dgv_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgv.CellValueChanged

@@ -301,7 +301,7 @@ Namespace Vtsoft
             Try
                 Dim sPrefix As String = "tmp_Table" & user.ToString
                 Dim sMax As String = NullToString(Scalar(conn, "SELECT MAX(TABLE_NAME) FROM INFORMATION_SCHEMA.TABLES WHERE TABLE_NAME LIKE @p AND LEN(TABLE_NAME)=@n",
-                    New SqlParameter("@p", sPrefix & "[_]%"), New SqlParameter("@n", sPrefix.Length + 4)))
+                    New SqlParameter("@p", sPrefix & "_%"), New SqlParameter("@n", sPrefix.Length + 4)))
                 Dim sTable As String = If(Rong(sMax), sPrefix & "_000", AddValToStr(sMax, 1))
                 NonQuery(conn, "SELECT * INTO " & sTable & " FROM " & AsDerived(sql, ""))
                 Return sTable

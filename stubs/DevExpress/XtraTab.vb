@@ -33,6 +33,9 @@ Namespace DevExpress.XtraTab
             MyBase.New()
             MyBase.Visible = False
             Dock = DockStyle.Fill
+            pnlHeader.Name = "pnlHeader"
+            lblCaption.Name = "lblCaption"
+            lblClose.Name = "lblClose"
             lblCaption.AutoSize = True
             lblCaption.Padding = New Padding(6, 4, 2, 4)
             lblCaption.Dock = DockStyle.Left

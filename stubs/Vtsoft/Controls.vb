@@ -387,8 +387,8 @@ Namespace Vtsoft
 #End Region
 
 #Region "vtsMaskEdit"
-    ''' <summary>Date entry. The box shows the date in the format held by Value ("dd/MM/yyyy"); Text gives the date in the
-    ''' current culture's short date form, so IsDate/CDate of the callers read it right whatever the machine's culture.</summary>
+    ''' <summary>Date entry. The box shows the date in the format held by Value ("dd/MM/yyyy"); Text gives the date as
+    ''' yyyy-MM-dd, which IsDate/CDate of the callers and vt.SQLDate read right whatever the machine's culture.</summary>
     Public Class vtsMaskEdit
         Inherits vtsEditBase
         Public Enum DateDefaultValue
@@ -445,23 +445,23 @@ Namespace Vtsoft
             If s Is Nothing OrElse s.Trim() = "" Then Return Nothing
             Dim d As Date
             If Date.TryParseExact(s.Trim(), sFormat, CultureInfo.InvariantCulture, DateTimeStyles.None, d) Then Return d
-            If Date.TryParseExact(s.Trim(), New String() {"d/M/yyyy", "d/M/yy", "d-M-yyyy", "d.M.yyyy"}, CultureInfo.InvariantCulture, DateTimeStyles.None, d) Then Return d
+            If Date.TryParseExact(s.Trim(), New String() {"d/M/yyyy", "d/M/yy", "d-M-yyyy", "d.M.yyyy", "yyyy-MM-dd", "yyyy-MM-dd HH:mm:ss"}, CultureInfo.InvariantCulture, DateTimeStyles.None, d) Then Return d
             If Date.TryParse(s, CultureInfo.CurrentCulture, DateTimeStyles.None, d) Then Return d
             Return Nothing
         End Function
 
-        ''' <summary>The date as the current culture writes it ("" when blank; the typed text when it is not a date).</summary>
+        ''' <summary>The date as yyyy-MM-dd ("" when blank; the typed text when it is not a date).</summary>
         Public Overrides Property Text As String
             Get
                 Dim d = ParseDate(txt.Text)
                 If Not d.HasValue Then Return txt.Text.Trim()
-                Return d.Value.ToString("d", CultureInfo.CurrentCulture)
+                Return d.Value.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture)
             End Get
             Set(ByVal value As String)
                 Dim d As Date? = Nothing
                 If value IsNot Nothing Then
                     Dim x As Date
-                    If Date.TryParse(value, CultureInfo.CurrentCulture, DateTimeStyles.None, x) Then d = x Else d = ParseDate(value)
+                    If Date.TryParseExact(value.Trim(), "yyyy-MM-dd", CultureInfo.InvariantCulture, DateTimeStyles.None, x) Then d = x Else d = ParseDate(value)
                 End If
                 txt.Text = If(d.HasValue, d.Value.ToString(sFormat, CultureInfo.InvariantCulture), If(value, ""))
             End Set

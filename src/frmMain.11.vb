@@ -1,0 +1,111 @@
+Imports System.Data.SqlClient
+Imports Vtsoft
+''' <summary>
+''' frmMain members that the other frmMain files and the login forms call: the menu rights
+''' (Load_PhanQuyen), the catalogue menu (Load_Menu_DanhMuc), the document-type settings of the
+''' menus (Load_CauHinhChungTu) and the cash-book menu.
+''' </summary>
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+#Region "Phan quyen menu"
+    ''' <summary>
+    ''' Hides every menu item whose Name is one of the forbidden codes of the user
+    ''' (clsUs.sCamChucNang, "#A#B#", filled by Us_Login.Load_ChucNangCam from DM_DanhMuc.Ma,
+    ''' the codes mnuMenuPhanQuyen exports). Items never forbidden keep their state.
+    ''' </summary>
+    Public Sub Load_PhanQuyen()
+        Try
+            Me.Load_Menu_DanhMuc()
+            For Each item As ToolStripItem In MenuStrip1.Items
+                An_ChucNangCam(item)
+            Next
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+    Private Sub An_ChucNangCam(ByVal item As ToolStripItem)
+        Dim sCam As String = clsUs.sCamChucNang & ""
+        If (Not vt.Rong(item.Name)) AndAlso InStr(sCam, "#" & item.Name & "#") > 0 Then item.Visible = False
+        Dim mnu As ToolStripMenuItem = TryCast(item, ToolStripMenuItem)
+        If mnu IsNot Nothing Then
+            For Each item1 As ToolStripItem In mnu.DropDownItems
+                An_ChucNangCam(item1)
+            Next
+        End If
+    End Sub
+#End Region
+
+#Region "Danh muc"
+    ''' <summary>
+    ''' Fills "Danh mục" (mnuBangDanhMuc) with one item per catalogue of HT_DanhMuc; a click
+    ''' opens the catalogue (Vtsoft.usDanhMuc with that BiDanh) in a new tab.
+    ''' </summary>
+    Public Sub Load_Menu_DanhMuc()
+        Try
+            mnuBangDanhMuc.DropDownItems.Clear()
+            Dim sSQL As String = "SELECT BiDanh,TenHienThi FROM HT_DanhMuc ORDER BY STT,BiDanh"
+            Dim dt As DataTable = vt.GetTable(vt.ConnectionString, sSQL, "")
+            If dt Is Nothing Then Exit Sub
+            For Each r As DataRow In dt.Rows
+                Dim mnu As New ToolStripMenuItem
+                mnu.Name = "mnuBDM_" & r("BiDanh").ToString
+                mnu.Text = IIf(vt.Rong(r("TenHienThi")), r("BiDanh").ToString, r("TenHienThi").ToString)
+                mnu.Tag = r("BiDanh").ToString
+                AddHandler mnu.Click, AddressOf mnuBangDanhMuc_Item_Click
+                mnuBangDanhMuc.DropDownItems.Add(mnu)
+                An_ChucNangCam(mnu)
+            Next
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+    Private Sub mnuBangDanhMuc_Item_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            Dim mnu As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
+            Dim us As New Vtsoft.usDanhMuc
+            us.ConnectionString = vt.ConnectionString
+            us.sAlias = mnu.Tag.ToString
+            us.Init_Control()
+            AddNewTab(tab, us, mnu.Text)
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+#End Region
+
+#Region "Cau hinh chung tu"
+    ''' <summary>
+    ''' Hides the menus of document types switched off in DM_ChungTu (OK = 0), as frmMain_Load
+    ''' does for 'CDKT'; a type without a row keeps its menu.
+    ''' </summary>
+    Public Sub Load_CauHinhChungTu()
+        Try
+            Dim arrMenu(,) As Object = {{"HDBL", mnuBanLe}, {"HDBB", mnuBanBuon}, {"HHTL", mnuHangTraLai},
+                {"HDMH", mnuHoaDonMuaHang}, {"HDXTL", mnuTraHangNCC}, {"HDXH", mnuKho_XuatHuy},
+                {"BaoGia", mnuBaoGia_KhachHang}, {"PhieuDatHang", mnuPhieuDatHang}, {"PhieuDatNCC", mnuDatHang_NCC}}
+            Dim dt As DataTable = vt.GetTable(vt.ConnectionString, "SELECT LoaiCT,OK FROM DM_ChungTu", "")
+            If dt Is Nothing Then Exit Sub
+            For Each r As DataRow In dt.Rows
+                For i As Integer = 0 To arrMenu.GetUpperBound(0)
+                    If UCase(r("LoaiCT").ToString) = UCase(arrMenu(i, 0)) AndAlso Not IsDBNull(r("OK")) Then
+                        If Not CBool(r("OK")) Then CType(arrMenu(i, 1), ToolStripMenuItem).Visible = False
+                    End If
+                Next
+            Next
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+#End Region
+
+#Region "Quy"
+    Private Sub mnuQui_BaoCao_QuiTienMat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuQui_BaoCao_QuiTienMat.Click
+        Try
+            M_VtSoft.Show_Form("Qui.QuiTienMat")
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+#End Region
+End Class

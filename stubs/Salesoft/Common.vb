@@ -110,7 +110,25 @@ Namespace Salesoft
             If p IsNot Nothing AndAlso p.CanWrite Then p.SetValue(obj, ToType(v, p.PropertyType), Nothing)
         End Sub
 
-        ''' <summary>Shows a screen in its own window (modal), as the library's viewers do.</summary>
+        ''' <summary>Vtsoft's test switch (VtS.TestAnswers set): dialogs are answered through vt.Msg / vt.ESP_Input, not shown.</summary>
+        Friend Function TestMode() As Boolean
+            Return Vtsoft.VtS.TestAnswers IsNot Nothing
+        End Function
+
+        ''' <summary>Shows a form modally; under the test switch its title (and stand-in text) goes to VtS.TestMessages instead.</summary>
+        Friend Function HienForm(ByVal f As Form) As DialogResult
+            If TestMode() Then
+                Dim s As String = f.Text
+                For Each c As Control In f.Controls
+                    If TypeOf c Is ScreenStandIn Then s &= vbCrLf & CType(c, ScreenStandIn).StandInText
+                Next
+                Vtsoft.VtS.TestMessages.Add(s)
+                Return DialogResult.Cancel
+            End If
+            Return f.ShowDialog()
+        End Function
+
+        ''' <summary>Shows a screen in its own modal window, as the library's viewers do.</summary>
         Friend Sub ShowScreen(ByVal ctl As Control, ByVal sCaption As String)
             Using f As New Form
                 f.Text = sCaption
@@ -118,7 +136,7 @@ Namespace Salesoft
                 f.Size = New Size(Math.Max(ctl.Width, 640) + 16, Math.Max(ctl.Height, 420) + 40)
                 ctl.Dock = DockStyle.Fill
                 f.Controls.Add(ctl)
-                f.ShowDialog()
+                HienForm(f)
             End Using
         End Sub
     End Module

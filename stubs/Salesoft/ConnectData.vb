@@ -17,6 +17,7 @@ Namespace Salesoft
         Public WithEvents cmdCancel As New Button With {.Name = "cmdCancel", .Text = "Thoát", .DialogResult = DialogResult.Cancel}
         ''' <summary>The tested connection string, set when OK succeeds.</summary>
         Public sConnection As String = ""
+        Private ReadOnly lstO As New List(Of KeyValuePair(Of String, TextBox))
 
         Public Sub New()
             Text = "Kết nối dữ liệu" : Name = "frmConnectData"
@@ -27,20 +28,37 @@ Namespace Salesoft
                     New KeyValuePair(Of String, TextBox)("Cơ sở dữ liệu", txtDatabase), New KeyValuePair(Of String, TextBox)("Người dùng", txtUser),
                     New KeyValuePair(Of String, TextBox)("Mật khẩu", txtPassword)}
                 Controls.Add(New Label With {.Text = p.Key, .Location = New Point(12, y + 3), .AutoSize = True})
-                p.Value.SetBounds(120, y, 205, 22) : Controls.Add(p.Value) : y += 30
+                p.Value.SetBounds(120, y, 205, 22) : Controls.Add(p.Value) : y += 30 : lstO.Add(p)
             Next
             cmdOK.SetBounds(120, y + 4, 95, 26) : cmdCancel.SetBounds(230, y + 4, 95, 26)
             Controls.Add(cmdOK) : Controls.Add(cmdCancel)
             AcceptButton = cmdOK : CancelButton = cmdCancel
         End Sub
 
-        Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdOK.Click
+        ''' <summary>Asks (modal); under Vtsoft's test switch each box is answered through vt.ESP_Input
+        ''' (server, database, user, password, in that order) and OK is pressed.</summary>
+        Public Function Hoi() As DialogResult
+            If TestMode() Then
+                For Each p As KeyValuePair(Of String, TextBox) In lstO
+                    p.Value.Text = NzS(vt.ESP_Input(p.Key, Text, p.Value.Text, If(p.Value.UseSystemPasswordChar, "*", "")))
+                Next
+                Return If(KetNoi(), DialogResult.OK, DialogResult.Cancel)
+            End If
+            Return ShowDialog()
+        End Function
+
+        ''' <summary>Tests the typed connection; sets sConnection when it opens, else tells the error.</summary>
+        Public Function KetNoi() As Boolean
             Dim s As String = "Data Source=" & txtServer.Text.Trim & ";Initial Catalog=" & txtDatabase.Text.Trim &
                               ";User ID=" & txtUser.Text.Trim & ";Password=" & txtPassword.Text & ";"
             Dim sLoi As String = ThuKetNoi(s)
-            If sLoi <> "" Then vt.Msg("Không kết nối được dữ liệu" & vbCr & sLoi, MsgBoxStyle.Exclamation) : Exit Sub
+            If sLoi <> "" Then vt.Msg("Không kết nối được dữ liệu" & vbCr & sLoi, MsgBoxStyle.Exclamation) : Return False
             sConnection = s
-            DialogResult = DialogResult.OK
+            Return True
+        End Function
+
+        Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdOK.Click
+            If KetNoi() Then DialogResult = DialogResult.OK
         End Sub
 
         ''' <summary>Opens the connection once; "" when it works, else the error text.</summary>

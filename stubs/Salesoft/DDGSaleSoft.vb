@@ -114,7 +114,7 @@ Namespace Salesoft
                         f.txtServer.Text = vt.PasswordDeCode(c.ServerName) : f.txtDatabase.Text = vt.PasswordDeCode(c.Database)
                         f.txtUser.Text = vt.PasswordDeCode(c.UserName) : f.txtPassword.Text = vt.PasswordDeCode(c.Password)
                     End If
-                    If f.ShowDialog() <> DialogResult.OK Then Exit Sub
+                    If f.Hoi() <> DialogResult.OK Then Exit Sub
                     If c Is Nothing Then c = New Vtsoft.Connect
                     c.ServerName = vt.PasswordCode(f.txtServer.Text.Trim)
                     c.Database = vt.PasswordCode(f.txtDatabase.Text.Trim)
@@ -132,7 +132,7 @@ Namespace Salesoft
             Try
                 Using f As New frmConnectData
                     f.Text = sTitle
-                    If f.ShowDialog() = DialogResult.OK Then Return f.sConnection
+                    If f.Hoi() = DialogResult.OK Then Return f.sConnection
                 End Using
             Catch ex As Exception : vt.Msg1(ex.Message)
             End Try

@@ -18,7 +18,7 @@ Namespace Salesoft
                 Dim sMa As String = NzS(dt.Rows(0)("Ma"))
                 Dim dtCT As DataTable = GetTable(conn, "SELECT Chung_Tu,LoaiCT,Ngay,PsNo,PsCo,GhiChu FROM SoCai WHERE KhachHang=@p0 ORDER BY Ngay DESC", sMa)
                 Using f As New frmXem("Hồ sơ khách hàng " & sMa, dt, dtCT)
-                    f.ShowDialog()
+                    HienForm(f)
                 End Using
             Catch ex As Exception : vt.Msg1(ex.Message)
             End Try
@@ -132,7 +132,7 @@ Namespace QLBaoHanh
                 Dim dtCT As DataTable = Nothing
                 If Not String.IsNullOrEmpty(sChungTu) Then dtCT = Salesoft.GetTable(conn, "SELECT * FROM SoBaoHanh WHERE Chung_Tu=@p0", sChungTu)
                 Using f As New Salesoft.frmXem("Phiếu nhận bảo hành", dtPhieu, dtCT)
-                    f.ShowDialog()
+                    Salesoft.HienForm(f)
                 End Using
             Catch ex As Exception : Salesoft.vt.Msg1(ex.Message)
             End Try

@@ -53,18 +53,22 @@ Namespace Salesoft
                 If dtCT.Rows.Count = 0 Then vt.Msg("Không tìm thấy chứng từ", MsgBoxStyle.Exclamation) : Exit Sub
                 Dim r As DataRow = dtCT.Rows(0)
                 Dim dtCTiet As DataTable = GetTable(conn, "SELECT * FROM SoCai_Detail WHERE Chung_Tu=@p0", r("Chung_Tu"))
-                Using f As New frmXem(NzS(r("TenLoaiCT")) & " " & NzS(r("Chung_Tu")), dtCT, dtCTiet)
-                    If bDuyet Then
-                        f.cmdDuyet.Visible = True
-                        AddHandler f.cmdDuyet.Click, Sub()
-                                                         Try
-                                                             Exec(conn, "UPDATE SoCai SET TinhTrang=1 WHERE Chung_Tu=@p0", r("Chung_Tu"))
-                                                             f.DialogResult = DialogResult.OK
-                                                         Catch ex As Exception : vt.Msg1(ex.Message)
-                                                         End Try
-                                                     End Sub
-                    End If
-                    f.ShowDialog()
+                Dim sChungTu As String = NzS(r("Chung_Tu"))
+                Dim Duyet As Func(Of Boolean) = Function()
+                                                    If vt.Msg("Duyệt chứng từ " & sChungTu & " ?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) <> MsgBoxResult.Yes Then Return False
+                                                    Exec(conn, "UPDATE SoCai SET TinhTrang=1 WHERE Chung_Tu=@p0", sChungTu)
+                                                    Return True
+                                                End Function
+                Using f As New frmXem(NzS(r("TenLoaiCT")) & " " & sChungTu, dtCT, dtCTiet)
+                    f.cmdDuyet.Visible = bDuyet
+                    AddHandler f.cmdDuyet.Click, Sub()
+                                                     Try
+                                                         If Duyet() Then f.DialogResult = DialogResult.OK
+                                                     Catch ex As Exception : vt.Msg1(ex.Message)
+                                                     End Try
+                                                 End Sub
+                    ' Under the test switch the viewer is not shown: approval is asked at once, as if Duyệt were pressed.
+                    If HienForm(f) <> DialogResult.OK AndAlso bDuyet AndAlso TestMode() Then Duyet()
                 End Using
             Catch ex As Exception : vt.Msg1(ex.Message)
             End Try

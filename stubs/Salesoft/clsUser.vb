@@ -72,7 +72,7 @@ Namespace Salesoft
             Try
                 Using f As New frmDoiMatKhau
                     f.sConnection = conn : f.iUser = iUser
-                    f.ShowDialog()
+                    f.Hoi()
                 End Using
             Catch ex As Exception : vt.Msg1(ex.Message)
             End Try
@@ -105,20 +105,37 @@ Namespace Salesoft
             AcceptButton = cmdOK : CancelButton = cmdCancel
         End Sub
 
+        ''' <summary>Asks (modal); under Vtsoft's test switch the three boxes are answered through vt.ESP_Input and OK is pressed.</summary>
+        Public Function Hoi() As DialogResult
+            If TestMode() Then
+                For Each t As TextBox In {txtMatKhauCu, txtMatKhauMoi, txtXacNhan}
+                    t.Text = NzS(vt.ESP_Input(t.Name, Text, "", "*"))
+                Next
+                Return If(DoiMatKhau(), DialogResult.OK, DialogResult.Cancel)
+            End If
+            Return ShowDialog()
+        End Function
+
         Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdOK.Click
+            If DoiMatKhau() Then DialogResult = DialogResult.OK
+        End Sub
+
+        ''' <summary>Checks the old password and the repeated new one, then saves MatKhau (coded).</summary>
+        Public Function DoiMatKhau() As Boolean
             Try
                 Dim dt As DataTable = GetTable(sConnection, "SELECT MatKhau FROM HT_Users WHERE Key1=@p0", iUser)
                 If dt.Rows.Count = 0 OrElse NzS(dt.Rows(0)(0)) <> vt.PasswordCode(txtMatKhauCu.Text) Then
-                    vt.Msg("Mật khẩu cũ không đúng !", MsgBoxStyle.Exclamation) : txtMatKhauCu.Select() : Exit Sub
+                    vt.Msg("Mật khẩu cũ không đúng !", MsgBoxStyle.Exclamation) : txtMatKhauCu.Select() : Return False
                 End If
                 If txtMatKhauMoi.Text <> txtXacNhan.Text Then
-                    vt.Msg("Mật khẩu nhập lại không khớp !", MsgBoxStyle.Exclamation) : txtXacNhan.Select() : Exit Sub
+                    vt.Msg("Mật khẩu nhập lại không khớp !", MsgBoxStyle.Exclamation) : txtXacNhan.Select() : Return False
                 End If
                 Exec(sConnection, "UPDATE HT_Users SET MatKhau=@p1 WHERE Key1=@p0", iUser, vt.PasswordCode(txtMatKhauMoi.Text))
                 vt.Msg("Đã đổi mật khẩu", MsgBoxStyle.Information)
-                DialogResult = DialogResult.OK
+                Return True
             Catch ex As Exception : vt.Msg1(ex.Message)
             End Try
-        End Sub
+            Return False
+        End Function
     End Class
 End Namespace

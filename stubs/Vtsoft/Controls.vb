@@ -57,6 +57,24 @@ Namespace Vtsoft
             Return sSQL & sTail
         End Function
 
+        ''' <summary>True while tests drive the program (vt's TestAnswers set): dialogs then take their answer from that queue.</summary>
+        Public Function TestMode() As Boolean
+            Return VtS.TestAnswers IsNot Nothing
+        End Function
+
+        ''' <summary>The next queued test answer, noting the prompt; False when the queue is empty.</summary>
+        Public Function NextAnswer(ByVal sPrompt As String, ByRef oAnswer As Object) As Boolean
+            VtS.TestMessages.Add(sPrompt)
+            If VtS.TestAnswers Is Nothing OrElse VtS.TestAnswers.Count = 0 Then Return False
+            oAnswer = VtS.TestAnswers.Dequeue()
+            Return True
+        End Function
+
+        ''' <summary>A message through vt.Msg (so tests see it and answer it).</summary>
+        Public Function Msg(ByVal sPrompt As String, Optional ByVal style As MsgBoxStyle = MsgBoxStyle.Exclamation) As MsgBoxResult
+            Return New VtS().Msg(sPrompt, style)
+        End Function
+
         Public Function NullStr(ByVal v As Object) As String
             If v Is Nothing OrElse IsDBNull(v) Then Return ""
             Return v.ToString()
@@ -608,11 +626,18 @@ Namespace Vtsoft
             Controls.Add(txtLoc)
         End Sub
 
+        ''' <summary>The chosen row, Nothing when cancelled. Under test the answer is the row index in the list filtered by sLoc.</summary>
         Public Shared Function Chon(ByVal sConn As String, ByVal sSQL As String, ByVal sLoc As String, ByVal owner As Form) As DataRow
             Using f As New frmChon()
                 f.dv = New DataView(GetTable(sConn, sSQL))
                 f.grd.DataSource = f.dv
                 f.txtLoc.Text = sLoc
+                If TestMode() Then
+                    Dim a As Object = Nothing
+                    If Not NextAnswer(f.Text, a) OrElse a Is Nothing OrElse Not IsNumeric(a) Then Return Nothing
+                    If CInt(a) < 0 OrElse CInt(a) >= f.dv.Count Then Return Nothing
+                    Return f.dv(CInt(a)).Row
+                End If
                 f.ShowDialog(owner)
                 Return f.rChon
             End Using
@@ -769,7 +794,7 @@ Namespace Vtsoft
                 AddItem(True, "")
             Catch ex As Exception
                 bLoaded = True
-                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                Msg(ex.Message)
             End Try
         End Sub
 

@@ -54,7 +54,7 @@ Namespace Vtsoft
                 If cboSheet.Items.Count > 0 Then cboSheet.SelectedIndex = 0
                 Return True
             Catch ex As Exception
-                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                CtlData.Msg(ex.Message)
                 Return False
             End Try
         End Function
@@ -77,7 +77,7 @@ Namespace Vtsoft
 
         Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdOK.Click
             If xlBook Is Nothing OrElse xlBook.FullName <> txtFile.Text Then
-                If Not OpenFile() Then MsgBox("Không mở được file " & txtFile.Text, MsgBoxStyle.Exclamation) : Exit Sub
+                If Not OpenFile() Then CtlData.Msg("Không mở được file " & txtFile.Text) : Exit Sub
             End If
             If cboSheet.SelectedIndex < 0 Then Exit Sub
             xlSheet = xlBook.Worksheets(cboSheet.SelectedIndex + 1)
@@ -85,6 +85,21 @@ Namespace Vtsoft
             bChoice = True
             DialogResult = DialogResult.OK
         End Sub
+
+        ''' <summary>Shows the dialog. Under test the answer is the workbook path ("path|sheet name" for another sheet than
+        ''' the first); Nothing or "" cancels.</summary>
+        Public Shadows Function ShowDialog() As DialogResult
+            If Not CtlData.TestMode() Then Return MyBase.ShowDialog()
+            Dim a As Object = Nothing
+            bChoice = False
+            If Not CtlData.NextAnswer(Text, a) OrElse String.IsNullOrEmpty(CtlData.NullStr(a)) Then Return DialogResult.Cancel
+            Dim arr() As String = CStr(a).Split("|"c)
+            txtFile.Text = arr(0)
+            If Not OpenFile() Then Return DialogResult.Cancel
+            If arr.Length > 1 Then cboSheet.SelectedIndex = cboSheet.Items.IndexOf(arr(1))
+            cmdOK_Click(Nothing, EventArgs.Empty)
+            Return If(bChoice, DialogResult.OK, DialogResult.Cancel)
+        End Function
 
         Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdCancel.Click
             bChoice = False
@@ -151,8 +166,22 @@ Namespace Vtsoft
             lvwMap.Items.Add(x)
         End Sub
 
+        ''' <summary>Shows the dialog. Under test nothing is shown: the captions equal to a field name are paired and accepted.</summary>
+        Public Shadows Function ShowDialog() As DialogResult
+            If Not CtlData.TestMode() Then Return MyBase.ShowDialog()
+            VtS.TestMessages.Add(Text)
+            AutoPair()
+            cmdOK_Click(Nothing, EventArgs.Empty)
+            Return DialogResult.OK
+        End Function
+
         Protected Overrides Sub OnLoad(ByVal e As EventArgs)
             MyBase.OnLoad(e)
+            AutoPair()
+        End Sub
+
+        ''' <summary>Pairs each Excel caption equal to a field name (ignoring case), when no pair was made yet.</summary>
+        Public Sub AutoPair()
             If lvwMap.Items.Count > 0 Then Exit Sub
             For i As Integer = 0 To lvwExcel.Items.Count - 1
                 For Each f As ListViewItem In lvwTable.Items
@@ -284,7 +313,7 @@ Namespace Vtsoft
             Try
                 XemBaoCao()
             Catch ex As Exception
-                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                CtlData.Msg(ex.Message)
             End Try
         End Sub
 

@@ -228,19 +228,22 @@ Namespace Vtsoft
         ''' <summary>Deletes the current row after a Yes.</summary>
         Public Sub Delete_Record()
             If String.IsNullOrEmpty(sTenBang) OrElse sValue = "" Then Exit Sub
-            If MsgBox("Bạn có chắc chắn muốn xóa " & Q(sValue) & " không?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) <> MsgBoxResult.Yes Then Exit Sub
+            If CtlData.Msg("Bạn có chắc chắn muốn xóa " & Q(sValue) & " không?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) <> MsgBoxResult.Yes Then Exit Sub
             Try
                 CtlData.Execute(sConn, "DELETE FROM " & Q(sTenBang) & " WHERE " & Q(sTruongKhoa) & "=@K", "@K", sValue)
                 Load_Data()
             Catch ex As Exception
-                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                CtlData.Msg(ex.Message)
             End Try
         End Sub
 
         Private Sub SelectKey(ByVal sKey As String)
             For Each r As DataGridViewRow In grd.Rows
                 Dim drv = TryCast(r.DataBoundItem, DataRowView)
-                If drv IsNot Nothing AndAlso CtlData.NullStr(drv(sTruongKhoa)) = sKey Then grd.CurrentCell = r.Cells(grd.Columns.GetFirstColumn(DataGridViewElementStates.Visible).Index) : Exit For
+                If drv Is Nothing OrElse CtlData.NullStr(drv(sTruongKhoa)) <> sKey Then Continue For
+                For Each c As DataGridViewColumn In grd.Columns
+                    If c.Visible Then grd.CurrentCell = r.Cells(c.Index) : Exit Sub
+                Next
             Next
         End Sub
 #End Region
@@ -249,6 +252,11 @@ Namespace Vtsoft
         ''' <summary>Writes the shown columns to an .xlsx file chosen by the user.</summary>
         Public Sub Export_Excel()
             If dtData Is Nothing Then Exit Sub
+            If CtlData.TestMode() Then
+                Dim a As Object = Nothing
+                If CtlData.NextAnswer("Excel", a) AndAlso CtlData.NullStr(a) <> "" Then Export_Excel(CStr(a))
+                Exit Sub
+            End If
             Using dlg As New SaveFileDialog()
                 dlg.Filter = "Excel (*.xlsx)|*.xlsx"
                 dlg.FileName = sAlias & ".xlsx"
@@ -292,6 +300,7 @@ Namespace Vtsoft
                                               Loop
                                               e.HasMorePages = iRow < dtData.Rows.Count
                                           End Sub
+                If CtlData.TestMode() Then VtS.TestMessages.Add("Print_Preview " & sAlias) : Exit Sub
                 Using dlg As New PrintPreviewDialog()
                     dlg.Document = doc
                     dlg.ShowDialog(FindForm())
@@ -385,6 +394,19 @@ Namespace Vtsoft
                     f.dicO(sName) = ctl
                 Next
                 f.Tag = New Object() {sConn, sTable, sKey, sKeyValue, dtCols}
+                If CtlData.TestMode() Then
+                    ' Under test the answer is "Field=value;Field=value" (Nothing cancels); a looked-up field takes the code.
+                    Dim a As Object = Nothing
+                    If Not CtlData.NextAnswer(f.Text, a) OrElse CtlData.NullStr(a) = "" Then Return False
+                    For Each sPair As String In CStr(a).Split(";"c)
+                        Dim i As Integer = sPair.IndexOf("="c)
+                        If i <= 0 OrElse Not f.dicO.ContainsKey(sPair.Substring(0, i).Trim()) Then Continue For
+                        Dim ctl As Control = f.dicO(sPair.Substring(0, i).Trim())
+                        If TypeOf ctl Is ComboBox Then ctl.Tag = sPair.Substring(i + 1) Else ctl.Text = sPair.Substring(i + 1)
+                    Next
+                    f.Ghi()
+                    Return True
+                End If
                 Return f.ShowDialog(owner.FindForm()) = DialogResult.OK
             End Using
         End Function
@@ -399,7 +421,9 @@ Namespace Vtsoft
             For Each kv In dicO
                 If Not kv.Value.Enabled Then Continue For
                 Dim v As Object
-                If TypeOf kv.Value Is ComboBox Then
+                If TypeOf kv.Value Is ComboBox AndAlso kv.Value.Tag IsNot Nothing AndAlso Not kv.Value.IsHandleCreated Then
+                    v = kv.Value.Tag
+                ElseIf TypeOf kv.Value Is ComboBox Then
                     v = CType(kv.Value, ComboBox).SelectedValue
                 Else
                     v = kv.Value.Text
@@ -424,7 +448,7 @@ Namespace Vtsoft
                 Ghi()
                 DialogResult = DialogResult.OK
             Catch ex As Exception
-                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                CtlData.Msg(ex.Message)
             End Try
         End Sub
     End Class

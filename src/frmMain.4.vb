@@ -125,7 +125,7 @@ Partial Public Class frmMain
         Try
             ' Called first, before the status bar and menus are set from clsSys, clsConnect and
             ' vt.ConnectionString.
-            Main.Load_Main()
+            VeltaVo.Main.Load_Main()
             Dim ServerName As String = "[NoName]"
             Dim UserName As String = "[NoName]"
             stsVersion.Text = "Ver:" & clsSys.sVersion

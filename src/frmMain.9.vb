@@ -204,7 +204,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mnuHoSoKhachHang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHoSoKhachHang.Click
-        Dim f As New usKhachHang
+        Dim f As New Salesoft.usKhachHang
         Try
             ' usKhachHang's Init_Control takes the user first and the connection string second,
             ' the reverse of most screens here. usTimKhachHang, usDM_NhomDoiTuong and

@@ -231,7 +231,7 @@ Public Class Database
             Using rd = cmd.ExecuteReader()
                 While rd.Read()
                     Dim sType = rd.GetString(1)
-                    lst.Add({rd.GetString(0), sType, If(rd.GetInt64(2) > 0 AndAlso sType = "integer", "1", "")})
+                    lst.Add({rd.GetString(0), sType, If(rd.GetInt64(2) > 0 AndAlso sType.Equals("integer", StringComparison.OrdinalIgnoreCase), "1", "")})
                 End While
             End Using
         End Using
@@ -393,7 +393,14 @@ Public Class Database
             End Using
         End Using
         Dim hints = If(t IsNot Nothing, t.ResultHints(), Nothing)
-        If hints IsNot Nothing AndAlso hints.Count <> names.Length Then hints = Nothing
+        If hints IsNot Nothing AndAlso hints.Where(Function(h) h.Name = "*").Count() = 1 AndAlso hints.Count <= names.Length Then
+            ' One * stands for the columns the others leave.
+            Dim i = hints.FindIndex(Function(h) h.Name = "*")
+            hints = New List(Of Hint)(hints)
+            hints.RemoveAt(i)
+            hints.InsertRange(i, Enumerable.Range(0, names.Length - hints.Count).Select(Function(k) New Hint))
+        End If
+        If hints IsNot Nothing AndAlso (hints.Count <> names.Length OrElse hints.Any(Function(h) h.Name = "*")) Then hints = Nothing
         res.Columns = New List(Of ColumnInfo)
         For i = 0 To names.Length - 1
             Dim sName = names(i)

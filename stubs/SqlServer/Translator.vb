@@ -158,11 +158,11 @@ Public Class Translator
         Dim all = Tokenize(sSql)
         Dim res As New List(Of List(Of Token))
         Dim cur As New List(Of Token)
-        Dim iDepth = 0, iCase = 0, bValues = False
+        Dim iDepth = 0, iCase = 0, bValues = False, bSelect = False
         For Each tk In all
             If tk.Kind = TKind.Semi AndAlso iDepth = 0 Then
                 If cur.Count > 0 Then res.Add(cur)
-                cur = New List(Of Token) : iCase = 0 : bValues = False : Continue For
+                cur = New List(Of Token) : iCase = 0 : bValues = False : bSelect = False : Continue For
             End If
             If iDepth = 0 AndAlso cur.Count > 0 AndAlso tk.Kind = TKind.Word AndAlso Starters.Contains(tk.Text) Then
                 Dim sFirst = cur(0).Text.ToUpperInvariant()
@@ -174,9 +174,9 @@ Public Class Translator
                 ElseIf sWord = "END" AndAlso iCase > 0 Then
                     bNew = False
                 ElseIf sWord = "SELECT" Then
-                    If prev.Is("UNION") OrElse prev.Is("ALL") OrElse prev.Is("EXCEPT") OrElse prev.Is("INTERSECT") OrElse prev.Is("AS") Then bNew = False
-                    If sFirst = "INSERT" AndAlso Not bValues Then bNew = False
-                    If sFirst = "CREATE" OrElse sFirst = "ALTER" Then bNew = False
+                    If prev.Is("UNION") OrElse prev.Is("ALL") OrElse prev.Is("EXCEPT") OrElse prev.Is("INTERSECT") Then bNew = False
+                    If sFirst = "INSERT" AndAlso Not bValues AndAlso Not bSelect Then bNew = False
+                    If (sFirst = "CREATE" OrElse sFirst = "ALTER") AndAlso prev.Is("AS") AndAlso Not bSelect Then bNew = False
                 ElseIf (sWord = "EXEC" OrElse sWord = "EXECUTE") AndAlso sFirst = "INSERT" AndAlso Not bValues Then
                     bNew = False
                 ElseIf sWord = "SET" AndAlso sFirst = "UPDATE" Then
@@ -184,8 +184,9 @@ Public Class Translator
                 ElseIf sFirst = "BEGIN" AndAlso cur.Count = 1 AndAlso (sWord = "TRAN" OrElse sWord = "TRANSACTION") Then
                     bNew = False
                 End If
-                If bNew Then res.Add(cur) : cur = New List(Of Token) : iCase = 0 : bValues = False
+                If bNew Then res.Add(cur) : cur = New List(Of Token) : iCase = 0 : bValues = False : bSelect = False
             End If
+            If iDepth = 0 AndAlso tk.Is("SELECT") Then bSelect = True
             If tk.Kind = TKind.LP Then iDepth += 1
             If tk.Kind = TKind.RP Then iDepth -= 1
             If tk.Is("CASE") Then iCase += 1
@@ -589,7 +590,7 @@ Public Class Translator
 #End Region
 
 #Region "SELECT"
-    ' Name and type hint of each column of the outer SELECT (Nothing when its list holds a *).
+    ' Name and type hint of each column of the outer SELECT (a * or t.* gives one hint named "*").
     Public Function ResultHints() As List(Of Hint)
         Dim iSel = If(Verb = "SELECT", 0, FindAtDepth(t, 0, "SELECT"))
         If iSel < 0 Then Return Nothing
@@ -607,8 +608,11 @@ Public Class Translator
         Dim res As New List(Of Hint)
         For Each item In SplitCommas(t.GetRange(i, iEnd - i))
             If item.Count = 0 Then Return Nothing
+            While item.Count > 2 AndAlso item(0).Kind = TKind.LP AndAlso Close(item, 0) = item.Count - 1
+                item = item.GetRange(1, item.Count - 2)
+            End While
             Dim lastTk = item(item.Count - 1)
-            If lastTk.Kind = TKind.Op AndAlso lastTk.Text = "*" Then Return Nothing
+            If lastTk.Kind = TKind.Op AndAlso lastTk.Text = "*" Then res.Add(New Hint With {.Name = "*"}) : Continue For
             Dim h As New Hint
             Dim e = item
             If item.Count >= 3 AndAlso item(item.Count - 2).Is("AS") Then

@@ -424,6 +424,17 @@ Public Class Database
                 If Not Sql.Convert(row(i), c.Kind, v) Then bOk = False : Exit For
             Next
             If Not bOk Then c = New ColumnInfo With {.Name = sName, .Kind = SqlKind.NVarChar, .Size = 0}
+            ' Integers wider than the declared size are sent as bigint.
+            If c.Kind = SqlKind.Int OrElse c.Kind = SqlKind.SmallInt OrElse c.Kind = SqlKind.TinyInt Then
+                Dim lMax = If(c.Size = 4, CLng(Integer.MaxValue), If(c.Size = 2, CLng(Short.MaxValue), 255L))
+                Dim lMin = If(c.Size = 4, CLng(Integer.MinValue), If(c.Size = 2, CLng(Short.MinValue), 0L))
+                For Each row In res.Rows
+                    Dim v As Object = Nothing
+                    If Sql.Convert(row(i), c.Kind, v) AndAlso TypeOf v Is Long AndAlso (CLng(v) > lMax OrElse CLng(v) < lMin) Then
+                        c = ColumnInfo.FromType(sName, "bigint") : Exit For
+                    End If
+                Next
+            End If
             For Each row In res.Rows
                 Dim v As Object = Nothing
                 Sql.Convert(row(i), c.Kind, v)

@@ -220,17 +220,22 @@ Public Class TdsSession
         Catch ex As Exception
             sErr = ex.Message : iErr = 50000
         End Try
-        If results IsNot Nothing Then
-            For Each res In results
-                If res.Columns IsNot Nothing Then
-                    w.ColMetadata(res.Columns)
-                    For Each row In res.Rows : w.Row(res.Columns, row) : Next
-                    w.Done(&H11, &HC1, res.Rows.Count, bDoneToken)
-                Else
-                    w.Done(If(res.RowsAffected >= 0, &H11, &H1), res.Command, Math.Max(res.RowsAffected, 0), bDoneToken)
-                End If
-            Next
-        End If
+        Try
+            If results IsNot Nothing Then
+                For Each res In results
+                    If res.Columns IsNot Nothing Then
+                        w.ColMetadata(res.Columns)
+                        For Each row In res.Rows : w.Row(res.Columns, row) : Next
+                        w.Done(&H11, &HC1, res.Rows.Count, bDoneToken)
+                    Else
+                        w.Done(If(res.RowsAffected >= 0, &H11, &H1), res.Command, Math.Max(res.RowsAffected, 0), bDoneToken)
+                    End If
+                Next
+            End If
+        Catch ex As Exception
+            w = New TokenWriter
+            If sErr Is Nothing Then sErr = "Error converting a result value: " & ex.Message : iErr = 8114
+        End Try
         If sErr IsNot Nothing Then
             Console.Error.WriteLine("error: " & sErr & vbLf & "  in: " & sSql)
             w.ErrorToken(iErr, sErr)
@@ -295,7 +300,11 @@ Public Class TdsReader
         Dim t = Byte1()
         LastType = Nothing
         Select Case t
-            Case &H26, &H30, &H34, &H38, &H7F : LastType = "int"
+            Case &H26 : LastType = If(b(Pos) = 8, "bigint", If(b(Pos) = 2, "smallint", If(b(Pos) = 1, "tinyint", "int")))
+            Case &H30 : LastType = "tinyint"
+            Case &H34 : LastType = "smallint"
+            Case &H38 : LastType = "int"
+            Case &H7F : LastType = "bigint"
             Case &H68, &H32 : LastType = "bit"
             Case &H6D : LastType = "float"
             Case &H6E : LastType = "money"

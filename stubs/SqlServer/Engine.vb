@@ -98,6 +98,18 @@ Public Module Sql
         Return d.ToString("yyyy-MM-dd HH:mm:ss.fff", Inv)
     End Function
 
+    ' A date text as 'yyyy-MM-dd HH:mm:ss.fff' when it is already in ISO form, else Nothing.
+    Public Function IsoKey(s As String) As String
+        If s Is Nothing OrElse s.Length < 10 OrElse s(4) <> "-"c OrElse s(7) <> "-"c OrElse Not Char.IsDigit(s(0)) Then Return Nothing
+        Select Case s.Length
+            Case 10 : Return s & " 00:00:00.000"
+            Case 16 : Return s.Substring(0, 10) & " " & s.Substring(11) & ":00.000"
+            Case 19 : Return s.Substring(0, 10) & " " & s.Substring(11) & ".000"
+            Case 23 : Return s.Substring(0, 10) & " " & s.Substring(11)
+            Case Else : Return Nothing
+        End Select
+    End Function
+
     Public Function TryDate(v As Object, ByRef d As DateTime) As Boolean
         If v Is Nothing OrElse TypeOf v Is DBNull Then Return False
         If TypeOf v Is DateTime Then d = CType(v, DateTime) : Return True
@@ -145,6 +157,7 @@ Public Module Sql
                 r = CDec(d) : Return True
             Case SqlKind.DateTime
                 Dim dt As DateTime
+                If TypeOf v Is String AndAlso CStr(v).Trim() = "" Then r = New DateTime(1900, 1, 1) : Return True
                 If Not TryDate(v, dt) Then Return False
                 r = dt : Return True
             Case SqlKind.Binary
@@ -211,6 +224,13 @@ Public Class Database
              " CASE p.""notnull"" WHEN 1 THEN 'NO' ELSE 'YES' END AS IS_NULLABLE, tsql_typename(p.type) COLLATE TSQL AS DATA_TYPE," &
              " tsql_typelength(p.type) AS CHARACTER_MAXIMUM_LENGTH" &
              " FROM sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type IN ('table','view') AND substr(m.name,1,7)<>'sqlite_'")
+        ' sys.objects / sys.tables / sys.views / sysobjects, as far as a name and a type go.
+        Exec("CREATE TEMP VIEW sys_objects AS SELECT name COLLATE TSQL AS name, rowid AS object_id, rowid AS id," &
+             " CASE type WHEN 'view' THEN 'V' ELSE 'U' END AS type, CASE type WHEN 'view' THEN 'V' ELSE 'U' END AS xtype," &
+             " CASE type WHEN 'view' THEN 'VIEW' ELSE 'USER_TABLE' END AS type_desc" &
+             " FROM sqlite_master WHERE type IN ('table','view') AND substr(name,1,7)<>'sqlite_'")
+        Exec("CREATE TEMP VIEW sys_tables AS SELECT * FROM sys_objects WHERE type='U'")
+        Exec("CREATE TEMP VIEW sys_views AS SELECT * FROM sys_objects WHERE type='V'")
     End Sub
 
     Public Sub Exec(sSql As String)
@@ -274,10 +294,19 @@ Public Class Database
             Dim results As New List(Of StatementResult)
             Dim stmts = Translator.SplitBatch(sSql)
             Dim i = 0
+            Dim bFmtOnly = False ' SET FMTONLY ON: result columns only (SqlClient's CommandBehavior.SchemaOnly)
             While i < stmts.Count
                 Dim t As New Translator(stmts(i), Me)
                 Try
-                    If t.Verb = "IF" Then
+                    If t.Verb = "SET" AndAlso stmts(i).Count > 2 AndAlso stmts(i)(1).Is("FMTONLY") Then
+                        bFmtOnly = stmts(i)(2).Is("ON")
+                    ElseIf bFmtOnly Then
+                        If t.Verb = "SELECT" AndAlso t.SelectIntoTarget() Is Nothing Then
+                            Dim r = Query(t.Translate(), p, t)
+                            r.Rows.Clear()
+                            results.Add(r)
+                        End If
+                    ElseIf t.Verb = "IF" Then
                         If Not CBool(Scalar(t.IfCondition(), p)) Then i = SkipStatement(stmts, i + 1)
                     ElseIf t.Verb = "USE" AndAlso session IsNot Nothing Then
                         session.UseDatabase(t.UseName())

@@ -132,6 +132,8 @@ Public Module Functions
         Dim cn As SqliteConnection = db.Conn
         cn.CreateCollation("TSQL", Function(a As String, b As String) Sql.CompareText(a, b))
         cn.CreateCollation("TSDATE", Function(a As String, b As String)
+                                         Dim ka = Sql.IsoKey(a), kb = Sql.IsoKey(b)
+                                         If ka IsNot Nothing AndAlso kb IsNot Nothing Then Return String.CompareOrdinal(ka, kb)
                                          Dim da, dbt As DateTime
                                          If Sql.TryDate(a, da) AndAlso Sql.TryDate(b, dbt) Then Return da.CompareTo(dbt)
                                          Return Sql.CompareText(a, b)
@@ -161,6 +163,8 @@ Public Module Functions
         cn.CreateFunction(Of Object, Object, Object)("tright", Function(s, n) If(IsNull(s), DBNull.Value, CObj(Right(System.Convert.ToString(s, Sql.Inv), CInt(Num(n))))), True)
         cn.CreateFunction(Of Object, Object)("isnumeric", Function(s) CObj(If(Not IsNull(s) AndAlso Double.TryParse(System.Convert.ToString(s, Sql.Inv), NumberStyles.Float, Sql.Inv, Nothing), 1L, 0L)), True)
         cn.CreateFunction(Of Object, Object)("object_id", Function(s) ObjectId(db, s), False)
+        cn.CreateFunction(Of Object, Object, Object)("object_id", Function(s, k) ObjectId(db, s), False)
+        cn.CreateFunction(Of Object)("db_name", Function() db.Name, True)
         cn.CreateFunction(Of Object, Object)("tsql_typename", Function(t) TypeNameOf(t), True)
         cn.CreateFunction(Of Object, Object)("tsql_typelength", Function(t) TypeLengthOf(t), True)
         ' The database's own functions.

@@ -213,6 +213,7 @@ Public Class TdsSession
         Dim bDoneToken As Byte = If(bRpc, CByte(&HFF), CByte(&HFD))
         Dim results As List(Of StatementResult) = Nothing
         Dim sErr As String = Nothing, iErr As Integer = 0
+        Dim dbBefore = db
         Try
             results = db.Execute(sSql, p, Me, types)
         Catch ex As SqlError
@@ -220,6 +221,7 @@ Public Class TdsSession
         Catch ex As Exception
             sErr = ex.Message : iErr = 50000
         End Try
+        If db IsNot dbBefore Then w.EnvChange(1, db.Name, dbBefore.Name)
         Try
             If results IsNot Nothing Then
                 For Each res In results

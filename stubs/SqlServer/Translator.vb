@@ -276,6 +276,11 @@ Public Class Translator
             If tk.Text.Equals("INFORMATION_SCHEMA", StringComparison.OrdinalIgnoreCase) AndAlso i + 2 < t.Count AndAlso t(i + 1).Kind = TKind.Dot Then
                 t(i) = W("INFORMATION_SCHEMA_" & t(i + 2).Text.ToUpperInvariant()) : t.RemoveRange(i + 1, 2)
             End If
+            If tk.Kind = TKind.Word AndAlso tk.Text.Equals("sys", StringComparison.OrdinalIgnoreCase) AndAlso i + 2 < t.Count AndAlso t(i + 1).Kind = TKind.Dot AndAlso
+                {"OBJECTS", "TABLES", "VIEWS"}.Contains(t(i + 2).Text.ToUpperInvariant()) Then
+                t(i) = W("sys_" & t(i + 2).Text.ToLowerInvariant()) : t.RemoveRange(i + 1, 2)
+            End If
+            If tk.Is("sysobjects") Then t(i) = W("sys_objects")
             If tk.Kind = TKind.Param Then
                 Select Case tk.Text.ToUpperInvariant()
                     Case "@@IDENTITY" : t(i) = W("last_insert_rowid") : t.InsertRange(i + 1, Toks("()"))

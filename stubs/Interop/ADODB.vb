@@ -5,6 +5,7 @@
 ' A Recordset is read whole into memory (a client-side static cursor), so EOF, MoveNext, AbsolutePosition and
 ' Fields(name).Value work as the callers use them.
 Imports System.Data.SqlClient
+Imports System.Runtime.InteropServices
 
 Namespace ADODB
 
@@ -38,6 +39,7 @@ Namespace ADODB
     End Module
 
     ''' <summary>ADODB.Connection: Open, Execute, Close.</summary>
+    <ProgId("ADODB.Connection")>
     Public Class Connection
         Private cnn As SqlConnection
         Public Property ConnectionString As String = ""
@@ -132,6 +134,7 @@ Namespace ADODB
     End Class
 
     ''' <summary>ADODB.Recordset held in memory: Open, EOF, BOF, MoveNext, MoveFirst, AbsolutePosition, RecordCount, Fields, Close.</summary>
+    <ProgId("ADODB.Recordset")>
     Public Class Recordset
         Friend Table As DataTable
         Private iPos As Integer

@@ -548,6 +548,9 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
         Private Sub BoundSource_Changed(ByVal sender As Object, ByVal e As EventArgs)
+            ' DataSource then DataMember set on the same BindingSource: rebind only when the table really changes.
+            Dim o As Object = ResolveTable(oSource, sMember)
+            If o IsNot Nothing AndAlso oView IsNot Nothing AndAlso o Is oView.Table Then Return
             Rebind()
         End Sub
 

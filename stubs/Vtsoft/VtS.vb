@@ -664,6 +664,7 @@ Namespace Vtsoft
         Public Sub ThongTinNguoiDung(ByVal user As Integer, ByVal name As String)
             iUser = user
             sUser = name
+            usDanhMuc.iUserHienTai = user
         End Sub
 
         ''' <summary>Stands for the maker's product-registration service, which is not here: registration is never confirmed.</summary>

@@ -14,7 +14,7 @@ Namespace Vtsoft
         ''' <summary>The current row changed: its key.</summary>
         Public Event Row_Change(ByVal sValue As String)
 
-        ''' <summary>Id of the signed-in user, for CamQuyenXem. Set by VtS when vt.iUser is set.</summary>
+        ''' <summary>Id of the signed-in user, for CamQuyenXem. Set by vt.ThongTinNguoiDung at login.</summary>
         Friend Shared iUserHienTai As Integer
 
         Public Property ConnectionString As String

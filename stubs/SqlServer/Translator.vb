@@ -617,7 +617,18 @@ Public Class Translator
                 item = item.GetRange(1, item.Count - 2)
             End While
             Dim lastTk = item(item.Count - 1)
-            If lastTk.Kind = TKind.Op AndAlso lastTk.Text = "*" Then res.Add(New Hint With {.Name = "*"}) : Continue For
+            If lastTk.Kind = TKind.Op AndAlso lastTk.Text = "*" Then
+                ' * over a derived table takes that table's column hints.
+                Dim sSrc As String = If(item.Count = 3, item(0).Text, Nothing)
+                If item.Count = 1 AndAlso iEnd + 1 < t.Count AndAlso t(iEnd).Is("FROM") AndAlso t(iEnd + 1).Kind = TKind.LP Then sSrc = AliasAfter(Close(t, iEnd + 1))
+                Dim h0 As List(Of Hint) = Nothing
+                If sSrc IsNot Nothing AndAlso derived.TryGetValue(sSrc, h0) AndAlso Not h0.Any(Function(x) x.Name = "*") Then
+                    res.AddRange(h0)
+                Else
+                    res.Add(New Hint With {.Name = "*"})
+                End If
+                Continue For
+            End If
             Dim h As New Hint
             Dim e = item
             If item.Count >= 3 AndAlso item(item.Count - 2).Is("AS") Then
@@ -658,7 +669,29 @@ Public Class Translator
             If tk.Kind = TKind.LP Then d += 1
             If tk.Kind = TKind.RP Then d -= 1
             If d = 0 AndAlso tk.Kind = TKind.Comma Then iItem += 1
-            If d = 0 AndAlso (tk.Is("FROM") OrElse tk.Is("INTO")) Then Return
+            If d = 0 AndAlso tk.Is("FROM") Then
+                ' SELECT ... FROM (SELECT ROW_NUMBER() OVER(...) AS STT, ...) AS T: rows in T.STT order.
+                If t(i + 1).Kind <> TKind.LP OrElse Not t(i + 2).Is("SELECT") Then Return
+                Dim iR = Close(t, i + 1)
+                Dim sAlias = AliasAfter(iR)
+                If sAlias Is Nothing OrElse FindAtDepth(t, iR + 1, "JOIN", "GROUP") >= 0 Then Return
+                Dim dd = 0
+                For k = i + 3 To iR - 4
+                    If t(k).Kind = TKind.LP Then dd += 1
+                    If t(k).Kind = TKind.RP Then dd -= 1
+                    If dd = 0 AndAlso t(k).Is("FROM") Then Return
+                    If dd = 0 AndAlso t(k).Is("ROW_NUMBER") AndAlso t(k + 1).Kind = TKind.LP AndAlso t(k + 3).Is("OVER") Then
+                        Dim sInner = AliasAfter(Close(t, k + 4))
+                        If sInner Is Nothing Then Return
+                        Dim iEnd2 = t.Count
+                        While iEnd2 > 0 AndAlso t(iEnd2 - 1).Kind = TKind.Semi : iEnd2 -= 1 : End While
+                        t.InsertRange(iEnd2, {W("ORDER"), W("BY"), New Token(TKind.QWord, sAlias), New Token(TKind.Dot, "."), New Token(TKind.QWord, sInner)})
+                        Return
+                    End If
+                Next
+                Return
+            End If
+            If d = 0 AndAlso tk.Is("INTO") Then Return
             If d = 0 AndAlso (tk.Is("ROW_NUMBER") OrElse tk.Is("RANK") OrElse tk.Is("DENSE_RANK")) AndAlso t(i + 1).Kind = TKind.LP AndAlso t(i + 3).Is("OVER") Then
                 Dim iOpen = i + 4, iClose = Close(t, i + 4)
                 Dim iPart = FindAtDepth(t, iOpen + 1, "PARTITION"), iOrd = FindAtDepth(t, iOpen + 1, "ORDER")

@@ -547,6 +547,8 @@ Public Class Database
         If s.StartsWith("no such column: ") Then Return "Invalid column name '" & s.Substring(16) & "'."
         If s.StartsWith("UNIQUE constraint failed: ") Then Return "Violation of PRIMARY KEY constraint. Cannot insert duplicate key (" & s.Substring(26) & ")."
         If s.StartsWith("NOT NULL constraint failed: ") Then Return "Cannot insert the value NULL into column '" & s.Substring(28) & "'; column does not allow nulls. INSERT fails."
+        If s.StartsWith("ambiguous column name: ") Then Return "Ambiguous column name '" & s.Substring(23) & "'."
+        If s.StartsWith("near """) AndAlso s.EndsWith(""": syntax error") Then Return "Incorrect syntax near '" & s.Substring(6, s.Length - 21) & "'."
         If s.Contains("already exists") Then Return "There is already an object named '" & s.Replace("table ", "").Replace("view ", "").Replace(" already exists", "").Trim(""""c) & "' in the database."
         Return s
     End Function
@@ -555,6 +557,7 @@ Public Class Database
         Dim s = Inner(ex)
         If s.StartsWith("no such table") Then Return 208
         If s.StartsWith("no such column") Then Return 207
+        If s.StartsWith("ambiguous column") Then Return 209
         If s.StartsWith("UNIQUE constraint") Then Return 2627
         If s.StartsWith("NOT NULL constraint") Then Return 515
         If s.Contains("already exists") Then Return 2714

@@ -340,6 +340,24 @@ Public Class Translator
                 If IsTextHint(Hint(LeftOperand(i))) OrElse IsTextHint(Hint(RightOperand(i))) Then t(i) = New Token(TKind.Op, "||")
             End If
         Next
+        ' Results of ISNULL and string functions compare like the columns they come from (without case; dates as dates).
+        i = 0
+        While i < t.Count - 1
+            If t(i).Kind = TKind.Word AndAlso t(i + 1).Kind = TKind.LP AndAlso (i = 0 OrElse t(i - 1).Kind <> TKind.Dot) Then
+                Dim sFn = t(i).Text.ToLowerInvariant()
+                Dim sColl As String = Nothing
+                If sFn = "ifnull" OrElse sFn = "coalesce" Then
+                    Dim h = Hint(t.GetRange(i, Close(t, i + 1) - i + 1))
+                    If h IsNot Nothing AndAlso RankOf(h) = Array.IndexOf(Rank, "datetime") Then sColl = "TSDATE"
+                    If IsTextHint(h) Then sColl = "TSQL"
+                ElseIf {"upper", "lower", "ltrim", "rtrim", "trim", "substr", "replace", "tleft", "tright"}.Contains(sFn) Then
+                    sColl = "TSQL"
+                End If
+                Dim j = Close(t, i + 1)
+                If sColl IsNot Nothing AndAlso Not (j + 1 < t.Count AndAlso t(j + 1).Is("COLLATE")) Then t.InsertRange(j + 1, {W("COLLATE"), W(sColl)})
+            End If
+            i += 1
+        End While
     End Sub
 
     Private Function DepthBetween(iFrom As Integer, iTo As Integer) As Integer

@@ -102,6 +102,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Friend WithEvents dgv As New DataGridView
         Friend WithEvents pnlFooter As New Panel
         Friend lblCaption As New Label
+        Friend WithEvents pnlBands As New Panel
         Private bSync As Boolean
 
         Public Sub New()
@@ -127,8 +128,12 @@ Namespace DevExpress.XtraGrid.Views.Grid
             lblCaption.Height = 22
             lblCaption.TextAlign = ContentAlignment.MiddleCenter
             lblCaption.Visible = False
+            pnlBands.Name = "pnlBands"
+            pnlBands.Dock = DockStyle.Top
+            pnlBands.Height = 22
+            pnlBands.Visible = False
             Dim p As Reflection.PropertyInfo = GetType(Control).GetProperty("DoubleBuffered", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-            If p IsNot Nothing Then p.SetValue(pnlFooter, True, Nothing)
+            If p IsNot Nothing Then p.SetValue(pnlFooter, True, Nothing) : p.SetValue(pnlBands, True, Nothing)
         End Sub
 
 #Region "GridControl"
@@ -136,6 +141,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             oGrid = grid
             grid.Controls.Add(dgv)
             grid.Controls.Add(pnlFooter)
+            grid.Controls.Add(pnlBands)
             grid.Controls.Add(lblCaption)
             dgv.ContextMenuStrip = grid.ContextMenuStrip
             RefreshLayout()
@@ -146,6 +152,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             oGrid.Controls.Remove(dgv)
             oGrid.Controls.Remove(pnlFooter)
             oGrid.Controls.Remove(lblCaption)
+            oGrid.Controls.Remove(pnlBands)
         End Sub
 #End Region
 
@@ -198,12 +205,25 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 lblCaption.Text = ViewCaption
                 lblCaption.Visible = OptionsView.ShowViewCaption
                 pnlFooter.Visible = OptionsView.ShowFooter
+                AfterLayout()
             Finally
                 dgv.ResumeLayout()
                 bSync = False
             End Try
             SyncFocusToDisplay()
             pnlFooter.Invalidate()
+            pnlBands.Invalidate()
+        End Sub
+
+        ''' <summary>Lets a derived view adjust the rebuilt DataGridView columns.</summary>
+        Friend Overridable Sub AfterLayout()
+        End Sub
+
+        Friend Overridable Sub PaintBands(ByVal g As Graphics)
+        End Sub
+
+        Private Sub pnlBands_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles pnlBands.Paint
+            PaintBands(e.Graphics)
         End Sub
 
         Private Sub ApplyAppearance()
@@ -396,10 +416,12 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Private Sub dgv_Scroll(ByVal sender As Object, ByVal e As ScrollEventArgs) Handles dgv.Scroll
             pnlFooter.Invalidate()
+            pnlBands.Invalidate()
         End Sub
 
         Private Sub dgv_ColumnWidthChanged(ByVal sender As Object, ByVal e As DataGridViewColumnEventArgs) Handles dgv.ColumnWidthChanged
             pnlFooter.Invalidate()
+            pnlBands.Invalidate()
         End Sub
 
         Private Sub dgv_Sorted(ByVal sender As Object, ByVal e As EventArgs) Handles dgv.Sorted
@@ -564,6 +586,38 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
                 Return lst
             End Get
         End Property
+
+        ''' <summary>Shows the band header row; columns of a band fixed to the left stay frozen.</summary>
+        Friend Overrides Sub AfterLayout()
+            pnlBands.Visible = Bands IsNot Nothing AndAlso Bands.Count > 0
+            If Bands Is Nothing Then Return
+            For Each b As GridBand In Bands
+                If b.Fixed <> FixedStyle.Left Then Continue For
+                For Each c As BandedGridColumn In b.Columns
+                    Dim dc As DataGridViewColumn = DisplayColumnOf(c)
+                    If dc IsNot Nothing Then dc.Frozen = True
+                Next
+            Next
+        End Sub
+
+        ''' <summary>Each band caption centred over the shown columns of the band.</summary>
+        Friend Overrides Sub PaintBands(ByVal g As Graphics)
+            If Bands Is Nothing Then Return
+            For Each b As GridBand In Bands
+                Dim rUnion As Rectangle = Rectangle.Empty
+                For Each c As BandedGridColumn In b.Columns
+                    Dim dc As DataGridViewColumn = DisplayColumnOf(c)
+                    If dc Is Nothing Then Continue For
+                    Dim r As Rectangle = dgv.GetColumnDisplayRectangle(dc.Index, False)
+                    If r.Width <= 0 Then Continue For
+                    rUnion = If(rUnion.IsEmpty, r, Rectangle.Union(rUnion, r))
+                Next
+                If rUnion.IsEmpty Then Continue For
+                Dim rc As New Rectangle(rUnion.X + dgv.Left, 0, rUnion.Width - 1, pnlBands.Height - 1)
+                g.DrawRectangle(SystemPens.ControlDark, rc)
+                TextRenderer.DrawText(g, b.Caption, dgv.Font, rc, SystemColors.ControlText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
+            Next
+        End Sub
     End Class
 
 End Namespace

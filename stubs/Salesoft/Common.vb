@@ -12,7 +12,8 @@ Namespace Salesoft
         Friend ReadOnly vt As New Vtsoft.VtS
 
         Friend Sub SetConn(ByVal conn As String)
-            If Not String.IsNullOrEmpty(conn) Then sConn = conn
+            If String.IsNullOrEmpty(conn) Then Exit Sub
+            sConn = conn : vt.ConnectionString = conn
         End Sub
 
         ''' <summary>Runs sql with @p0, @p1 ... bound to pars and returns the rows.</summary>

@@ -490,7 +490,7 @@ Public Class Translator
             Dim cols = If(db Is Nothing, Nothing, db.TableColumns(sTable))
             If cols Is Nothing Then Continue For
             Dim c = cols.FirstOrDefault(Function(x) x(0).Equals(sCol, StringComparison.OrdinalIgnoreCase))
-            If c IsNot Nothing Then Return c(1)
+            If c IsNot Nothing Then Return If(c(1) = "", Nothing, c(1))
         Next
         Return Nothing
     End Function
@@ -1000,7 +1000,7 @@ Public Class Translator
         Dim sCol = it(0).Text
         Dim i = 1
         Dim typeToks As New List(Of Token)
-        While i < it.Count AndAlso it(i).Kind = TKind.Word AndAlso Not {"IDENTITY", "NOT", "NULL", "PRIMARY", "UNIQUE", "DEFAULT", "CONSTRAINT", "COLLATE", "REFERENCES", "CHECK", "ROWGUIDCOL", "SPARSE"}.Contains(it(i).Text.ToUpperInvariant())
+        While i < it.Count AndAlso (it(i).Kind = TKind.Word OrElse (it(i).Kind = TKind.QWord AndAlso typeToks.Count = 0)) AndAlso Not {"IDENTITY", "NOT", "NULL", "PRIMARY", "UNIQUE", "DEFAULT", "CONSTRAINT", "COLLATE", "REFERENCES", "CHECK", "ROWGUIDCOL", "SPARSE"}.Contains(it(i).Text.ToUpperInvariant())
             typeToks.Add(it(i)) : i += 1
             If i < it.Count AndAlso it(i).Kind = TKind.LP Then
                 Dim j = Close(it, i)
@@ -1043,9 +1043,9 @@ Public Class Translator
             ElseIf tk.Is("REFERENCES") Then
                 i += 1
                 If i + 1 < it.Count AndAlso it(i + 1).Kind = TKind.LP Then i = Close(it, i + 1)
+                ' ON DELETE / ON UPDATE CASCADE | NO ACTION | SET NULL | SET DEFAULT
                 While i + 2 < it.Count AndAlso it(i + 1).Is("ON")
                     i += 3
-                    If i < it.Count AndAlso (it(i).Is("ACTION") OrElse it(i).Is("NULL") OrElse it(i).Is("DEFAULT")) Then i += 0
                     If i + 1 < it.Count AndAlso (it(i + 1).Is("ACTION") OrElse it(i + 1).Is("NULL") OrElse it(i + 1).Is("DEFAULT")) Then i += 1
                 End While
             ElseIf tk.Is("CHECK") Then
@@ -1055,7 +1055,7 @@ Public Class Translator
         End While
         Dim sb As New Text.StringBuilder("""" & sCol & """ ")
         If bIdentity AndAlso Not bAlter Then
-            sb.Append("integer PRIMARY KEY AUTOINCREMENT")
+            sb.Append("integer PRIMARY KEY AUTOINCREMENT NOT NULL")
             Return sb.ToString()
         End If
         sb.Append(sType)

@@ -372,7 +372,10 @@ Public Class Database
         End Select
     End Function
 
+    Private Shared ReadOnly bTrace As Boolean = Environment.GetEnvironmentVariable("VELTAVO_SQL_TRACE") = "1"
+
     Private Function Command(sSql As String, p As Dictionary(Of String, Object)) As SqliteCommand
+        If bTrace Then Console.Error.WriteLine("sqlite: " & sSql)
         Dim cmd = Conn.CreateCommand()
         cmd.CommandText = sSql
         If p IsNot Nothing Then

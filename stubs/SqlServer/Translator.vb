@@ -350,6 +350,13 @@ Public Class Translator
                     Dim h = Hint(t.GetRange(i, Close(t, i + 1) - i + 1))
                     If h IsNot Nothing AndAlso RankOf(h) = Array.IndexOf(Rank, "datetime") Then sColl = "TSDATE"
                     If IsTextHint(h) Then sColl = "TSQL"
+                    If h IsNot Nothing AndAlso RankOf(h) > 0 AndAlso sColl Is Nothing Then
+                        ' A number: ISNULL(money,'') gives 0 and compares with '3' as 3, as in SQL Server.
+                        Dim jc = Close(t, i + 1)
+                        t.InsertRange(jc + 1, {W("AS"), W("NUMERIC"), New Token(TKind.RP, ")")})
+                        t.InsertRange(i, {W("CAST"), New Token(TKind.LP, "(")})
+                        i += 3 : Continue While
+                    End If
                 ElseIf {"upper", "lower", "ltrim", "rtrim", "trim", "substr", "replace", "tleft", "tright"}.Contains(sFn) Then
                     sColl = "TSQL"
                 End If
@@ -490,14 +497,14 @@ Public Class Translator
             Dim cols = If(db Is Nothing, Nothing, db.TableColumns(sTable))
             If cols Is Nothing Then Continue For
             Dim c = cols.FirstOrDefault(Function(x) x(0).Equals(sCol, StringComparison.OrdinalIgnoreCase))
-            If c IsNot Nothing Then Return If(c(1) = "", Nothing, c(1))
+            If c IsNot Nothing Then Return If(c(1) = "", Nothing, c(1).ToLowerInvariant())
         Next
         Return Nothing
     End Function
 
     Private Shared ReadOnly Rank As String() = {"nvarchar", "bit", "tinyint", "smallint", "int", "bigint", "money", "decimal", "real", "float", "datetime"}
     Private Shared Function RankOf(s As String) As Integer
-        Dim b = s.Split("_"c)(0)
+        Dim b = s.ToLowerInvariant().Split("_"c)(0)
         If b = "integer" Then b = "int"
         If b = "smallmoney" OrElse b = "numeric" Then b = If(b = "numeric", "decimal", "money")
         If b = "smalldatetime" OrElse b = "date" OrElse b = "datetime2" Then b = "datetime"
@@ -575,6 +582,10 @@ Public Class Translator
             Return r
         End If
         If e(0).Kind = TKind.Op AndAlso e(0).Text = "-" Then Return Hint(e.GetRange(1, e.Count - 1))
+        ' CAST(ISNULL(...) AS NUMERIC) put in by the translation keeps the type of the ISNULL.
+        If e(0).Is("CAST") AndAlso e.Count > 5 AndAlso e(e.Count - 2).Is("NUMERIC") AndAlso e(e.Count - 3).Is("AS") AndAlso Close(e, 1) = e.Count - 1 Then
+            Return Hint(e.GetRange(2, e.Count - 5))
+        End If
         ' Function call covering the whole expression.
         If e(0).Kind = TKind.Word AndAlso e.Count > 2 AndAlso e(1).Kind = TKind.LP Then
             Dim j = Close(e, 1)

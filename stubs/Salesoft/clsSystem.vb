@@ -97,6 +97,8 @@ Namespace Salesoft
                     reg.TryGetValue("Sys." & sTen, v)
                     f.SetValue(Me, ToType(v, f.FieldType))
                 Next
+                ' Connection strings may be stored coded (PasswordCode); a plain one is kept as it is.
+                ConnectWebsite = vt.PasswordDeCode(ConnectWebsite) : ConnectHRM = vt.PasswordDeCode(ConnectHRM)
                 ' Values the program itself saves under its own keys (frmMain.6 website link, frmMain.8 payroll month).
                 If ConnectWebsite = "" AndAlso reg.ContainsKey("ConnectWebsite") Then ConnectWebsite = vt.PasswordDeCode(NzS(reg("ConnectWebsite")))
                 If iThangLuong = 0 AndAlso reg.ContainsKey("HT.ThangLuong") Then iThangLuong = CInt(Val(NzS(reg("HT.ThangLuong"))))

@@ -33,6 +33,7 @@ Public Class Token
     Public Function Render() As String
         Select Case Kind
             Case TKind.QWord : Return """" & Text.Replace("""", """""") & """"
+            Case TKind.Word : Return If(Text.StartsWith("#"), """" & Text & """", Text)
             Case TKind.Str : Return "'" & Text.Replace("'", "''") & "'"
             Case TKind.Hex : Return "X'" & Text & "'"
             Case Else : Return Text
@@ -311,7 +312,7 @@ Public Class Translator
                         Dim k = j - 1
                         While k > i + 1 AndAlso Not (t(k).Is("AS") AndAlso DepthBetween(i + 2, k) = 0) : k -= 1 : End While
                         If k > i + 1 Then
-                            Dim sType = TypeText(t.GetRange(k + 1, j - k - 1))
+                            Dim sType = TypeText(t.GetRange(k + 1, j - k - 1), 30)
                             t.RemoveRange(k, j - k)
                             t.Insert(k, New Token(TKind.Comma, ","))
                             t.Insert(k + 1, New Token(TKind.Str, sType))
@@ -324,7 +325,7 @@ Public Class Translator
                             Dim lst As New List(Of Token) From {W("tcast"), New Token(TKind.LP, "(")}
                             lst.AddRange(args(1))
                             lst.Add(New Token(TKind.Comma, ","))
-                            lst.Add(New Token(TKind.Str, TypeText(args(0))))
+                            lst.Add(New Token(TKind.Str, TypeText(args(0), 30)))
                             If args.Count > 2 Then lst.Add(New Token(TKind.Comma, ",")) : lst.AddRange(args(2))
                             lst.Add(New Token(TKind.RP, ")"))
                             t.RemoveRange(i, j - i + 1)
@@ -382,7 +383,7 @@ Public Class Translator
     End Function
 
     ' T-SQL type words, e.g. "nvarchar ( 50 )" -> "nvarchar_50", "decimal" -> "decimal_18_0".
-    Public Shared Function TypeText(lst As List(Of Token)) As String
+    Public Shared Function TypeText(lst As List(Of Token), Optional iDefaultLength As Integer = 1) As String
         If lst.Count = 0 Then Return "nvarchar_4000"
         Dim sBase = lst(0).Text.ToLowerInvariant()
         If sBase = "double" Then Return "float"
@@ -391,7 +392,7 @@ Public Class Translator
         Dim args = lst.Where(Function(x) x.Kind = TKind.Num OrElse x.Is("max")).Select(Function(x) x.Text.ToLowerInvariant()).ToList()
         If args.Count = 0 Then
             If sBase = "decimal" OrElse sBase = "numeric" Then Return sBase & "_18_0"
-            If sBase.EndsWith("char") Then Return sBase & "_1"
+            If sBase.EndsWith("char") Then Return sBase & "_" & iDefaultLength
             If sBase = "varbinary" OrElse sBase = "binary" Then Return sBase & "_1"
             Return sBase
         End If

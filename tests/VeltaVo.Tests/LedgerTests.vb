@@ -1,0 +1,73 @@
+' Cash, bank and debt balances: the TonQuyDauKy template through MdlGeneral.TonQuyDauKy, the financial overview
+' TI_TinhHinhTaiChinh (cash, bank, the BC_CongNoChungTu customer and supplier debt templates), and renaming a
+' document number through MdlGeneral.DoiMaChungTu and M_VtSoft.Update_MaChungTuMoi.
+Public Class LedgerTests
+    Implements IClassFixture(Of TestDb)
+    Private ReadOnly db As TestDb
+
+    Public Sub New(ByVal fixture As TestDb)
+        db = fixture
+        db.Activate()
+    End Sub
+
+    <Fact>
+    Public Sub TonQuyDauKyIsCashBeforeTheDateByStoreAndCurrency()
+        db.ChungTu("Q-PT1", "PhieuThu", #2/1/2024#, dPsNo:=500, iCuaHang:=5)
+        db.ChungTu("Q-PC1", "PhieuChi", #2/5/2024#, dPsCo:=200, iCuaHang:=5)
+        db.ChungTu("Q-PT2", "PhieuThu", #2/3/2024#, dPsNo:=1000, iCuaHang:=6)
+        db.ChungTu("Q-PT3", "PhieuThu", #2/2/2024#, dPsNo:=70, iCuaHang:=5)
+        db.Exec("UPDATE SoCai SET TienTe='USD' WHERE Chung_Tu='Q-PT3'")
+
+        Assert.Equal(300.0, TonQuyDauKy(5, #2/6/2024#))
+        Assert.Equal(500.0, TonQuyDauKy(5, #2/5/2024#))
+        Assert.Equal(1000.0, TonQuyDauKy(6, #2/6/2024#, ""))
+        Assert.Equal(70.0, TonQuyDauKy(5, #2/6/2024#, "USD"))
+    End Sub
+
+    <Fact>
+    Public Sub TinhHinhTaiChinhSumsCashBankAndCustomerAndSupplierDebt()
+        db.Exec("INSERT INTO DM_NganHang (Ma,Ten,IDCuaHang) VALUES ('VCB',N'Vietcombank',1)")
+        db.Exec("INSERT INTO DM_KhachHang (Ma,Ten,LaKhachHang) VALUES ('KH1',N'Khách 1',1)")
+        db.Exec("INSERT INTO DM_KhachHang (Ma,Ten,LaNhaCungCap) VALUES ('NCC1',N'Nhà cung cấp 1',1)")
+        db.ChungTu("F-PT1", "PhieuThu", #12/1/2023#, dPsNo:=300, sKhachHang:="KH1")
+        db.ChungTu("F-BC1", "BaoCo", #12/2/2023#, dPsNo:=400, sNganHang:="VCB")
+        db.ChungTu("F-BL1", "HDBL", #12/3/2023#, dPsNo:=200, dPsCo:=1000, sKhachHang:="KH1")
+        db.Exec("INSERT INTO SoCai_PhieuThu (Chung_Tu,SoPhieu,ThanhToan) VALUES ('F-PT1','F-BL1',100)")
+        db.ChungTu("F-MH1", "HDMH", #12/4/2023#, dPsNo:=600, sKhachHang:="NCC1")
+        db.ChungTu("F-BL2", "HDBL", #1/2/2024#, dPsCo:=5000, sKhachHang:="KH1")
+
+        Dim frm As New TI_TinhHinhTaiChinh
+        db.Show(frm)
+        frm.dtpNgay.Value = #12/31/2023#
+        Assert.Equal("300", frm.enuTienMat.Value)
+        Assert.Equal("400", frm.enuTienNganHang.Value)
+        Assert.Equal("700", frm.enuKhachPhaiTra.Value)
+        Assert.Equal("600", frm.enuPhaiTraNhaCungCap.Value)
+        Assert.Equal("800", frm.enuDuKien.Value)
+    End Sub
+
+    <Fact>
+    Public Sub DoiMaChungTuRenamesTheDocumentEverywhereAndRefusesBadNumbers()
+        db.Exec("INSERT INTO DM_HangHoa (Ma,Ten) VALUES ('D1',N'Đèn')")
+        db.ChungTu("D-1", "HDBL", #3/1/2024#, dPsCo:=90, sHangHoa:="D1", dSoLuong:=1)
+        db.ChungTu("D-3", "HDBL", #3/1/2024#, dPsCo:=10)
+        db.Exec("INSERT INTO SoCai_NhanVien (Chung_Tu,NhanVien) VALUES ('D-1','NV1')")
+
+        Assert.Equal("", DoiMaChungTu("D-404"))
+        Assert.Contains("Chứng từ không hợp lệ", db.Messages)
+        db.Answer("D-3")
+        Assert.Equal("", DoiMaChungTu("D-1"))
+        Assert.Contains("[D-3] đã tồn tại", db.Messages)
+        db.Answer("")
+        Assert.Equal("", DoiMaChungTu("D-1"))
+        Assert.Equal(1, CInt(db.Value("SELECT COUNT(*) FROM SoCai WHERE Chung_Tu='D-1'")))
+
+        db.Answer("D-2")
+        Assert.Equal("D-2", DoiMaChungTu("D-1"))
+        Assert.Equal(0, CInt(db.Value("SELECT COUNT(*) FROM SoCai WHERE Chung_Tu='D-1'")))
+        Assert.Equal(90.0, CDbl(db.Value("SELECT PsCo FROM SoCai WHERE Chung_Tu='D-2'")))
+        Assert.Equal("D1", db.Value("SELECT HangHoa FROM SoCai_Detail WHERE Chung_Tu='D-2'"))
+        Assert.Equal("NV1", db.Value("SELECT NhanVien FROM SoCai_NhanVien WHERE Chung_Tu='D-2'"))
+        Assert.Equal(1, CInt(db.Value("SELECT COUNT(*) FROM HT_TranLog WHERE Loai='DoiMaChungTu'")))
+    End Sub
+End Class

@@ -29,11 +29,11 @@ Partial Public Class frmMain
 
 #Region "Events declaration"
 
-    Private Sub mnuClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuClose.Click
+    Private Sub mnuClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuClose.Click, tlsClose.Click
         Application.Exit()
     End Sub
 
-    Private Sub mnuDangNhap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDangNhap.Click
+    Private Sub mnuDangNhap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDangNhap.Click, tlsLogin.Click
         Dim us As New Us_Login
         Try
 

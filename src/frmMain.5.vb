@@ -31,10 +31,10 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mnuCK_TinhGiaVon_NhapTruoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCK_TinhGiaVon_NhapTruoc.Click
-        Dim us As New Salesoft.usGiaVonTheoThang
+        Dim frm As New CK_TinhGiaVon
         Try
-            us.Init_Control(vt.ConnectionString, clsUs.iUsers)
-            AddNewTab(tab, us, "Tính giá vốn")
+            frm.MdiParent = Me
+            frm.Show()
         Catch ex As Exception
             vt.Msg1(ex.Message)
         End Try

@@ -242,7 +242,7 @@ Partial Public Class frmMain
 
 #End Region
 
-    Private Sub mnuTheoDoiGiaNhap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTheoDoiGiaNhap.Click
+    Private Sub mnuTheoDoiGiaNhap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTheoDoiGiaNhap.Click, mnuMuaHang_DienBienGia.Click
         Dim bController As New Salesoft.usTheoDoiGiaNhap
         Try
             bController.Init_Control(vt.ConnectionString, clsUs.iUsers)
@@ -323,10 +323,8 @@ Partial Public Class frmMain
 #End Region
 
     Private Sub mnuTraCuu_PhieuDatHang_NhaCungCap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTraCuu_PhieuDatHang_NhaCungCap.Click
-        Dim bController As New Salesoft.usTraCuu_PO_NCC
         Try
-            bController.Init_Control(vt.ConnectionString, clsUs.iUsers)
-            AddNewTab(tab, bController, "Tra cứu PO")
+            M_VtSoft.TimKiem_PhieuDatHang_NhaCungCap()
         Catch ex As Exception
             vt.Msg(ex.Message, 1)
         End Try

@@ -67,7 +67,7 @@ Partial Public Class frmMain
             vt.Msg(ex.Message, 1)
         End Try
     End Sub
-    Private Sub mnuBaoGiaTungKhachHang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuBaoGiaTungKhachHang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBaoGiaTungKhachHang.Click
         Dim us As New Salesoft.usQLBaoGia
         Try
             us.Init_Control(vt.ConnectionString, clsUs.iUsers)

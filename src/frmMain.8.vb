@@ -416,7 +416,13 @@ mnuPhanHeTaiChinh.MouseLeave
         End Try
     End Sub
     Private Sub mnuSanTMDT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSanTMDT.Click
-
+        Dim us As New usQL_TMDT
+        Try
+            us.Init_Control(vt.ConnectionString, clsUs.iUsers)
+            AddNewTab(tab, us, "Sàn TMĐT")
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
     End Sub
 
 #End Region

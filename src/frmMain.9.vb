@@ -110,7 +110,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub mnuHoaDonMuaHang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHoaDonMuaHang.Click
+    Private Sub mnuHoaDonMuaHang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHoaDonMuaHang.Click, tlsMuaHang.Click
         Dim f As New usHoaDonMuaHang
         Try
             f.Init_Control(vt.ConnectionString, clsUs.iUsers)
@@ -162,7 +162,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub mnuBanLe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBanLe.Click
+    Private Sub mnuBanLe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBanLe.Click, tlsBanHang.Click
         Try
             ' Retail sales open no tab here. The document is requested through clsCT.XemChungTu
             ' with type BanLe, and the connection and user are passed first, as for the other
@@ -219,7 +219,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub mnuDSKhachHang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDSKhachHang.Click
+    Private Sub mnuDSKhachHang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDSKhachHang.Click, tlsKhachHang.Click
         Dim f As New usTimKhachHang
         Try
             ' Source is set before Init_Control, and this Init_Control call takes a third argument
@@ -300,10 +300,10 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mnuTH_ChungTu_TheoCuaHang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTH_ChungTu_TheoCuaHang.Click
-        Dim f As New usTongHop_CuaHang
+        Dim f As New BH_TongHop_CuaHang
         Try
-            f.Init_Control(vt.ConnectionString, clsUs.iUsers)
-            AddNewTab(tab, f, "Tổng hợp cửa hàng")
+            f.MdiParent = Me
+            f.Show()
         Catch ex As Exception
             vt.Msg1(ex.Message)
         End Try

@@ -75,10 +75,15 @@ Public Class usChuyenHang
         gv = CType(grd.FocusedView, ColumnView)
         Try
             Dim sconnection As String
-            sconnection = "Data Source=203.0.113.10;"
-            sconnection &= "Initial Catalog='Central-DataCenter';"
-            sconnection &= "User ID=<user>;"
-            sconnection &= "Password=<password>;"
+            ' The central server is the setting Sys.ConnectCentral (a whole connection string);
+            ' without it, the central database on this machine.
+            sconnection = vt.Get_Reg_System(vt.ConnectionString, "Sys.ConnectCentral", "").ToString
+            If vt.Rong(sconnection) Then
+                sconnection = "Data Source=127.0.0.1;"
+                sconnection &= "Initial Catalog='Central-DataCenter';"
+                sconnection &= "User ID=<user>;"
+                sconnection &= "Password=<password>;"
+            End If
             If vt.TestConnection(sconnection) = False Then
                 vt.Msg("Lỗi kết nối máy chủ", MsgAlert.Alert)
                 Exit Sub

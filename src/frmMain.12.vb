@@ -1,0 +1,287 @@
+Imports System.Data.SqlClient
+Imports Vtsoft
+''' <summary>
+''' frmMain handlers for menu items, tool buttons and the timer that had no handler: the reports of
+''' frmControler (M_VtSoft.Show_Form), the system settings, backup and tools, the report bank, the
+''' code change and merge of catalogue entries, and the first-commit screens that nothing opened.
+''' </summary>
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>The automatic alert centre opens on the first tick after login only.</summary>
+    Private bDaCanhBaoTuDong As Boolean
+
+#Region "Timer"
+    ''' <summary>
+    ''' Timer1 is enabled after login (Us_Login). The first tick opens the alert centre; every tick
+    ''' checks for new orders (KiemTra_DonHang_Website keeps its own state between calls).
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Try
+            If Not bDaCanhBaoTuDong Then
+                bDaCanhBaoTuDong = True
+                HeThong_CanhBao_TuDong()
+            End If
+            M_VtSoft.KiemTra_DonHang_Website()
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+#End Region
+
+#Region "Bao cao (frmControler)"
+    ''' <summary>Opens the frmControler report whose key belongs to the clicked menu item.</summary>
+    Private Sub mnuBaoCao_Show_Form_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBC_HangKyGui.Click, mnuBC_NhapKyGui.Click,
+            mnuBanHang_ChiTiet_DatHang.Click, mnuBanHang_DoanhSo_NguoiDung.Click, mnuBanHang_DoanhSo_Nhanvien.Click, mnuBanHang_HangTraLai.Click,
+            mnuBanHang_TongHop.Click, mnuCongNo_NhanVien_KhachHang.Click, mnuDauKy.Click, mnuKhachHang_CongNo.Click, mnuKho_CanDoi_HangHoa.Click,
+            mnuKho_CanDoi_NhaCungCap.Click, mnuKho_ChuyenKho.Click, mnuKho_TongHop_ChuyenKho.Click, mnuKho_TongHop_XuatHuy.Click,
+            mnuKho_XuatNhapTon.Click, tlsKhoHang.Click, mnuKho_XuatNhapTon_QuiCach.Click, mnuKho_XuatNhapTon_TheoKho.Click,
+            mnuKho_XuatNhapTon_TheoNhom.Click, mnuMuaHang_ChiTiet_DatHang.Click, mnuMuaHang_ChiTiet_NhapKho.Click, mnuMuaHang_HangTraLai.Click,
+            mnuMuaHang_TongHop_NhapKho.Click, mnuNhaCC_CongNo.Click, mnuNhanVien_CongNo.Click, mnuQui_BaoCao_Chi.Click,
+            mnuQui_BaoCao_QuiNganHang.Click, mnuQui_BaoCao_Thu.Click, mnuQui_BaoCao_ThuChi.Click, mnuTI_ChungTuXoaSua.Click,
+            mnuTI_NhatKy_DangNhap.Click
+        Try
+            M_VtSoft.Show_Form(MaBaoCao(sender))
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+    ''' <summary>The frmControler key (spelled as its Case labels) of a report menu item.</summary>
+    Friend Function MaBaoCao(ByVal sender As Object) As String
+        Select Case True
+            Case sender Is mnuBC_HangKyGui : Return "Kho.HangKyGui"
+            Case sender Is mnuBC_NhapKyGui : Return "Kho.NhapKyGui"
+            Case sender Is mnuBanHang_ChiTiet_DatHang : Return "BanHang.DonDatHang"
+            Case sender Is mnuBanHang_DoanhSo_NguoiDung : Return "BanHang.DoanhSoNguoiDung"
+            Case sender Is mnuBanHang_DoanhSo_Nhanvien : Return "BanHang.DoanhSoNhanVien"
+            Case sender Is mnuBanHang_HangTraLai : Return "BanHang.HangTraLai"
+            Case sender Is mnuBanHang_TongHop : Return "BanHang.TongHop"
+            Case sender Is mnuCongNo_NhanVien_KhachHang : Return "CongNo.NhanVien.KhachHang"
+            Case sender Is mnuDauKy : Return "CT_DauKy"
+            Case sender Is mnuKhachHang_CongNo : Return "KhachHang_CongNo"
+            Case sender Is mnuKho_CanDoi_HangHoa : Return "kho.CanDoiHangHoa"
+            Case sender Is mnuKho_CanDoi_NhaCungCap : Return "Kho.CanDoiNhaCungCap"
+            Case sender Is mnuKho_ChuyenKho : Return "Kho.XuatNoiBo"
+            Case sender Is mnuKho_TongHop_ChuyenKho : Return "Kho.TongHopXuatNoiBo"
+            Case sender Is mnuKho_TongHop_XuatHuy : Return "Kho.XuatHuy"
+            Case sender Is mnuKho_XuatNhapTon, sender Is tlsKhoHang : Return "Kho.XuatNhapTon"
+            Case sender Is mnuKho_XuatNhapTon_QuiCach : Return "Kho.XuatNhapTonQuiCach"
+            Case sender Is mnuKho_XuatNhapTon_TheoKho : Return "Kho.XuatNhapTonKho"
+            Case sender Is mnuKho_XuatNhapTon_TheoNhom : Return "Kho.XuatNhapTonNhom"
+            Case sender Is mnuMuaHang_ChiTiet_DatHang : Return "MuaHang.DonDatHang"
+            Case sender Is mnuMuaHang_ChiTiet_NhapKho : Return "MuaHang.ChiTiet"
+            Case sender Is mnuMuaHang_HangTraLai : Return "MuaHang.TraHang"
+            Case sender Is mnuMuaHang_TongHop_NhapKho : Return "MuaHang.TongHop"
+            Case sender Is mnuNhaCC_CongNo : Return "NhaCC_CongNo"
+            Case sender Is mnuNhanVien_CongNo : Return "NhanVien.CongNo"
+            Case sender Is mnuQui_BaoCao_Chi : Return "Qui.BaoCaoChi"
+            Case sender Is mnuQui_BaoCao_QuiNganHang : Return "Qui.QuiNganHang"
+            Case sender Is mnuQui_BaoCao_Thu : Return "Qui.BaoCaoThu"
+            Case sender Is mnuQui_BaoCao_ThuChi : Return "Qui.ThuChi"
+            Case sender Is mnuTI_ChungTuXoaSua : Return "ChungTuXoaSua"
+            Case sender Is mnuTI_NhatKy_DangNhap : Return "TI_NhatKy_DangNhap"
+        End Select
+        Return ""
+    End Function
+
+    ''' <summary>The report bank (BC_NganHangBaoCao), opened again as at the start (Main.Load_Main).</summary>
+    Private Sub mnuNganHangBaoCao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNganHangBaoCao.Click, tlsBaoCao.Click
+        Try
+            frmReportBank.MdiParent = Me
+            frmReportBank.Show()
+            frmReportBank.WindowState = FormWindowState.Maximized
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+#End Region
+
+#Region "He thong"
+    ''' <summary>System parameters, as mnuHT_PhanHeSuDung opens them, under the clicked item's caption.</summary>
+    Private Sub mnuHT_HeThong_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHT_HeThong.Click, mnuSysPara.Click,
+            mnuHT_CauHinh_PosPro.Click, mnuHT_CauHinhKhac.Click, mnuHT_AutoBackup.Click
+        Try
+            If Not ss.CoQuyen(True) Then Exit Sub
+            Dim us As New Salesoft.usThamSoHeThong
+            us.Init_Control(vt.ConnectionString, clsUs.iUsers)
+            AddNewTab(tab, us, CType(sender, ToolStripItem).Text)
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub mnuUs_DanhSachNguoiDung_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUs_DanhSachNguoiDung.Click
+        Try
+            ' AddNewTab calls this screen's Init_Control itself.
+            AddNewTab(tab, New Salesoft.usDanhSachNguoiDung, "Danh sách người dùng")
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>Backup of the database now, into the automatic backup folder or one the user types.</summary>
+    Private Sub mnuHT_Backup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHT_Backup.Click
+        Try
+            If Not ss.CoQuyen(True) Then Exit Sub
+            Dim sDir As String = clsSys.sAutoBackupDir & ""
+            If vt.Rong(sDir) Then sDir = vt.ESP_Input("Thư mục sao lưu dữ liệu", "Sao lưu dữ liệu", Application.StartupPath, "")
+            If vt.Rong(sDir) Then Exit Sub
+            vt.BackupDatabase(vt.ConnectionString, vt.PasswordDeCode(clsConnect.Database), sDir)
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>The data synchronisation that the first login of the day runs (Us_Login), run now.</summary>
+    Private Sub mnuHT_DongBoDuLieu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHT_DongBoDuLieu.Click
+        Try
+            If Not ss.CoQuyen(True) Then Exit Sub
+            Start.clsDB.DongBo_DuLieu(vt.ConnectionString)
+            vt.Msg("Đã đồng bộ dữ liệu", MsgBoxStyle.Information)
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>Runs an SQL statement that the administrator types.</summary>
+    Private Sub mnuHT_SQL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHT_SQL.Click
+        Try
+            If Not ss.CoQuyen(True) Then Exit Sub
+            Dim s As String = vt.NullToString(vt.ViewSourceSQL("", "Câu lệnh SQL", True, "", Vtsoft.VtS.SourceType.Source_SQL, "Thực hiện"))
+            If vt.Rong(s) Then Exit Sub
+            If vt.ExcuteSQL(vt.ConnectionString, s, True) Then vt.Msg("Đã thực hiện câu lệnh SQL", MsgBoxStyle.Information)
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>Starts SQL Server Management Studio, as mnuTeamviewer starts its tool.</summary>
+    Private Sub mnuHT_SQLEnterprise_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHT_SQLEnterprise.Click
+        Try
+            Process.Start("Ssms.exe")
+        Catch ex As Exception
+            vt.Msg(ex.Message, 1)
+        End Try
+    End Sub
+
+    ''' <summary>Registers a store of the chain (HT_CuaHang_KhaiBao).</summary>
+    Private Sub mnuHT_ChuoiCuaHang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHT_ChuoiCuaHang.Click
+        Dim frm As New HT_CuaHang_KhaiBao
+        Try
+            frm.ShowDialog()
+            frm = Nothing
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub tlsHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsHelp.Click
+        Dim frm As New about
+        Try
+            frm.ShowDialog()
+            frm = Nothing
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+#End Region
+
+#Region "Canh bao, tra cuu, tai chinh"
+    ''' <summary>Rebuilds the list of unpaid sales due by the working date, then shows the overdue customers.</summary>
+    Private Sub mnuCanhBaoThanhToan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCanhBaoThanhToan.Click
+        Try
+            M_VtSoft.CapNhapDanhSachPhieuBanHangConNo(clsSys.NgayHienTai)
+            mnuTB_NoQuaHan_Click(sender, e)
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub mnuCanhBao_DonDatHang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCanhBao_DonDatHang.Click
+        Try
+            M_VtSoft.KiemTra_DonHang_Website()
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>Customer order look-up (TraCuu_PhieuDatHang); the right to look up documents is checked there.</summary>
+    Private Sub tlsTraCuu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsTraCuu.Click
+        Try
+            M_VtSoft.TimKiem_PhieuDatHang()
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub mnuCanDoiTaiChinh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCanDoiTaiChinh.Click
+        Dim frm As New TI_TinhHinhTaiChinh
+        Try
+            frm.MdiParent = Me
+            frm.Show()
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+#End Region
+
+#Region "Doi ma, gop ma danh muc"
+    Private Sub mnuTI_DoiMaHang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTI_DoiMaHang.Click
+        DoiMa_DanhMuc("DM_HangHoa", False)
+    End Sub
+    Private Sub mnuTienIch_GopHang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTienIch_GopHang.Click
+        DoiMa_DanhMuc("DM_HangHoa", True)
+    End Sub
+    Private Sub mnuTI_DoiMa_DanhMuc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTI_DoiMa_DanhMuc.Click, mnuTI_GopDanhMuc.Click
+        Try
+            Dim sBiDanh As String = vt.ESP_Input("Bí danh danh mục", CType(sender, ToolStripItem).Text, "", "")
+            If vt.Rong(sBiDanh) Then Exit Sub
+            DoiMa_DanhMuc(sBiDanh, sender Is mnuTI_GopDanhMuc)
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Changes the code of one entry of catalogue sBiDanh (HT_DanhMuc), or merges it into another
+    ''' entry (bGop), in the catalogue table and in every table holding the code in the column named
+    ''' after the table (DM_HangHoa → HangHoa) through M_VtSoft.Update_MaChungTuMoi; a merge then
+    ''' deletes the old entry. For administrators only.
+    ''' </summary>
+    Private Sub DoiMa_DanhMuc(ByVal sBiDanh As String, ByVal bGop As Boolean)
+        Try
+            If Not ss.CoQuyen(True) Then Exit Sub
+            Dim sBang As String = vt.NullToString(vt.GetValue(vt.ConnectionString, "HT_DanhMuc", "TenBang", "BiDanh=" & vt.InsSQL(sBiDanh, True), True))
+            Dim sKhoa As String = vt.NullToString(vt.GetValue(vt.ConnectionString, "HT_DanhMuc", "TruongKhoa", "BiDanh=" & vt.InsSQL(sBiDanh, True), True))
+            If vt.Rong(sBang) Then vt.Msg("Không có danh mục " & sBiDanh, 1) : Exit Sub
+            If vt.Rong(sKhoa) Then sKhoa = "Ma"
+            Dim sTruong As String = IIf(UCase(Strings.Left(sBang, 3)) = "DM_", Mid(sBang, 4), sBang)
+            Dim sCu As String = vt.XemDanhMuc(vt.ConnectionString, sBiDanh, "", sKhoa, clsUs.iUsers)
+            If vt.Rong(sCu) Then Exit Sub
+            Dim sMoi As String
+            If bGop Then
+                sMoi = vt.XemDanhMuc(vt.ConnectionString, sBiDanh, sKhoa & "<>" & vt.InsSQL(sCu, True), sKhoa, clsUs.iUsers)
+            Else
+                sMoi = vt.ESP_Input("Mã mới của " & vt.Squarebracket(sCu), "Đổi mã", sCu, "")
+            End If
+            If vt.Rong(sMoi) OrElse sMoi = sCu Then Exit Sub
+            Dim bCo As Boolean = vt.CountRecord(vt.ConnectionString, sBang, sKhoa & "=" & vt.InsSQL(sMoi, True)) > 0
+            If bCo AndAlso Not bGop Then vt.Msg("Mã " & vt.Squarebracket(sMoi) & " đã tồn tại !", 1) : Exit Sub
+            If bGop AndAlso vt.Msg("Gộp " & vt.Squarebracket(sCu) & " vào " & vt.Squarebracket(sMoi) & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
+            Using cn As New SqlConnection(vt.ConnectionString)
+                cn.Open()
+                Dim sSQL As String = IIf(bGop, "DELETE FROM [" & sBang & "] WHERE [" & sKhoa & "]=@Cu", "UPDATE [" & sBang & "] SET [" & sKhoa & "]=@Moi WHERE [" & sKhoa & "]=@Cu")
+                Using c As New SqlCommand(sSQL, cn)
+                    c.Parameters.AddWithValue("@Moi", sMoi)
+                    c.Parameters.AddWithValue("@Cu", sCu)
+                    c.ExecuteNonQuery()
+                End Using
+            End Using
+            M_VtSoft.Update_MaChungTuMoi(sMoi, sCu, sTruong)
+            vt.Save_TranLog("HT_TranLog", IIf(bGop, "GopMa", "DoiMa"), IIf(bGop, "Gộp mã ", "Đổi mã ") & sBiDanh, sCu & " -> " & sMoi)
+            vt.Msg("Đã " & IIf(bGop, "gộp ", "đổi ") & vt.Squarebracket(sCu) & " sang " & vt.Squarebracket(sMoi), MsgBoxStyle.Information)
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+#End Region
+End Class

@@ -905,8 +905,10 @@ Public Class Translator
     End Sub
 
     Public Function IfCondition() As String
-        Dim cond = t.GetRange(1, t.Count - 1)
-        Return "SELECT CASE WHEN " & Join(New Translator(cond, db).t) & " THEN 1 ELSE 0 END"
+        Dim lst = Toks("SELECT CASE WHEN")
+        lst.AddRange(t.GetRange(1, t.Count - 1))
+        lst.AddRange(Toks("THEN 1 ELSE 0 END"))
+        Return New Translator(lst, db).Translate()
     End Function
 
     Public Function UseName() As String

@@ -296,8 +296,8 @@ Public Class Database
             Dim i = 0
             Dim bFmtOnly = False ' SET FMTONLY ON: result columns only (SqlClient's CommandBehavior.SchemaOnly)
             While i < stmts.Count
-                Dim t As New Translator(stmts(i), Me)
                 Try
+                    Dim t As New Translator(stmts(i), Me)
                     If t.Verb = "SET" AndAlso stmts(i).Count > 2 AndAlso stmts(i)(1).Is("FMTONLY") Then
                         bFmtOnly = stmts(i)(2).Is("ON")
                     ElseIf bFmtOnly Then
@@ -318,6 +318,8 @@ Public Class Database
                     Throw New SqlError(MapError(ex), ErrorNumber(ex), results)
                 Catch ex As SqlError
                     ex.Partial = results : Throw
+                Catch ex As Exception
+                    Throw New SqlError("Incorrect syntax near '" & stmts(i)(0).Text & "' (" & ex.Message & ").", 102, results)
                 End Try
                 i += 1
             End While

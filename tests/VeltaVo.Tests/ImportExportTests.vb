@@ -1,0 +1,97 @@
+' Excel in and out: usNhapExcel imports a marketplace workbook into SoCai_TMDT (choose file, load, pair columns,
+' run), and TraCuu_PhieuDatHang exports its order list to a workbook that is read back.
+Imports Microsoft.Office.Interop.Excel
+
+Public Class ImportExportTests
+    Implements IClassFixture(Of TestDb)
+    Private ReadOnly db As TestDb
+
+    Public Sub New(ByVal fixture As TestDb)
+        db = fixture
+        db.Activate()
+    End Sub
+
+    Private Shared Function Workbook(ByVal sCols As String, ByVal ParamArray rows()() As Object) As String
+        Dim dt As New DataTable
+        For Each s As String In sCols.Split(","c)
+            dt.Columns.Add(s, If(s = "GiaBan" OrElse s = "SoLuong" OrElse s = "Phi_GiaoDich", GetType(Double), GetType(String)))
+        Next
+        For Each r() As Object In rows
+            dt.Rows.Add(r)
+        Next
+        Dim sPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "vv_" & Guid.NewGuid.ToString("N") & ".xlsx")
+        ExcelFile.SaveTable(dt, sPath)
+        Return sPath
+    End Function
+
+    ''' <summary>The screen's buttons in the user's order: choose the file, load it, pair the columns, run.</summary>
+    Private Sub Import(ByVal us As usNhapExcel, ByVal sPath As String, ByVal bPair As Boolean)
+        db.Answer(sPath)
+        us.cmdChonFile.PerformClick()
+        us.cmdLoad.PerformClick()
+        If bPair Then us.cmdChange.PerformClick()
+        us.cmdExcute.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub NhapExcelWritesOrdersSavesThePairingAndUpdatesKnownLines()
+        Const sCols As String = "MaDonHang,TenHang,MauSac,NgayGui,GiaBan,SoLuong,Phi_GiaoDich"
+        Dim us As New usNhapExcel With {.SanTMDT = "SHOPEE", .TinhTrangNhap = "0"}
+        db.Show(us)
+        us.Init_Control(db.Conn)
+        Import(us, Workbook(sCols,
+            New Object() {"O1", "Áo", "Đỏ", "2024-05-06 10:00", 50000.0, 3.0, 5000.0},
+            New Object() {"O1", "Quần", "Xanh", "2024-05-06 10:00", 80000.0, 1.0, 5000.0},
+            New Object() {"O2", "Mũ", "Đen", "2024-05-07 09:30", 20000.0, 2.0, 1000.0}), True)
+        Assert.Contains("thành công 3 đơn hàng", db.Messages)
+        Dim dt As DataTable = db.Table("SELECT * FROM SoCai_TMDT WHERE MaSan='SHOPEE' ORDER BY ID")
+        Assert.Equal(3, dt.Rows.Count)
+        For Each r As DataRow In dt.Rows
+            Assert.Equal(CDbl(r("SoLuong")) * CDbl(r("GiaBan")), CDbl(r("TienHang")))
+        Next
+        Assert.Equal(150000.0, CDbl(dt.Rows(0)("TienHang")))
+        Assert.Equal(#5/6/2024 10:00:00 AM#, CDate(dt.Rows(0)("NgayGui")))
+        Assert.Equal(5000.0, CDbl(dt.Rows(0)("Phi_GiaoDich")) + CDbl(dt.Rows(1)("Phi_GiaoDich")))
+        Assert.Equal(sCols.Replace(",", "#"), db.Value("SELECT ArrField FROM DM_TMDT WHERE Ma='SHOPEE'"))
+
+        ' A new screen of the same marketplace takes the saved pairing; a known order line is updated, not added.
+        Vtsoft.VtS.TestMessages.Clear()
+        us = New usNhapExcel With {.SanTMDT = "SHOPEE", .TinhTrangNhap = "0"}
+        db.Show(us)
+        us.Init_Control(db.Conn)
+        Import(us, Workbook(sCols, New Object() {"O2", "Mũ", "Đen", "2024-05-07 09:30", 25000.0, 2.0, 1000.0}), False)
+        Assert.Contains("thành công 1 đơn hàng", db.Messages)
+        Assert.Equal(3, CInt(db.Value("SELECT COUNT(*) FROM SoCai_TMDT")))
+        Assert.Equal(50000.0, CDbl(db.Value("SELECT TienHang FROM SoCai_TMDT WHERE MaDonHang='O2'")))
+    End Sub
+
+    <Fact>
+    Public Sub NhapExcelRefusesAWorkbookWithoutTheKeyColumns()
+        Dim us As New usNhapExcel With {.SanTMDT = "TIKI", .TinhTrangNhap = "0"}
+        db.Show(us)
+        us.Init_Control(db.Conn)
+        Import(us, Workbook("MaDonHang,TenHang,GiaBan", New Object() {"T1", "Ghế", 10.0}), True)
+        Assert.Contains("Bạn chưa chọn đủ", db.Messages)
+        Assert.Equal(0, CInt(db.Value("SELECT COUNT(*) FROM SoCai_TMDT WHERE MaSan='TIKI'")))
+    End Sub
+
+    <Fact>
+    Public Sub TraCuuPhieuDatHangExportsTheListedOrders()
+        db.Exec("INSERT INTO DM_KhachHang (Ma,Ten) VALUES ('KX',N'Khách Xuất')")
+        db.ChungTu("X-DH1", "PhieuDatHang", Today, dPsCo:=700, sKhachHang:="KX")
+        db.ChungTu("X-DH2", "PhieuDatHang", Today.AddDays(-60), dPsCo:=800, sKhachHang:="KX")
+        db.ChungTu("X-BL1", "HDBL", Today, dPsCo:=900, sKhachHang:="KX")
+        Dim frm As New TraCuu_PhieuDatHang
+        db.Show(frm)
+        frm.VtsCommand1.PerformClick(Vtsoft.vtsCommand.Button.Refresh)
+        Dim sPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "vv_" & Guid.NewGuid.ToString("N") & ".xlsx")
+        db.Answer(sPath)
+        frm.VtsCommand1.PerformClick(Vtsoft.vtsCommand.Button.Export_Excel)
+        Dim dt As DataTable = ExcelFile.LoadTable(sPath)
+        Assert.Equal(1, dt.Rows.Count)
+        Dim sRow As String = String.Join("|", dt.Rows(0).ItemArray)
+        Assert.Contains("X-DH1", sRow)
+        Assert.Contains("Khách Xuất", sRow)
+        Assert.Contains("Chưa giao", sRow)
+    End Sub
+End Class

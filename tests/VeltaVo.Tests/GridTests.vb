@@ -1,7 +1,5 @@
 ' Screens on the grid control: usChuyenHang (items for the web, its checkbox column writes DM_HangHoa.UploadWeb) and
 ' BH_TongHop_CuaHang (ledger totals by store and group, the entries of the clicked total below).
-Imports System.Reflection
-
 Public Class GridTests
     Implements IClassFixture(Of TestDb)
     Private ReadOnly db As TestDb
@@ -11,24 +9,6 @@ Public Class GridTests
         db.Activate()
     End Sub
 
-    ''' <summary>A left click on a cell of the grid control, as the mouse gives it.</summary>
-    Private Shared Sub Click(ByVal grd As DevExpress.XtraGrid.GridControl, ByVal iRow As Integer, ByVal col As DevExpress.XtraGrid.Columns.GridColumn)
-        Dim dgv As DataGridView = grd.Controls.OfType(Of DataGridView)().First()
-        Dim iCol As Integer = dgv.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Tag Is col).Index
-        Dim e As New DataGridViewCellMouseEventArgs(iCol, iRow, 2, 2, New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
-        For Each sOn As String In {"OnCellMouseDown", "OnCellMouseClick"}
-            GetType(DataGridView).GetMethod(sOn, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(dgv, New Object() {e})
-        Next
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Function RowOf(ByVal view As DevExpress.XtraGrid.Views.Base.ColumnView, ByVal sField As String, ByVal oValue As Object) As Integer
-        For i As Integer = 0 To view.RowCount - 1
-            If Object.Equals(view.GetRowCellValue(i, sField), oValue) Then Return i
-        Next
-        Return -1
-    End Function
-
     <Fact>
     Public Sub ChuyenHangCheckboxWritesUploadWeb()
         db.Exec("INSERT INTO DM_HangHoa (Ma,Ten,GiaLe,Date1,UploadWeb) VALUES ('W1',N'Web 1',100,@p0,0)", Today.AddDays(-3))
@@ -36,13 +16,13 @@ Public Class GridTests
         Dim us As New usChuyenHang
         db.Show(us)
         us.Init_Control()
-        Dim i As Integer = RowOf(us.GridView, "Ma", "W1")
+        Dim i As Integer = TestDb.RowOf(us.GridView, "Ma", "W1")
         Assert.True(i >= 0, "W1 not listed")
-        Assert.Equal(True, us.GridView.GetRowCellValue(RowOf(us.GridView, "Ma", "W2"), "OK"))
+        Assert.Equal(True, us.GridView.GetRowCellValue(TestDb.RowOf(us.GridView, "Ma", "W2"), "OK"))
 
-        Click(us.grd, i, us.colOK)
+        TestDb.Click(us.grd, i, us.colOK)
         Assert.Equal(True, db.Value("SELECT UploadWeb FROM DM_HangHoa WHERE Ma='W1'"))
-        Click(us.grd, i, us.colOK)
+        TestDb.Click(us.grd, i, us.colOK)
         Assert.Equal(False, db.Value("SELECT UploadWeb FROM DM_HangHoa WHERE Ma='W1'"))
         Assert.Equal(True, db.Value("SELECT UploadWeb FROM DM_HangHoa WHERE Ma='W2'"))
     End Sub
@@ -59,15 +39,15 @@ Public Class GridTests
         db.Show(frm)
         Dim view As DevExpress.XtraGrid.Views.Grid.GridView = frm.grdViewKeHoach
         Assert.Equal(2, view.RowCount)
-        Dim iBan As Integer = RowOf(view, "Nhom", 1)
-        Dim iThu As Integer = RowOf(view, "Nhom", 5)
+        Dim iBan As Integer = TestDb.RowOf(view, "Nhom", 1)
+        Dim iThu As Integer = TestDb.RowOf(view, "Nhom", 5)
         Assert.Equal(2, CInt(view.GetRowCellValue(iBan, "SoPhieu")))
         Assert.Equal(1500.0, CDbl(view.GetRowCellValue(iBan, "SoTien")))
         Assert.Equal(300.0, CDbl(view.GetRowCellValue(iThu, "SoTien")))
         Assert.Equal("Cửa hàng chính", view.GetRowCellValue(iBan, "CuaHang"))
 
-        Click(frm.grd, iThu, frm.colSoTien)
-        Click(frm.grd, iBan, frm.colSoTien)
+        TestDb.Click(frm.grd, iThu, frm.colSoTien)
+        TestDb.Click(frm.grd, iBan, frm.colSoTien)
         Dim lst As New List(Of String)
         For Each r As DataGridViewRow In frm.grdChiTiet.Rows
             lst.Add(CStr(r.Cells("Chung_Tu").Value))

@@ -38,12 +38,38 @@ Public Class TestDb
         Start.vt.ConnectionString = Conn
         Start.clsSys.Load_SysParam(Conn)
         Start.clsSys.NgayHienTai = Today
+        ' usChucVu.KiemTraQuyen sets the shared clsDM to Nothing; each test starts with it as Start made it.
+        If Start.clsDM Is Nothing Then Start.clsDM = New clsDanhMuc
+        Login("admin", "admin")
+    End Sub
+
+    ''' <summary>What Us_Login.cmdOK_Click does with the user once the password is right.</summary>
+    Public Sub Login(ByVal sUser As String, ByVal sPass As String)
         Start.clsUs = New Salesoft.clsUser
-        If Not Start.clsUs.F_DangNhap(Conn, "admin", "admin") Then Throw New InvalidOperationException("admin login refused")
+        If Not Start.clsUs.F_DangNhap(Conn, sUser, sPass) Then Throw New InvalidOperationException(sUser & " login refused")
         Start.clsUs.Load_Users(Conn, Start.clsUs.iUsers)
         Start.ss.Init_SaleSoft(Conn, Start.clsUs.iUsers)
         Start.vt.ThongTinNguoiDung(Start.clsUs.iUsers, Start.clsUs.sTen)
     End Sub
+
+    ''' <summary>A left click on a cell of a grid control, as the mouse gives it.</summary>
+    Public Shared Sub Click(ByVal grd As DevExpress.XtraGrid.GridControl, ByVal iRow As Integer, ByVal col As DevExpress.XtraGrid.Columns.GridColumn)
+        Dim dgv As DataGridView = grd.Controls.OfType(Of DataGridView)().First()
+        Dim iCol As Integer = dgv.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Tag Is col).Index
+        Dim e As New DataGridViewCellMouseEventArgs(iCol, iRow, 2, 2, New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
+        For Each sOn As String In {"OnCellMouseDown", "OnCellMouseClick", "OnClick"}
+            Dim m As Reflection.MethodInfo = GetType(DataGridView).GetMethod(sOn, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            m.Invoke(dgv, New Object() {If(sOn = "OnClick", EventArgs.Empty, CObj(e))})
+        Next
+        Application.DoEvents()
+    End Sub
+
+    Public Shared Function RowOf(ByVal view As DevExpress.XtraGrid.Views.Base.ColumnView, ByVal sField As String, ByVal oValue As Object) As Integer
+        For i As Integer = 0 To view.RowCount - 1
+            If Object.Equals(view.GetRowCellValue(i, sField), oValue) Then Return i
+        Next
+        Return -1
+    End Function
 
     ''' <summary>Runs SQL with parameters @p0, @p1, ...</summary>
     Public Sub Exec(ByVal sSQL As String, ByVal ParamArray args() As Object)

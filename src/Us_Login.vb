@@ -192,7 +192,7 @@ Public Class Us_Login
             End If
             frmMain.stsLock.Text = "Ngày khóa sổ :" & vt.FormatDate(clsUs.NgayKhoaSo)
             ' The login form is disposed before the main form's timer and rights are started.
-            Me.Dispose(True)
+            Me.Close() ' ends ShowDialog; Dispose(True) here leaves frmMain disabled under Mono
             frmMain.Timer1.Enabled = True
             frmMain.Load_PhanQuyen()
         Catch ex As Exception

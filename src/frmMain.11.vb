@@ -16,7 +16,6 @@ Partial Public Class frmMain
     ''' </summary>
     Public Sub Load_PhanQuyen()
         Try
-            Me.Load_Menu_DanhMuc()
             For Each item As ToolStripItem In MenuStrip1.Items
                 An_ChucNangCam(item)
             Next
@@ -27,8 +26,9 @@ Partial Public Class frmMain
     Private Sub An_ChucNangCam(ByVal item As ToolStripItem)
         Dim sCam As String = clsUs.sCamChucNang & ""
         If (Not vt.Rong(item.Name)) AndAlso InStr(sCam, "#" & item.Name & "#") > 0 Then item.Visible = False
+        ' HasDropDownItems first: reading DropDownItems of a leaf would make it a drop-down.
         Dim mnu As ToolStripMenuItem = TryCast(item, ToolStripMenuItem)
-        If mnu IsNot Nothing Then
+        If mnu IsNot Nothing AndAlso mnu.HasDropDownItems Then
             For Each item1 As ToolStripItem In mnu.DropDownItems
                 An_ChucNangCam(item1)
             Next
@@ -37,6 +37,9 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Danh muc"
+    Private Sub frmMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        Me.Load_Menu_DanhMuc()
+    End Sub
     ''' <summary>
     ''' Fills "Danh mục" (mnuBangDanhMuc) with one item per catalogue of HT_DanhMuc; a click
     ''' opens the catalogue (Vtsoft.usDanhMuc with that BiDanh) in a new tab.

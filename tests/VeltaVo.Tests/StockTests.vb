@@ -57,4 +57,24 @@ Public Class StockTests
         Assert.Equal(12500.0, CDbl(line.Cells("DonGia").Value))
         Assert.Equal(50000.0, CDbl(line.Cells("ThanhTien").Value))
     End Sub
+
+    <Fact>
+    Public Sub HT_HangHoaPricesAWholesaleLineAtTheCustomersQuote()
+        db.Exec("INSERT INTO DM_HangHoa (Ma,Ten,DVT,GiaLe,GiaSi) VALUES ('Q1',N'Quạt',N'Cái',300,250)")
+        db.ChungTu("Q1-BG1", "BaoGia", #3/1/2024#, sKhachHang:="KQ", sHangHoa:="Q1", dSoLuong:=1)
+        db.Exec("UPDATE SoCai SET TinhTrang=1 WHERE Chung_Tu='Q1-BG1'")
+        db.Exec("UPDATE SoCai_Detail SET DonGia=220 WHERE Chung_Tu='Q1-BG1'")
+        Dim doc As New Salesoft.usHangChungTu
+        For Each sKhach As String In {"KQ", "KX"}
+            Dim frm As New HT_HangHoa With {.sLoaiCT = "HDBB", .sKhachHang = sKhach, .ctrHangHoa = doc}
+            db.Show(frm)
+            Dim grd As DataGridView = frm.UsDanhMuc2.grd
+            grd.CurrentCell = grd.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Ma").Value) = "Q1").Cells("Ma")
+            db.Answer("2")
+            frm.UsDanhMuc2.ChoiceRow()
+        Next
+        Dim lines As DataGridView = CType(doc.Controls.Find("grdHang", True)(0), DataGridView)
+        Assert.Equal(440.0, CDbl(lines.Rows(0).Cells("ThanhTien").Value))
+        Assert.Equal(250.0, CDbl(lines.Rows(1).Cells("DonGia").Value))
+    End Sub
 End Class

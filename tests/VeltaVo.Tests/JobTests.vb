@@ -1,0 +1,333 @@
+' The jobs of frmMain's menu items, tool buttons and timer (issue 11): each is clicked as the user
+' clicks it, on a frmMain that is not shown (its Load would run the start-up), with the administrator
+' logged in as Us_Login logs in, against the SQL Server stand-in.
+Imports System.Data.SqlClient
+Imports VeltaVo
+
+''' <summary>A fresh database, the administrator logged in, message boxes answered from vt's queue.</summary>
+Public Class JobFixture
+    Public ReadOnly sConn As String
+    Public ReadOnly sDatabase As String
+
+    Public Sub New()
+        Vtsoft.VtS.TestAnswers = New Queue(Of Object)
+        sDatabase = "VeltaVoJobs" & Now.ToString("HHmmssfff")
+        sConn = "Data Source=" & Environment.GetEnvironmentVariable("VELTAVO_SQL") & ";Initial Catalog=" & sDatabase & ";User ID=sa;Password=sa;"
+        ' As Main.Load_Main and Us_Login.cmdOK_Click do it.
+        Start.myConnectionString = sConn
+        Start.clsConnect.Database = Start.vt.PasswordCode(sDatabase)
+        Start.cnn = New SqlConnection(sConn)
+        Start.cnn.Open()
+        Start.cmd = New SqlCommand()
+        Start.cmd.Connection = New SqlConnection(sConn)
+        Start.cmd.Connection.Open()
+        Start.vt.SetConnection(sConn)
+        Start.vt.ConnectionString = sConn
+        Start.clsSys.Load_SysParam(sConn)
+        Start.clsCT.Load_ChungTu(sConn, "", True)
+        Assert.True(Start.clsUs.F_DangNhap(sConn, "admin", "admin"))
+        Start.clsUs.Load_Users(sConn, Start.clsUs.iUsers)
+        Start.ss.Init_SaleSoft(sConn, Start.clsUs.iUsers)
+        Start.vt.iUser = Start.clsUs.iUsers
+        Start.vt.sUser = Start.clsUs.sTen
+        Start.clsSys.NgayHienTai = Today
+    End Sub
+
+    Public Sub Exec(ByVal sSQL As String, Optional ByVal sConnection As String = Nothing)
+        Using cn As New SqlConnection(If(sConnection, sConn))
+            cn.Open()
+            Using c As New SqlCommand(sSQL, cn)
+                c.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    Public Function Value(ByVal sSQL As String, Optional ByVal sConnection As String = Nothing) As Object
+        Using cn As New SqlConnection(If(sConnection, sConn))
+            cn.Open()
+            Using c As New SqlCommand(sSQL, cn)
+                Return c.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+End Class
+
+Public Class JobTests
+    Implements IClassFixture(Of JobFixture)
+    Private ReadOnly fx As JobFixture
+    Private ReadOnly frm As frmMain
+
+    Public Sub New(ByVal fixture As JobFixture)
+        fx = fixture
+        Vtsoft.VtS.TestAnswers.Clear()
+        Vtsoft.VtS.TestMessages.Clear()
+        frm = New frmMain
+    End Sub
+
+    Private Function Item(ByVal sItem As String) As ToolStripItem
+        Return CType(GetType(frmMain).GetProperty(sItem, Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), ToolStripItem)
+    End Function
+
+    Private Sub Click(ByVal sItem As String)
+        Item(sItem).PerformClick()
+    End Sub
+
+    ''' <summary>The control of the last tab, checked against the tab's caption and the control's type name.</summary>
+    Private Function LastTab(ByVal sCaption As String, ByVal sType As String) As Control
+        Assert.True(frm.tab.TabPages.Count > 0, "no tab for " & sCaption)
+        Dim page As DevExpress.XtraTab.XtraTabPage = frm.tab.TabPages(frm.tab.TabPages.Count - 1)
+        Assert.Equal(sCaption, page.Text)
+        Assert.Equal(sType, page.Controls(0).GetType().Name)
+        Return page.Controls(0)
+    End Function
+
+    ''' <summary>The open forms of type T.</summary>
+    Private Function OpenForms(Of T As Form)() As List(Of T)
+        Dim lst As New List(Of T)
+        For Each f As Form In Application.OpenForms
+            If TypeOf f Is T Then lst.Add(CType(f, T))
+        Next
+        Return lst
+    End Function
+
+    ''' <summary>The open forms of type T, closed after being collected.</summary>
+    Private Function CloseForms(Of T As Form)() As List(Of T)
+        Dim lst As List(Of T) = OpenForms(Of T)()
+        For Each f As T In lst
+            f.Close()
+            f.Dispose()
+        Next
+        Return lst
+    End Function
+
+    Private Function Messages() As String
+        Return String.Join(" | ", Vtsoft.VtS.TestMessages)
+    End Function
+
+    ''' <summary>Runs a click that shows a modal form of type T, closing that form once it is shown; the form's count.</summary>
+    Private Function ClickModal(Of T As Form)(ByVal sItem As String) As Integer
+        Dim iShown As Integer = 0
+        Dim tmr As New Timer With {.Interval = 200}
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms
+                                     If TypeOf f Is T AndAlso f.Visible Then iShown += 1 : f.Close() : Exit For
+                                 Next
+                             End Sub
+        tmr.Start()
+        Try
+            Click(sItem)
+        Finally
+            tmr.Stop()
+            tmr.Dispose()
+        End Try
+        Return iShown
+    End Function
+
+    <Theory>
+    <InlineData("mnuBC_HangKyGui", "Kho.HangKyGui")>
+    <InlineData("mnuBC_NhapKyGui", "Kho.NhapKyGui")>
+    <InlineData("mnuBanHang_ChiTiet_DatHang", "BanHang.DonDatHang")>
+    <InlineData("mnuBanHang_DoanhSo_NguoiDung", "BanHang.DoanhSoNguoiDung")>
+    <InlineData("mnuBanHang_DoanhSo_Nhanvien", "BanHang.DoanhSoNhanVien")>
+    <InlineData("mnuBanHang_HangTraLai", "BanHang.HangTraLai")>
+    <InlineData("mnuBanHang_TongHop", "BanHang.TongHop")>
+    <InlineData("mnuCongNo_NhanVien_KhachHang", "CongNo.NhanVien.KhachHang")>
+    <InlineData("mnuDauKy", "CT_DauKy")>
+    <InlineData("mnuKhachHang_CongNo", "KhachHang_CongNo")>
+    <InlineData("mnuKho_CanDoi_HangHoa", "kho.CanDoiHangHoa")>
+    <InlineData("mnuKho_CanDoi_NhaCungCap", "Kho.CanDoiNhaCungCap")>
+    <InlineData("mnuKho_ChuyenKho", "Kho.XuatNoiBo")>
+    <InlineData("mnuKho_TongHop_ChuyenKho", "Kho.TongHopXuatNoiBo")>
+    <InlineData("mnuKho_TongHop_XuatHuy", "Kho.XuatHuy")>
+    <InlineData("mnuKho_XuatNhapTon", "Kho.XuatNhapTon")>
+    <InlineData("tlsKhoHang", "Kho.XuatNhapTon")>
+    <InlineData("mnuKho_XuatNhapTon_QuiCach", "Kho.XuatNhapTonQuiCach")>
+    <InlineData("mnuKho_XuatNhapTon_TheoKho", "Kho.XuatNhapTonKho")>
+    <InlineData("mnuKho_XuatNhapTon_TheoNhom", "Kho.XuatNhapTonNhom")>
+    <InlineData("mnuMuaHang_ChiTiet_DatHang", "MuaHang.DonDatHang")>
+    <InlineData("mnuMuaHang_ChiTiet_NhapKho", "MuaHang.ChiTiet")>
+    <InlineData("mnuMuaHang_HangTraLai", "MuaHang.TraHang")>
+    <InlineData("mnuMuaHang_TongHop_NhapKho", "MuaHang.TongHop")>
+    <InlineData("mnuNhaCC_CongNo", "NhaCC_CongNo")>
+    <InlineData("mnuNhanVien_CongNo", "NhanVien.CongNo")>
+    <InlineData("mnuQui_BaoCao_Chi", "Qui.BaoCaoChi")>
+    <InlineData("mnuQui_BaoCao_QuiNganHang", "Qui.QuiNganHang")>
+    <InlineData("mnuQui_BaoCao_QuiTienMat", "Qui.QuiTienMat")>
+    <InlineData("mnuQui_BaoCao_Thu", "Qui.BaoCaoThu")>
+    <InlineData("mnuQui_BaoCao_ThuChi", "Qui.ThuChi")>
+    <InlineData("mnuTI_ChungTuXoaSua", "ChungTuXoaSua")>
+    <InlineData("mnuTI_NhatKy_DangNhap", "TI_NhatKy_DangNhap")>
+    Public Sub ReportMenuOpensItsReportInTheReportHost(ByVal sItem As String, ByVal sForm As String)
+        CloseForms(Of frmControler)()
+        Click(sItem)
+        Dim lst As List(Of frmControler) = OpenForms(Of frmControler)()
+        Assert.True(lst.Count = 1, Messages())
+        Assert.Equal(sForm, lst(0).sForm)
+        ' A key frmControler knows hosts its report control; an unknown one leaves the panel empty.
+        Assert.Equal(1, lst(0).Panel1.Controls.Count)
+        CloseForms(Of frmControler)()
+    End Sub
+
+    <Fact>
+    Public Sub ReportBankOpensInsideTheMainWindowFromMenuAndToolButton()
+        Click("mnuNganHangBaoCao")
+        Assert.Same(frm, MdlSaleSoft.frmReportBank.MdiParent)
+        Assert.Contains(MdlSaleSoft.frmReportBank, frm.MdiChildren)
+        MdlSaleSoft.frmReportBank.Close()
+        Click("tlsBaoCao")
+        Assert.Contains(MdlSaleSoft.frmReportBank, frm.MdiChildren)
+        MdlSaleSoft.frmReportBank.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SettingMenusOpenTheSystemParametersUnderTheirCaption()
+        For Each s As String In New String() {"mnuHT_HeThong", "mnuSysPara", "mnuHT_CauHinh_PosPro", "mnuHT_CauHinhKhac", "mnuHT_AutoBackup"}
+            Click(s)
+            LastTab(Item(s).Text, "usThamSoHeThong")
+        Next
+        Assert.Equal(5, frm.tab.TabPages.Count)
+    End Sub
+
+    <Fact>
+    Public Sub UserListOpensInATab()
+        Click("mnuUs_DanhSachNguoiDung")
+        LastTab("Danh sách người dùng", "usDanhSachNguoiDung")
+    End Sub
+
+    <Fact>
+    Public Sub BackupWritesTheBackupFileAndLogsIt()
+        Dim sDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "VeltaVoBackup" & Now.Ticks)
+        IO.Directory.CreateDirectory(sDir)
+        Start.clsSys.sAutoBackupDir = sDir
+        Try
+            Click("mnuHT_Backup")
+            Assert.NotEmpty(IO.Directory.GetFiles(sDir))
+            Assert.True(CInt(fx.Value("SELECT COUNT(*) FROM HT_TranLog WHERE Loai='Backup'")) > 0)
+        Finally
+            Start.clsSys.sAutoBackupDir = ""
+            IO.Directory.Delete(sDir, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SqlMenuRunsTheTypedStatementAndSyncRuns()
+        Vtsoft.VtS.TestAnswers.Enqueue("INSERT INTO HT_Registry (Khoa,GiaTri) VALUES ('Test.CauLenhSQL','1')")
+        Click("mnuHT_SQL")
+        Assert.Equal("1", fx.Value("SELECT GiaTri FROM HT_Registry WHERE Khoa='Test.CauLenhSQL'"))
+        Click("mnuHT_DongBoDuLieu")
+        Assert.Contains("Đã đồng bộ dữ liệu", Vtsoft.VtS.TestMessages)
+    End Sub
+
+    <Fact>
+    Public Sub DialogsOpenFromStoreChainHelpAndLogin()
+        Assert.Equal(1, ClickModal(Of HT_CuaHang_KhaiBao)("mnuHT_ChuoiCuaHang"))
+        Assert.Equal(1, ClickModal(Of about)("tlsHelp"))
+        Assert.Equal(1, ClickModal(Of Us_Login)("tlsLogin"))
+    End Sub
+
+    <Fact>
+    Public Sub PaymentAlertRebuildsUnpaidSalesAndShowsOverdueCustomers()
+        fx.Exec("INSERT INTO SoCai (Chung_Tu,LoaiCT,Ngay,NgayHenTra,PsCo,PsNo) SELECT 'HDBB-CB1',LoaiCT,'2020-01-01','2020-01-10',1000,200 FROM DM_ChungTu WHERE BanHang=1 AND LoaiCT='HDBB'")
+        Click("mnuCanhBaoThanhToan")
+        LastTab("Khách hàng nợ quá", "usKhachHang_QuaHan")
+        Assert.Equal(800D, CDec(fx.Value("SELECT ConLai FROM SoCai_CongNo WHERE Chung_Tu='HDBB-CB1'")))
+    End Sub
+
+    <Fact>
+    Public Sub OrderAlertAndTimerAskAboutNewOrders()
+        Start.clsSys.Web_Salesoft_Save_Data = True
+        Start.clsUs.bCanhBaoDonDatHangWebsite = True
+        Try
+            fx.Exec("INSERT INTO SoCai (Chung_Tu,LoaiCT,Ngay) VALUES ('PDH-CB1','PhieuDatHang','2020-01-01')")
+            fx.Exec("INSERT INTO SoCai_Detail (Chung_Tu,HangHoa,So_Luong,TinhTrang) VALUES ('PDH-CB1','H1',1,0)")
+            Vtsoft.VtS.TestAnswers.Enqueue(MsgBoxResult.No)
+            Click("mnuCanhBao_DonDatHang")
+            Assert.Contains(Vtsoft.VtS.TestMessages, Function(s) s.StartsWith("Có 1 chưa được xử lý"))
+            ' The first tick also opens the alert centre.
+            frm.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, New Object() {frm.Timer1, EventArgs.Empty})
+            Assert.Equal("usHeThongCanhBao", frm.tab.SelectedTabPage.Controls(0).GetType().Name)
+        Finally
+            Start.clsSys.Web_Salesoft_Save_Data = False
+            Start.clsUs.bCanhBaoDonDatHangWebsite = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FirstCommitScreensOpenFromTheirMenus()
+        Click("tlsTraCuu")
+        Assert.True(CloseForms(Of TraCuu_PhieuDatHang)().Count = 1, Messages())
+        Click("mnuTraCuu_PhieuDatHang_NhaCungCap")
+        Assert.True(CloseForms(Of TraCuu_DatHang_NhaCungCap)().Count = 1, Messages())
+        Click("mnuCanDoiTaiChinh")
+        Click("mnuTH_ChungTu_TheoCuaHang")
+        Click("mnuCK_TinhGiaVon_NhapTruoc")
+        Dim lstTen As New List(Of String)
+        For Each f As Form In frm.MdiChildren
+            lstTen.Add(f.GetType().Name)
+            f.Close()
+        Next
+        Assert.Equal(New String() {"TI_TinhHinhTaiChinh", "BH_TongHop_CuaHang", "CK_TinhGiaVon"}, lstTen.ToArray())
+        Click("mnuSanTMDT")
+        LastTab("Sàn TMĐT", "usQL_TMDT")
+    End Sub
+
+    <Fact>
+    Public Sub ToolButtonsAndMenusJoinedToExistingScreens()
+        Click("tlsKhachHang")
+        LastTab("Danh sách khách hàng", "usTimKhachHang")
+        Click("tlsMuaHang")
+        LastTab("Hóa đơn mua hàng", "usHoaDonMuaHang")
+        Click("mnuMuaHang_DienBienGia")
+        LastTab("Theo dõi giá nhập", "usTheoDoiGiaNhap")
+        Click("mnuBaoGiaTungKhachHang")
+        LastTab("Bảng giá", "usQLBaoGia")
+    End Sub
+
+    ''' <summary>The index of code sMa in DM_HangHoa ordered as the catalogue lists it (by Ma).</summary>
+    Private Function RowOf(ByVal sMa As String) As Integer
+        Dim dt As DataTable = Start.vt.GetTable(fx.sConn, "SELECT Ma FROM DM_HangHoa ORDER BY Ma", "")
+        For i As Integer = 0 To dt.Rows.Count - 1
+            If dt.Rows(i)("Ma").ToString = sMa Then Return i
+        Next
+        Return -1
+    End Function
+
+    <Fact>
+    Public Sub ItemCodeChangeAndCatalogueMergeReachEveryTable()
+        fx.Exec("INSERT INTO DM_HangHoa (Ma,Ten) VALUES ('ZJ-CU','Cũ')")
+        fx.Exec("INSERT INTO DM_HangHoa (Ma,Ten) VALUES ('ZJ-GOP','Gộp')")
+        fx.Exec("INSERT INTO SoCai_Detail (Chung_Tu,HangHoa,So_Luong) VALUES ('ZJ-CT1','ZJ-CU',1)")
+        Vtsoft.VtS.TestAnswers.Enqueue(RowOf("ZJ-CU"))
+        Vtsoft.VtS.TestAnswers.Enqueue("ZJ-MOI")
+        Click("mnuTI_DoiMaHang")
+        Assert.Equal(1, CInt(fx.Value("SELECT COUNT(*) FROM DM_HangHoa WHERE Ma='ZJ-MOI'")))
+        Assert.Equal("ZJ-MOI", fx.Value("SELECT HangHoa FROM SoCai_Detail WHERE Chung_Tu='ZJ-CT1'"))
+
+        ' Merge ZJ-MOI into ZJ-GOP, through the catalogue named by its alias.
+        Vtsoft.VtS.TestAnswers.Enqueue("DM_HangHoa")
+        Vtsoft.VtS.TestAnswers.Enqueue(RowOf("ZJ-MOI"))
+        Dim dt As DataTable = Start.vt.GetTable(fx.sConn, "SELECT Ma FROM DM_HangHoa WHERE Ma<>'ZJ-MOI' ORDER BY Ma", "")
+        Vtsoft.VtS.TestAnswers.Enqueue(dt.Rows.IndexOf(dt.Select("Ma='ZJ-GOP'")(0)))
+        Vtsoft.VtS.TestAnswers.Enqueue(MsgBoxResult.Yes)
+        Click("mnuTI_GopDanhMuc")
+        Assert.Equal(0, CInt(fx.Value("SELECT COUNT(*) FROM DM_HangHoa WHERE Ma='ZJ-MOI'")))
+        Assert.Equal("ZJ-GOP", fx.Value("SELECT HangHoa FROM SoCai_Detail WHERE Chung_Tu='ZJ-CT1'"))
+    End Sub
+
+    <Fact>
+    Public Sub UploadSendsTickedItemsToTheCentralServerOfTheSetting()
+        Dim sCentral As String = fx.sConn.Replace(fx.sDatabase, fx.sDatabase & "TT")
+        fx.Exec("SELECT 1", sCentral)
+        fx.Exec("INSERT INTO HT_Registry (Khoa,GiaTri) VALUES ('Sys.ConnectCentral'," & Start.vt.InsSQL(sCentral, True) & ")")
+        fx.Exec("INSERT INTO HT_Registry (Khoa,GiaTri) VALUES ('IDDaiLy','7')")
+        fx.Exec("INSERT INTO HT_Registry (Khoa,GiaTri) VALUES ('Sys.TranferData','SELECT UploadWeb AS OK,Ma,Ten,'''' AS NhomHang,'''' AS NuocSanXuat,'''' AS HangSanXuat,GiaLe,GiaSi,GiaNhap,Date1 AS NgayNhap FROM DM_HangHoa WHERE 1=1')")
+        fx.Exec("INSERT INTO DM_HangHoa (Ma,Ten,GiaLe,UploadWeb,Date1) VALUES ('ZJ-UP','Gửi lên',5000,1,DATEADD(day,-1,GETDATE()))")
+        Click("mnuUploadData")
+        Dim us As Control = LastTab("Upload data", "usChuyenHang")
+        ' The button's own click (PerformClick needs a shown window).
+        Dim btn As Control = us.Controls.Find("cmdChuyenXuong", True)(0)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(btn, New Object() {EventArgs.Empty})
+        Assert.True(CInt(fx.Value("SELECT COUNT(*) FROM DM_HangHoa WHERE Ma='ZJ-UP'", sCentral)) = 1, Messages())
+        Assert.Equal(7, CInt(fx.Value("SELECT IDDaiLy FROM DM_HangHoa WHERE Ma='ZJ-UP'", sCentral)))
+    End Sub
+End Class

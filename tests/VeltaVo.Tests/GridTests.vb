@@ -1,5 +1,6 @@
 ' Screens on the grid control: usChuyenHang (items for the web, its checkbox column writes DM_HangHoa.UploadWeb) and
-' BH_TongHop_CuaHang (ledger totals by store and group, the entries of the clicked total below).
+' BH_TongHop_CuaHang (ledger totals by store and group, the entries of the clicked total below); the main window's
+' tabs (AddNewTab and the page close button).
 Public Class GridTests
     Implements IClassFixture(Of TestDb)
     Private ReadOnly db As TestDb
@@ -54,5 +55,26 @@ Public Class GridTests
         Next
         lst.Sort()
         Assert.Equal(New String() {"G-BL1", "G-BL2"}, lst.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub MainWindowAddsScreensInTabsAndTheCloseButtonRemovesThem()
+        Dim f As New frmMain
+        Try
+            f.AddNewTab(f.tab, New Label, "Trang A")
+            f.AddNewTab(f.tab, New Label, "Trang B")
+            Assert.Equal(2, f.tab.TabPages.Count)
+            Assert.Equal("Trang B", f.tab.SelectedTabPage.Text)
+            For Each sCaption As String In {"Trang A", "Trang B"}
+                Dim lbl As Control = f.tab.Controls.Find("lblClose", True).First(Function(c) c.Parent.Controls("lblCaption").Text = sCaption)
+                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lbl, New Object() {EventArgs.Empty})
+                Assert.Equal("", db.Messages)
+            Next
+            Assert.Equal(0, f.tab.TabPages.Count)
+            f.AddNewTab(f.tab, New Label, "Trang C")
+            Assert.Equal("Trang C", f.tab.TabPages(0).Text)
+        Finally
+            f.Dispose()
+        End Try
     End Sub
 End Class

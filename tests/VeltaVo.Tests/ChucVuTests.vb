@@ -37,6 +37,7 @@ Public Class ChucVuTests
         Assert.Equal("Trưởng phòng", r("Ten"))
         Assert.Equal(500000.0, CDbl(r("PhuCapLuong")))
         Assert.Equal(1, CInt(r("ViTri")))
+        Assert.Equal(1, CInt(r("User1")))
         Assert.Equal(2.5, CDbl(db.Value("SELECT MucThuong FROM DM_ChucVu_MucThuong WHERE ChucVu='0001' AND LoaiHang='LH1'")))
         Assert.Equal(1, us.grdView.RowCount)
         Assert.False(us.txtMa.Enabled)
@@ -46,6 +47,7 @@ Public Class ChucVuTests
         us.cmdSave.PerformClick()
         Assert.Equal(1, CInt(db.Value("SELECT COUNT(*) FROM DM_ChucVu")))
         Assert.Equal("Trưởng phòng KD", db.Value("SELECT Ten FROM DM_ChucVu WHERE Ma='0001'"))
+        Assert.Equal(1, CInt(db.Value("SELECT User2 FROM DM_ChucVu WHERE Ma='0001'")))
         Assert.Equal(3.0, CDbl(db.Value("SELECT MucThuong FROM DM_ChucVu_MucThuong WHERE ChucVu='0001' AND LoaiHang='LH1'")))
 
         us.cmdNew.PerformClick()

@@ -27,9 +27,12 @@ Public Class StockTests
     End Sub
 
     <Fact>
-    Public Sub HT_HangHoaShowsStockAndHandsTheChosenItemToTheDocument()
+    Public Sub HT_HangHoaShowsStockByWarehouseAndHandsTheChosenItemToTheDocument()
         db.Exec("INSERT INTO DM_HangHoa (Ma,Ten,DVT,GiaLe,GiaSi,GiaNhap) VALUES ('P1',N'Bút',N'Cái',12500,11000,9000)")
+        db.Exec("INSERT INTO DM_Kho (Ma,Ten) VALUES ('K1',N'Kho 1')")
+        db.Exec("INSERT INTO DM_Kho (Ma,Ten) VALUES ('K2',N'Kho 2')")
         db.ChungTu("P1-MH1", "HDMH", #2/1/2024#, sHangHoa:="P1", dSoLuong:=8, sKho:="K1")
+        db.ChungTu("P1-MH2", "HDMH", #2/1/2024#, sHangHoa:="P1", dSoLuong:=2, sKho:="K2")
         Dim doc As New Salesoft.usHangChungTu
         Dim frm As New HT_HangHoa With {.sLoaiCT = "HDBL", .ctrHangHoa = doc}
         db.Show(frm)
@@ -40,6 +43,11 @@ Public Class StockTests
         Next
         Assert.True(iRow >= 0, "P1 not listed")
         grd.CurrentCell = grd.Rows(iRow).Cells("Ma")
+        Assert.Equal("10", frm.enuTonKho.Value)
+        Dim cboKho As ComboBox = frm.cboKhoHang.Controls.OfType(Of ComboBox)().First()
+        cboKho.SelectedIndex = cboKho.Items.IndexOf("Kho 2")
+        Assert.Equal("2", frm.enuTonKho.Value)
+        cboKho.SelectedIndex = cboKho.Items.IndexOf("Kho 1")
         Assert.Equal("8", frm.enuTonKho.Value)
 
         Dim lines As DataGridView = CType(doc.Controls.Find("grdHang", True)(0), DataGridView)

@@ -180,7 +180,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub mnuKhauHao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuKhauHao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuKhauHao.Click
         Dim us As New Salesoft.usKhauHao
         Try
             us.Init_Control(vt.ConnectionString, clsUs.iUsers)

@@ -185,7 +185,7 @@ Partial Public Class frmMain
 
 #Region "Website"
 
-    Private Sub mnuWeb_TruyCap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuWeb_TruyCap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuWeb_TruyCap.Click
         Try
             If vt.Rong(clsSys.ConnectWebsite) Then Exit Sub
             Dim bController As New Website.usTruyCap
@@ -275,7 +275,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub mnuTraCuu_DonHang_OnLine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuTraCuu_DonHang_OnLine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTraCuu_DonHang_OnLine.Click
         Dim bController As New usDonHang_Website
         Try
             If vt.Rong(clsSys.ConnectWebsite) Then bController = Nothing : Exit Sub
@@ -495,7 +495,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub mnuWebsite_TinhTrang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuWebsite_TinhTrang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuWebsite_TinhTrang.Click
         Dim bController As New Salesoft.usHangHoa_TinhTrang
         Try
             If vt.Rong(clsSys.ConnectWebsite) Then bController = Nothing : vt.Msg("Phần mềm không có thông số kết nối với Website !", 1) : Exit Sub

@@ -8,7 +8,7 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
 #Region " Salesoft Menu "
-    Private Sub mnuDM_SoLo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDM_SoLo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDM_SoLo.Click
         Dim us As New Salesoft.usDM_SoLo
         Try
             us.Init_control(clsSys.ConnectWebsite, clsUs.iUsers)
@@ -17,7 +17,7 @@ Partial Public Class frmMain
             vt.Msg1(ex.Message)
         End Try
     End Sub
-    Private Sub mnuCombo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCombo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCombo.Click
         Dim us As New Salesoft.usAddSanPhamKhuyenMai
         Try
             If vt.Rong(clsSys.ConnectWebsite) Then
@@ -30,7 +30,7 @@ Partial Public Class frmMain
             vt.Msg(ex.Message, 1)
         End Try
     End Sub
-    Private Sub mnuHangHoa_ComBo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuHangHoa_ComBo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHangHoa_ComBo.Click
         Dim us As New Salesoft.usHangHoa_Combo
         Try
             If vt.Rong(clsSys.ConnectWebsite) Then
@@ -42,7 +42,7 @@ Partial Public Class frmMain
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub mnuHangHoa_ComBo1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuHangHoa_ComBo1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHangHoa_ComBo1.Click
         Dim us As New Salesoft.usHangHoa_Combo_1Combo
         Try
             If vt.Rong(clsSys.ConnectWebsite) Then
@@ -77,7 +77,7 @@ Partial Public Class frmMain
             vt.Msg(ex.Message, 1)
         End Try
     End Sub
-    Private Sub mnuQLThe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuQLThe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuQLThe.Click
         ToolStripMenuItem_Click(sender, e)
         Dim usThe As New Salesoft.usQLThe
         usThe.Init_Control(vt.ConnectionString, clsUs.iUsers)
@@ -236,7 +236,7 @@ Partial Public Class frmMain
             vt.Msg1(ex.Message)
         End Try
     End Sub
-    Private Sub mnuCT_XuatGiaCong_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCT_XuatGiaCong_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCT_XuatGiaCong.Click
         Dim us1 As New Salesoft.usXuatGiaCong
 
         Try
@@ -246,7 +246,7 @@ Partial Public Class frmMain
             vt.Msg1(ex.Message)
         End Try
     End Sub
-    Private Sub mnuCT_NhapGiaCong_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCT_NhapGiaCong_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCT_NhapGiaCong.Click
         Dim us1 As New Salesoft.usNhapGiaCong
 
         Try
@@ -305,7 +305,7 @@ Partial Public Class frmMain
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub mnuNhatKy_CongViec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuNhatKy_CongViec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNhatKy_CongViec.Click
         Dim us As New Website.usNewFeed
         Try
             If vt.Rong(clsSys.ConnectWebsite) Then
@@ -357,7 +357,7 @@ Partial Public Class frmMain
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub mnuTraCuu_KhachHang_HangHoa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuTraCuu_KhachHang_HangHoa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTraCuu_KhachHang_HangHoa.Click
         Dim us As New Salesoft.usTraCuuHang
         Try
             us.Init_Control(vt.ConnectionString, clsUs.iUsers)

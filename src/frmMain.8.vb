@@ -273,7 +273,7 @@ Partial Public Class frmMain
     ''' Opens sales detail for the current payroll month. If a sales-based payroll already exists
     ''' for that month, the user is first asked whether to recalculate.
     ''' </summary>
-    Private Sub ToolStripMenuItem14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem14.Click
         Dim c As New Salesoft.usBC_ChiTietBanHang
         Try
             Dim Thang As Integer = clsSys.iThangLuong
@@ -442,7 +442,7 @@ mnuPhanHeTaiChinh.MouseLeave
         End Try
     End Sub
 
-    Private Sub mnuTinhGiaTriXuat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuTinhGiaTriXuat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTinhGiaTriXuat.Click
         Try
             ' The control is created inside the Try, so a constructor failure is also reported.
             Dim c As New Salesoft.usTinhGiaTriXuat
@@ -453,7 +453,7 @@ mnuPhanHeTaiChinh.MouseLeave
         End Try
     End Sub
 
-    Private Sub mnuTongHop_DoanhSo_TheoThang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuTongHop_DoanhSo_TheoThang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTongHop_DoanhSo_TheoThang.Click
         Dim c As New Salesoft.usBanHang_TongHop_TheoThang
         Try
             c.Init_Control(vt.ConnectionString, clsUs.iUsers)
@@ -465,7 +465,7 @@ mnuPhanHeTaiChinh.MouseLeave
         End Try
     End Sub
 
-    Private Sub mnuBC_CanDoiTaiKhoan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuBC_CanDoiTaiKhoan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBC_CanDoiTaiKhoan.Click
         Try
             Dim c As New Salesoft.usBC_CanDoiTaiKhoan
             c.Init_Control(vt.ConnectionString, clsUs.iUsers)
@@ -475,7 +475,7 @@ mnuPhanHeTaiChinh.MouseLeave
         End Try
     End Sub
 
-    Private Sub mnuBC_KQKD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuBC_KQKD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBC_KQKD.Click
         Dim c As New Salesoft.usBC_KQKD
         Try
             c.Init_Control(vt.ConnectionString, clsUs.iUsers)
@@ -492,7 +492,7 @@ mnuPhanHeTaiChinh.MouseLeave
     ''' <summary>
     ''' The asset handlers report errors with ex.ToString, so the user sees the full exception text.
     ''' </summary>
-    Private Sub mnuDM_LoaiTS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDM_LoaiTS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDM_LoaiTS.Click
         Dim c As New Salesoft.usDM_LoaiHinhTS
         Try
             c.Init_control(vt.ConnectionString, clsUs.iUsers)
@@ -501,7 +501,7 @@ mnuPhanHeTaiChinh.MouseLeave
             vt.Msg1(ex.ToString)
         End Try
     End Sub
-    Private Sub mnuDM_NhomTS1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDM_NhomTS1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDM_NhomTS1.Click
         Dim c As New Salesoft.usDM_LoaiTS
         Try
             c.Init_Control(vt.ConnectionString, clsUs.iUsers)
@@ -512,7 +512,7 @@ mnuPhanHeTaiChinh.MouseLeave
         End Try
     End Sub
 
-    Private Sub mnuDM_NhomTS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDM_NhomTS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDM_NhomTS.Click
         Dim c As New Salesoft.usDM_NhomTS
         Try
             c.Init_Control(vt.ConnectionString, clsUs.iUsers)
@@ -522,7 +522,7 @@ mnuPhanHeTaiChinh.MouseLeave
         End Try
     End Sub
 
-    Private Sub mnuDM_TaiSan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDM_TaiSan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDM_TaiSan.Click
         Dim c As New Salesoft.usDM_TaiSan
         Try
             c.Init_Control(vt.ConnectionString, clsUs.iUsers)
@@ -532,7 +532,7 @@ mnuPhanHeTaiChinh.MouseLeave
         End Try
     End Sub
 
-    Private Sub mnuNhapMuaTaiSan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuNhapMuaTaiSan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNhapMuaTaiSan.Click
         Dim c As New Salesoft.usPhieuMuaTaiSan
         Try
             c.Init_Control(vt.ConnectionString, clsUs.iUsers)
@@ -542,7 +542,7 @@ mnuPhanHeTaiChinh.MouseLeave
         End Try
     End Sub
 
-    Private Sub mnuPhieuThanhLyTaiSan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPhieuThanhLyTaiSan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPhieuThanhLyTaiSan.Click
         Dim c As New Salesoft.usPhieuThanhLyTaiSan
         Try
             c.Init_Control(vt.ConnectionString, clsUs.iUsers)
@@ -552,7 +552,7 @@ mnuPhanHeTaiChinh.MouseLeave
         End Try
     End Sub
 
-    Private Sub mnuPhieuDanhGiaTaiSan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPhieuDanhGiaTaiSan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPhieuDanhGiaTaiSan.Click
         Dim c As New Salesoft.usPhieuDanhGiaTaiSan
         Try
             c.Init_Control(vt.ConnectionString, clsUs.iUsers)
@@ -561,7 +561,7 @@ mnuPhanHeTaiChinh.MouseLeave
             vt.Msg1(ex.ToString)
         End Try
     End Sub
-    Private Sub mnuBCGiaTriTaiSan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuBCGiaTriTaiSan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBCGiaTriTaiSan.Click
         Dim c As New Salesoft.usBaoCaoGiaTriTaiSan
         Try
             c.Init_Control(vt.ConnectionString, clsUs.iUsers)
@@ -571,7 +571,7 @@ mnuPhanHeTaiChinh.MouseLeave
         End Try
     End Sub
 
-    Private Sub mnuPhieuBanGiaoTaiSan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPhieuBanGiaoTaiSan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPhieuBanGiaoTaiSan.Click
         ' The handover form opens as a modal dialog instead of a tab, so the main window is
         ' blocked until it is closed.
         Dim frm As New Salesoft.frmPhieuBanGiaoTaiSan
@@ -586,7 +586,7 @@ mnuPhanHeTaiChinh.MouseLeave
 
 #Region "Báo cáo kế toán"
 
-    Private Sub mnuBC_CanDoiKeToan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuBC_CanDoiKeToan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBC_CanDoiKeToan.Click
         Try
             Dim c As New Salesoft.usBC_CanDoiKeToan
             c.Init_Control(vt.ConnectionString, clsUs.iUsers)

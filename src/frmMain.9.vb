@@ -9,7 +9,7 @@ Partial Public Class frmMain
     ''' Here the control is created inside Try, so a constructor failure is shown through vt.Msg1 as
     ''' well.
     ''' </summary>
-    Private Sub mnuDM_KT_TaiKhoan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDM_KT_TaiKhoan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDM_KT_TaiKhoan.Click
         Try
             Dim f As New usTaiKhoan
             f.Init_Control(vt.ConnectionString, clsUs.iUsers)
@@ -20,7 +20,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub mnuDM_Nhom_KM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDM_Nhom_KM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDM_Nhom_KM.Click
         Try
             Dim f As New usKhoanMuc
             ' bNhomKhoanMuc is set before Init_Control so the value is already in place while the
@@ -34,7 +34,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub mnuDM_TaiSan_NguonVon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDM_TaiSan_NguonVon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDM_TaiSan_NguonVon.Click
         ' This handler has no Try. An exception from creating or initialising usTaisan_NguonVon is
         ' not shown to the user and goes on to whatever raised the click.
         Dim f As New usTaisan_NguonVon
@@ -43,7 +43,7 @@ Partial Public Class frmMain
         AddNewTab(tab, f, "Tài sản & nguồn vốn")
     End Sub
 
-    Private Sub mnuBaoTriSuaChuaTS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuBaoTriSuaChuaTS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBaoTriSuaChuaTS.Click
         Try
             Dim f As New usPhieuSuaChuaTaiSan
             f.Init_Control(vt.ConnectionString, clsUs.iUsers)
@@ -53,7 +53,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub mnuDM_BangGia_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDM_BangGia_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDM_BangGia.Click
         ' The control is created before Try, so an exception from its constructor is not shown
         ' through vt.Msg1 and leaves the handler. The same holds in every handler that creates f
         ' above its Try.
@@ -79,7 +79,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub mnuPhieuXuatHH_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPhieuXuatHH_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPhieuXuatHH.Click
         Try
             ' The outer Catch only sees failures from constructing usBanHang_NoiBo or from the
             ' inner Catch itself, and it shows no message for them.

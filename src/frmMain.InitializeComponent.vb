@@ -4,12 +4,157 @@ Partial Class frmMain
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents mnuPhanHeKeToan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDM_LoaiTS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDM_NhomTS1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDM_NhomTS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDM_TaiSan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuNhapMuaTaiSan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPhieuBanGiaoTaiSan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPhieuDanhGiaTaiSan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBaoTriSuaChuaTS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPhieuThanhLyTaiSan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuKhauHao As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBCGiaTriTaiSan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDM_KT_TaiKhoan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDM_Nhom_KM As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDM_TaiSan_NguonVon As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBC_CanDoiTaiKhoan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBC_KQKD As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBC_CanDoiKeToan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuWeb_TruyCap As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuWebsite_TinhTrang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTraCuu_DonHang_OnLine As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPhieuXuatHH As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCombo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHangHoa_ComBo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHangHoa_ComBo1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDM_BangGia As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTongHop_DoanhSo_TheoThang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTraCuu_KhachHang_HangHoa As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuQLThe As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDM_SoLo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCT_XuatGiaCong As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCT_NhapGiaCong As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTinhGiaTriXuat As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuNhatKy_CongViec As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDM_ChucVu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDuyetChungTu As System.Windows.Forms.ToolStripMenuItem
 
     'NOTE: The following procedure is required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
+        ' Menu items of the frmMain jobs that had no item (their handlers are in frmMain.5 ... frmMain.12).
+        Me.mnuDM_LoaiTS = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDM_LoaiTS.Name = "mnuDM_LoaiTS"
+        Me.mnuDM_LoaiTS.Text = "Danh mục loại hình tài sản"
+        Me.mnuDM_NhomTS1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDM_NhomTS1.Name = "mnuDM_NhomTS1"
+        Me.mnuDM_NhomTS1.Text = "Danh mục loại tài sản"
+        Me.mnuDM_NhomTS = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDM_NhomTS.Name = "mnuDM_NhomTS"
+        Me.mnuDM_NhomTS.Text = "Danh mục nhóm tài sản"
+        Me.mnuDM_TaiSan = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDM_TaiSan.Name = "mnuDM_TaiSan"
+        Me.mnuDM_TaiSan.Text = "Danh mục tài sản"
+        Me.mnuNhapMuaTaiSan = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuNhapMuaTaiSan.Name = "mnuNhapMuaTaiSan"
+        Me.mnuNhapMuaTaiSan.Text = "Phiếu nhập mua tài sản"
+        Me.mnuPhieuBanGiaoTaiSan = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuPhieuBanGiaoTaiSan.Name = "mnuPhieuBanGiaoTaiSan"
+        Me.mnuPhieuBanGiaoTaiSan.Text = "Phiếu bàn giao tài sản"
+        Me.mnuPhieuDanhGiaTaiSan = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuPhieuDanhGiaTaiSan.Name = "mnuPhieuDanhGiaTaiSan"
+        Me.mnuPhieuDanhGiaTaiSan.Text = "Phiếu đánh giá tài sản"
+        Me.mnuBaoTriSuaChuaTS = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuBaoTriSuaChuaTS.Name = "mnuBaoTriSuaChuaTS"
+        Me.mnuBaoTriSuaChuaTS.Text = "Phiếu bảo trì, sửa chữa tài sản"
+        Me.mnuPhieuThanhLyTaiSan = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuPhieuThanhLyTaiSan.Name = "mnuPhieuThanhLyTaiSan"
+        Me.mnuPhieuThanhLyTaiSan.Text = "Phiếu thanh lý tài sản"
+        Me.mnuKhauHao = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuKhauHao.Name = "mnuKhauHao"
+        Me.mnuKhauHao.Text = "Tính khấu hao tài sản"
+        Me.mnuBCGiaTriTaiSan = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuBCGiaTriTaiSan.Name = "mnuBCGiaTriTaiSan"
+        Me.mnuBCGiaTriTaiSan.Text = "Báo cáo giá trị tài sản"
+        Me.mnuDM_KT_TaiKhoan = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDM_KT_TaiKhoan.Name = "mnuDM_KT_TaiKhoan"
+        Me.mnuDM_KT_TaiKhoan.Text = "Danh mục tài khoản"
+        Me.mnuDM_Nhom_KM = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDM_Nhom_KM.Name = "mnuDM_Nhom_KM"
+        Me.mnuDM_Nhom_KM.Text = "Danh mục nhóm khoản mục"
+        Me.mnuDM_TaiSan_NguonVon = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDM_TaiSan_NguonVon.Name = "mnuDM_TaiSan_NguonVon"
+        Me.mnuDM_TaiSan_NguonVon.Text = "Tài sản và nguồn vốn"
+        Me.mnuBC_CanDoiTaiKhoan = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuBC_CanDoiTaiKhoan.Name = "mnuBC_CanDoiTaiKhoan"
+        Me.mnuBC_CanDoiTaiKhoan.Text = "Báo cáo cân đối tài khoản"
+        Me.mnuBC_KQKD = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuBC_KQKD.Name = "mnuBC_KQKD"
+        Me.mnuBC_KQKD.Text = "Báo cáo kết quả kinh doanh"
+        Me.mnuBC_CanDoiKeToan = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuBC_CanDoiKeToan.Name = "mnuBC_CanDoiKeToan"
+        Me.mnuBC_CanDoiKeToan.Text = "Báo cáo cân đối kế toán"
+        Me.mnuWeb_TruyCap = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuWeb_TruyCap.Name = "mnuWeb_TruyCap"
+        Me.mnuWeb_TruyCap.Text = "Thống kê đăng nhập website"
+        Me.mnuWebsite_TinhTrang = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuWebsite_TinhTrang.Name = "mnuWebsite_TinhTrang"
+        Me.mnuWebsite_TinhTrang.Text = "Tình trạng hàng hóa trên website"
+        Me.mnuTraCuu_DonHang_OnLine = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuTraCuu_DonHang_OnLine.Name = "mnuTraCuu_DonHang_OnLine"
+        Me.mnuTraCuu_DonHang_OnLine.Text = "Đơn hàng online"
+        Me.mnuPhieuXuatHH = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuPhieuXuatHH.Name = "mnuPhieuXuatHH"
+        Me.mnuPhieuXuatHH.Text = "Phiếu xuất hàng hóa"
+        Me.mnuCombo = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuCombo.Name = "mnuCombo"
+        Me.mnuCombo.Text = "Gói khuyến mãi"
+        Me.mnuHangHoa_ComBo = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuHangHoa_ComBo.Name = "mnuHangHoa_ComBo"
+        Me.mnuHangHoa_ComBo.Text = "Hàng khuyến mãi"
+        Me.mnuHangHoa_ComBo1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuHangHoa_ComBo1.Name = "mnuHangHoa_ComBo1"
+        Me.mnuHangHoa_ComBo1.Text = "Gán hàng khuyến mãi"
+        Me.mnuDM_BangGia = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDM_BangGia.Name = "mnuDM_BangGia"
+        Me.mnuDM_BangGia.Text = "Danh mục bảng giá"
+        Me.mnuTongHop_DoanhSo_TheoThang = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuTongHop_DoanhSo_TheoThang.Name = "mnuTongHop_DoanhSo_TheoThang"
+        Me.mnuTongHop_DoanhSo_TheoThang.Text = "Tổng hợp doanh số theo tháng"
+        Me.mnuTraCuu_KhachHang_HangHoa = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuTraCuu_KhachHang_HangHoa.Name = "mnuTraCuu_KhachHang_HangHoa"
+        Me.mnuTraCuu_KhachHang_HangHoa.Text = "Khách hàng - Hàng hóa"
+        Me.mnuQLThe = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuQLThe.Name = "mnuQLThe"
+        Me.mnuQLThe.Text = "Quản lý thẻ"
+        Me.mnuDM_SoLo = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDM_SoLo.Name = "mnuDM_SoLo"
+        Me.mnuDM_SoLo.Text = "Danh mục số lô"
+        Me.mnuCT_XuatGiaCong = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuCT_XuatGiaCong.Name = "mnuCT_XuatGiaCong"
+        Me.mnuCT_XuatGiaCong.Text = "Xuất gia công"
+        Me.mnuCT_NhapGiaCong = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuCT_NhapGiaCong.Name = "mnuCT_NhapGiaCong"
+        Me.mnuCT_NhapGiaCong.Text = "Nhập gia công"
+        Me.mnuTinhGiaTriXuat = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuTinhGiaTriXuat.Name = "mnuTinhGiaTriXuat"
+        Me.mnuTinhGiaTriXuat.Text = "Giá trị hàng hóa"
+        Me.ToolStripMenuItem14 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuItem14.Name = "ToolStripMenuItem14"
+        Me.ToolStripMenuItem14.Text = "Chi tiết lương doanh số"
+        Me.mnuNhatKy_CongViec = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuNhatKy_CongViec.Name = "mnuNhatKy_CongViec"
+        Me.mnuNhatKy_CongViec.Text = "Nhật ký công việc"
+        Me.mnuDM_ChucVu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDM_ChucVu.Name = "mnuDM_ChucVu"
+        Me.mnuDM_ChucVu.Text = "Khai báo chức vụ"
+        Me.mnuDuyetChungTu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDuyetChungTu.Name = "mnuDuyetChungTu"
+        Me.mnuDuyetChungTu.Text = "Duyệt chứng từ"
         Me.mnuHeThong = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuDangNhap = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuDoiMatKhau = New System.Windows.Forms.ToolStripMenuItem()
@@ -578,7 +723,7 @@ Partial Class frmMain
         '
         'mnuQuanTriWebsite
         '
-        Me.mnuQuanTriWebsite.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuKetNoiWebsite, Me.mnuDongBoDuLieu, Me.mnuUploadData})
+        Me.mnuQuanTriWebsite.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuKetNoiWebsite, Me.mnuDongBoDuLieu, Me.mnuUploadData, Me.mnuWeb_TruyCap, Me.mnuWebsite_TinhTrang})
         Me.mnuQuanTriWebsite.Name = "mnuQuanTriWebsite"
         Me.mnuQuanTriWebsite.Text = "Website"
         '
@@ -817,14 +962,14 @@ Partial Class frmMain
         '
         'mnuBanHang
         '
-        Me.mnuBanHang.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuPhieuBanHang, Me.mnuPhieuDatHang, Me.mnuBaoGia, Me.mnuKMai, Me.mnuDM_HangLienKet, Me.mnuThanhToanKH, Me.mnuKPI_BanHang, Me.mnuGiaoNhan, Me.mnuDonHang_Website, Me.mnuSanTMDT, Me.ToolStripSeparator28, Me.mnuBanHang_BaoCao})
+        Me.mnuBanHang.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuPhieuBanHang, Me.mnuPhieuDatHang, Me.mnuBaoGia, Me.mnuKMai, Me.mnuCombo, Me.mnuHangHoa_ComBo, Me.mnuHangHoa_ComBo1, Me.mnuDM_HangLienKet, Me.mnuThanhToanKH, Me.mnuKPI_BanHang, Me.mnuGiaoNhan, Me.mnuDonHang_Website, Me.mnuTraCuu_DonHang_OnLine, Me.mnuSanTMDT, Me.ToolStripSeparator28, Me.mnuBanHang_BaoCao})
         Me.mnuBanHang.ForeColor = System.Drawing.Color.White
         Me.mnuBanHang.Name = "mnuBanHang"
         Me.mnuBanHang.Text = "Bán hàng"
         '
         'mnuPhieuBanHang
         '
-        Me.mnuPhieuBanHang.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuBanLe, Me.mnuBanBuon, Me.mnuBanNoiBo, Me.mnuHangTraLai})
+        Me.mnuPhieuBanHang.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuBanLe, Me.mnuBanBuon, Me.mnuBanNoiBo, Me.mnuPhieuXuatHH, Me.mnuHangTraLai})
         Me.mnuPhieuBanHang.Name = "mnuPhieuBanHang"
         Me.mnuPhieuBanHang.Text = "Phiếu bán hàng"
         '
@@ -855,7 +1000,7 @@ Partial Class frmMain
         '
         'mnuBaoGia
         '
-        Me.mnuBaoGia.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuBaoGia_KhachHang, Me.mnuBaoGiaTungKhachHang, Me.mnuBaoGiaHangHoa, Me.mnuBaoGiaMLK, Me.mnuBaoGiaChiNhanh, Me.ToolStripSeparator1, Me.mnuBangGiaBanHangHoa, Me.mnuDieuChinhGiaNhap, Me.ToolStripSeparator5, Me.mnuXayDungGiaBan})
+        Me.mnuBaoGia.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuBaoGia_KhachHang, Me.mnuBaoGiaTungKhachHang, Me.mnuBaoGiaHangHoa, Me.mnuBaoGiaMLK, Me.mnuBaoGiaChiNhanh, Me.mnuDM_BangGia, Me.ToolStripSeparator1, Me.mnuBangGiaBanHangHoa, Me.mnuDieuChinhGiaNhap, Me.ToolStripSeparator5, Me.mnuXayDungGiaBan})
         Me.mnuBaoGia.Name = "mnuBaoGia"
         Me.mnuBaoGia.Text = "Báo giá"
         '
@@ -975,7 +1120,7 @@ Partial Class frmMain
         '
         'mnuBanHang_BaoCao
         '
-        Me.mnuBanHang_BaoCao.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuChiTiet, Me.mnuBanHang_TongHop, Me.mnuBanHang_ChiTiet_DatHang, Me.mnuBC_TongHop_DatHang, Me.mnuBanHang_HangTraLai, Me.mnuBaoCao_InHoaDon, Me.mnuPhanTichDatHang, Me.mnuBC_PhanTichBanHang, Me.mnuBC_TH_BanHang_TheoNgay, Me.mnuBC_HangBanChay, Me.mnuBC_TH_BanHang_TheoThang, Me.ToolStripSeparator37, Me.mnuTH_ChungTu_TheoCuaHang, Me.mnuBC_CongNo_XNB, Me.mnuBaoCao_CongNo_ChungTu, Me.mnuKhachHang_CongNo})
+        Me.mnuBanHang_BaoCao.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuChiTiet, Me.mnuBanHang_TongHop, Me.mnuBanHang_ChiTiet_DatHang, Me.mnuBC_TongHop_DatHang, Me.mnuBanHang_HangTraLai, Me.mnuBaoCao_InHoaDon, Me.mnuPhanTichDatHang, Me.mnuBC_PhanTichBanHang, Me.mnuBC_TH_BanHang_TheoNgay, Me.mnuBC_HangBanChay, Me.mnuBC_TH_BanHang_TheoThang, Me.mnuTongHop_DoanhSo_TheoThang, Me.ToolStripSeparator37, Me.mnuTH_ChungTu_TheoCuaHang, Me.mnuBC_CongNo_XNB, Me.mnuBaoCao_CongNo_ChungTu, Me.mnuKhachHang_CongNo})
         Me.mnuBanHang_BaoCao.Name = "mnuBanHang_BaoCao"
         Me.mnuBanHang_BaoCao.Text = "Báo cáo bán hàng"
         '
@@ -1060,7 +1205,7 @@ Partial Class frmMain
         '
         'mnuQLKhachHang
         '
-        Me.mnuQLKhachHang.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHoSoKhachHang, Me.ToolStripSeparator36, Me.mnuDSKhachHang, Me.mnuQLGiaoDich, Me.mnuNhom_DoiTuong, Me.mnuDiaDanh})
+        Me.mnuQLKhachHang.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHoSoKhachHang, Me.ToolStripSeparator36, Me.mnuDSKhachHang, Me.mnuQLGiaoDich, Me.mnuTraCuu_KhachHang_HangHoa, Me.mnuQLThe, Me.mnuNhom_DoiTuong, Me.mnuDiaDanh})
         Me.mnuQLKhachHang.ForeColor = System.Drawing.Color.White
         Me.mnuQLKhachHang.Name = "mnuQLKhachHang"
         Me.mnuQLKhachHang.Text = "Khách hàng"
@@ -1096,7 +1241,7 @@ Partial Class frmMain
         '
         'mnuKho
         '
-        Me.mnuKho.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuKho_XNB, Me.mnuKho_NNB, Me.mnuKho_XuatHuy, Me.mnuKho_KiemKho, Me.mnuNhanKyGui, Me.mnuTinhGiaVon, Me.mnuKho_BaoCao})
+        Me.mnuKho.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuKho_XNB, Me.mnuKho_NNB, Me.mnuKho_XuatHuy, Me.mnuKho_KiemKho, Me.mnuDM_SoLo, Me.mnuCT_XuatGiaCong, Me.mnuCT_NhapGiaCong, Me.mnuNhanKyGui, Me.mnuTinhGiaVon, Me.mnuKho_BaoCao})
         Me.mnuKho.ForeColor = System.Drawing.Color.White
         Me.mnuKho.Name = "mnuKho"
         Me.mnuKho.Text = "Kho hàng"
@@ -1139,7 +1284,7 @@ Partial Class frmMain
         '
         'mnuTinhGiaVon
         '
-        Me.mnuTinhGiaVon.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuCK_TinhGiaVon_NhapTruoc, Me.mnuCK_TinhGiaVon_BinhQuan})
+        Me.mnuTinhGiaVon.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuCK_TinhGiaVon_NhapTruoc, Me.mnuCK_TinhGiaVon_BinhQuan, Me.mnuTinhGiaTriXuat})
         Me.mnuTinhGiaVon.Name = "mnuTinhGiaVon"
         Me.mnuTinhGiaVon.Text = "Tính giá vốn"
         '
@@ -1359,7 +1504,7 @@ Partial Class frmMain
         '
         'mnuNhanVien
         '
-        Me.mnuNhanVien.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuDanhSachNhanVien, Me.mnuDM_BoPhan, Me.mnuCongViec, Me.mnuCongTacPhi, Me.mnuTienLuong, Me.mnuNhanVien_BaoCao})
+        Me.mnuNhanVien.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuDanhSachNhanVien, Me.mnuDM_BoPhan, Me.mnuDM_ChucVu, Me.mnuCongViec, Me.mnuCongTacPhi, Me.mnuTienLuong, Me.mnuNhanVien_BaoCao})
         Me.mnuNhanVien.ForeColor = System.Drawing.Color.White
         Me.mnuNhanVien.Name = "mnuNhanVien"
         Me.mnuNhanVien.Text = "Nhân viên"
@@ -1376,7 +1521,7 @@ Partial Class frmMain
         '
         'mnuCongViec
         '
-        Me.mnuCongViec.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuNhanVien_CongViec, Me.mnuNhanVien_KhachHang_ChamSoc, Me.mnuNhanVien_KhachHang_QuanTam, Me.mnuNhanVien_TaiLieu})
+        Me.mnuCongViec.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuNhanVien_CongViec, Me.mnuNhatKy_CongViec, Me.mnuNhanVien_KhachHang_ChamSoc, Me.mnuNhanVien_KhachHang_QuanTam, Me.mnuNhanVien_TaiLieu})
         Me.mnuCongViec.Name = "mnuCongViec"
         Me.mnuCongViec.Text = "Công việc"
         '
@@ -1418,7 +1563,7 @@ Partial Class frmMain
         '
         'mnuTienLuong
         '
-        Me.mnuTienLuong.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuChamCong, Me.mnuPhuCap_KhauTru, Me.mnuKhauTru, Me.mnuBangLuong})
+        Me.mnuTienLuong.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuChamCong, Me.mnuPhuCap_KhauTru, Me.mnuKhauTru, Me.mnuBangLuong, Me.ToolStripMenuItem14})
         Me.mnuTienLuong.Name = "mnuTienLuong"
         Me.mnuTienLuong.Text = "Tiền lương"
         '
@@ -1565,7 +1710,7 @@ Partial Class frmMain
         '
         'mnuTaiSan
         '
-        Me.mnuTaiSan.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuTSThieu_ChoXuLy, Me.mnuBC_TaiSanThieu_ChoXuLy})
+        Me.mnuTaiSan.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuDM_LoaiTS, Me.mnuDM_NhomTS1, Me.mnuDM_NhomTS, Me.mnuDM_TaiSan, Me.mnuNhapMuaTaiSan, Me.mnuPhieuBanGiaoTaiSan, Me.mnuPhieuDanhGiaTaiSan, Me.mnuBaoTriSuaChuaTS, Me.mnuPhieuThanhLyTaiSan, Me.mnuKhauHao, Me.mnuBCGiaTriTaiSan, Me.mnuTSThieu_ChoXuLy, Me.mnuBC_TaiSanThieu_ChoXuLy})
         Me.mnuTaiSan.ForeColor = System.Drawing.Color.White
         Me.mnuTaiSan.Name = "mnuTaiSan"
         Me.mnuTaiSan.Text = "Tài sản"
@@ -1680,7 +1825,7 @@ Partial Class frmMain
         '
         'mnuPhanHeKeToan
         '
-        Me.mnuPhanHeKeToan.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuCanDoiKeToan, Me.mnuKetChuyenCuoiKy})
+        Me.mnuPhanHeKeToan.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuDM_KT_TaiKhoan, Me.mnuDM_Nhom_KM, Me.mnuDM_TaiSan_NguonVon, Me.mnuCanDoiKeToan, Me.mnuKetChuyenCuoiKy, Me.mnuBC_CanDoiTaiKhoan, Me.mnuBC_KQKD, Me.mnuBC_CanDoiKeToan})
         Me.mnuPhanHeKeToan.ForeColor = System.Drawing.Color.White
         Me.mnuPhanHeKeToan.Name = "mnuPhanHeKeToan"
         Me.mnuPhanHeKeToan.Text = "Kế toán"
@@ -1735,7 +1880,7 @@ Partial Class frmMain
         '
         'mnuTienIch
         '
-        Me.mnuTienIch.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHeThongCanhBao, Me.mnuGopChungTu, Me.mnuTI_DoiSo_ChungTu, Me.mnuDoiMa, Me.ToolStripMenuItem1, Me.mnuInMaVach, Me.mnuEmailMaketing})
+        Me.mnuTienIch.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHeThongCanhBao, Me.mnuGopChungTu, Me.mnuTI_DoiSo_ChungTu, Me.mnuDuyetChungTu, Me.mnuDoiMa, Me.ToolStripMenuItem1, Me.mnuInMaVach, Me.mnuEmailMaketing})
         Me.mnuTienIch.ForeColor = System.Drawing.Color.White
         Me.mnuTienIch.Name = "mnuTienIch"
         Me.mnuTienIch.Text = "Tiện ích"

@@ -168,6 +168,67 @@ Public Class JobTests
         CloseForms(Of frmControler)()
     End Sub
 
+    ' Jobs whose code had no menu item: the item frmMain's designer now places opens them in a tab.
+    <Theory>
+    <InlineData("mnuDM_LoaiTS", "Danh mục loại hình tài sản", "usDM_LoaiHinhTS")>
+    <InlineData("mnuDM_NhomTS1", "Danh mục loại tài sản", "usDM_LoaiTS")>
+    <InlineData("mnuDM_NhomTS", "Danh mục nhóm tài sản", "usDM_NhomTS")>
+    <InlineData("mnuDM_TaiSan", "Danh mục tài sản", "usDM_TaiSan")>
+    <InlineData("mnuNhapMuaTaiSan", "Phiếu nhập mua tài sản", "usPhieuMuaTaiSan")>
+    <InlineData("mnuPhieuDanhGiaTaiSan", "Phiếu đánh giá tài sản", "usPhieuDanhGiaTaiSan")>
+    <InlineData("mnuBaoTriSuaChuaTS", "Phiếu bảo trì,sửa chữa tài sản", "usPhieuSuaChuaTaiSan")>
+    <InlineData("mnuPhieuThanhLyTaiSan", "Phiếu thanh lý tài sản", "usPhieuThanhLyTaiSan")>
+    <InlineData("mnuKhauHao", "Tính khấu hao tài sản", "usKhauHao")>
+    <InlineData("mnuBCGiaTriTaiSan", "Báo cáo giá trị tài sản", "usBaoCaoGiaTriTaiSan")>
+    <InlineData("mnuDM_KT_TaiKhoan", "Danh mục tài khoản", "usTaiKhoan")>
+    <InlineData("mnuDM_Nhom_KM", "DM Nhóm khoản mục", "usKhoanMuc")>
+    <InlineData("mnuDM_TaiSan_NguonVon", "Tài sản & nguồn vốn", "usTaisan_NguonVon")>
+    <InlineData("mnuBC_CanDoiTaiKhoan", "Báo cáo cân đối tài khoản", "usBC_CanDoiTaiKhoan")>
+    <InlineData("mnuBC_KQKD", "Báo cáo kết quả kinh doanh", "usBC_KQKD")>
+    <InlineData("mnuBC_CanDoiKeToan", "Báo cáo cân đối kế toán", "usBC_CanDoiKeToan")>
+    <InlineData("mnuPhieuXuatHH", "Phiếu xuất hàng hóa", "usBanHang_NoiBo")>
+    <InlineData("mnuDM_BangGia", "Danh mục bảng giá", "usDM_BangGia")>
+    <InlineData("mnuTongHop_DoanhSo_TheoThang", "Tổng hợp bán hàng tháng", "usBanHang_TongHop_TheoThang")>
+    <InlineData("mnuTraCuu_KhachHang_HangHoa", "Khách hàng - Hàng Hóa", "usTraCuuHang")>
+    <InlineData("mnuQLThe", "QL Thẻ", "usQLThe")>
+    <InlineData("mnuDM_SoLo", "Danh mục Số lô", "usDM_SoLo")>
+    <InlineData("mnuCT_XuatGiaCong", "Xuất gia công", "usXuatGiaCong")>
+    <InlineData("mnuCT_NhapGiaCong", "Nhập gia công", "usNhapGiaCong")>
+    <InlineData("mnuTinhGiaTriXuat", "Giá trị hàng hóa", "usTinhGiaTriXuat")>
+    <InlineData("ToolStripMenuItem14", "chi tiết bán hàng", "usBC_ChiTietBanHang")>
+    <InlineData("mnuDM_ChucVu", "Khai báo chức vụ", "usChucVu")>
+    <InlineData("mnuDuyetChungTu", "Duyệt chứng từ", "usDuyetChungTu")>
+    Public Sub PlacedMenuItemOpensItsScreenInATab(ByVal sItem As String, ByVal sCaption As String, ByVal sType As String)
+        Click(sItem)
+        Assert.True(frm.tab.TabPages.Count = 1, Messages())
+        LastTab(sCaption, sType)
+    End Sub
+
+    ' The website jobs open on the website database of the setting (here a database on this machine).
+    <Theory>
+    <InlineData("mnuWeb_TruyCap", "Thống kê đăng nhập Website", "usTruyCap")>
+    <InlineData("mnuWebsite_TinhTrang", "Tình trạng hàng hóa", "usHangHoa_TinhTrang")>
+    <InlineData("mnuTraCuu_DonHang_OnLine", "Đơn hàng Online", "usDonHang_Website")>
+    <InlineData("mnuCombo", "Gói khuyến mãi", "usAddSanPhamKhuyenMai")>
+    <InlineData("mnuHangHoa_ComBo", "Hàng khuyến mãi", "usHangHoa_Combo")>
+    <InlineData("mnuHangHoa_ComBo1", "Gán hàng khuyến mãi", "usHangHoa_Combo_1Combo")>
+    <InlineData("mnuNhatKy_CongViec", "Nhật ký công việc", "usNewFeed")>
+    Public Sub WebsiteMenuItemOpensItsScreenOnTheWebsiteDatabase(ByVal sItem As String, ByVal sCaption As String, ByVal sType As String)
+        Start.clsSys.ConnectWebsite = fx.sConn.Replace(fx.sDatabase, fx.sDatabase & "Web")
+        Try
+            Click(sItem)
+            Assert.True(frm.tab.TabPages.Count = 1, Messages())
+            LastTab(sCaption, sType)
+        Finally
+            Start.clsSys.ConnectWebsite = ""
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AssetHandOverOpensItsDialog()
+        Assert.Equal(1, ClickModal(Of Salesoft.frmPhieuBanGiaoTaiSan)("mnuPhieuBanGiaoTaiSan"))
+    End Sub
+
     <Fact>
     Public Sub ReportBankOpensInsideTheMainWindowFromMenuAndToolButton()
         Click("mnuNganHangBaoCao")

@@ -175,6 +175,15 @@ Partial Public Class frmMain
         End Try
     End Sub
 
+    ''' <summary>The card tool button opens what the card menu item opens (mnuQLThe_Click highlights its menu item).</summary>
+    Private Sub tlsThe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsThe.Click
+        Try
+            mnuQLThe_Click(mnuQLThe, e)
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+
     Private Sub tlsHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsHelp.Click
         Dim frm As New about
         Try

@@ -342,6 +342,8 @@ Public Class JobTests
         LastTab("Theo dõi giá nhập", "usTheoDoiGiaNhap")
         Click("mnuBaoGiaTungKhachHang")
         LastTab("Bảng giá", "usQLBaoGia")
+        Click("tlsThe")
+        LastTab("QL Thẻ", "usQLThe")
     End Sub
 
     ''' <summary>The index of code sMa in DM_HangHoa ordered as the catalogue lists it (by Ma).</summary>

@@ -47,6 +47,8 @@ Partial Public Class frmMain
     Public Sub Load_Menu_DanhMuc()
         Try
             mnuBangDanhMuc.DropDownItems.Clear()
+            ' Nobody logged in (the start failed): no database to read the catalogues from.
+            If clsUs.iUsers = 0 Then Exit Sub
             Dim sSQL As String = "SELECT BiDanh,TenHienThi FROM HT_DanhMuc ORDER BY STT,BiDanh"
             Dim dt As DataTable = vt.GetTable(vt.ConnectionString, sSQL, "")
             If dt Is Nothing Then Exit Sub

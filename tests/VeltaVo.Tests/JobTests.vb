@@ -4,65 +4,30 @@
 Imports System.Data.SqlClient
 Imports VeltaVo
 
-''' <summary>A fresh database, the administrator logged in, message boxes answered from vt's queue.</summary>
-Public Class JobFixture
-    Public ReadOnly sConn As String
-    Public ReadOnly sDatabase As String
-
-    Public Sub New()
-        Vtsoft.VtS.TestAnswers = New Queue(Of Object)
-        sDatabase = "VeltaVoJobs" & Now.ToString("HHmmssfff")
-        sConn = "Data Source=" & Environment.GetEnvironmentVariable("VELTAVO_SQL") & ";Initial Catalog=" & sDatabase & ";User ID=sa;Password=sa;"
-        ' As Main.Load_Main and Us_Login.cmdOK_Click do it.
-        Start.myConnectionString = sConn
-        Start.clsConnect.Database = Start.vt.PasswordCode(sDatabase)
-        Start.cnn = New SqlConnection(sConn)
-        Start.cnn.Open()
-        Start.cmd = New SqlCommand()
-        Start.cmd.Connection = New SqlConnection(sConn)
-        Start.cmd.Connection.Open()
-        Start.vt.SetConnection(sConn)
-        Start.vt.ConnectionString = sConn
-        Start.clsSys.Load_SysParam(sConn)
-        Start.clsCT.Load_ChungTu(sConn, "", True)
-        Assert.True(Start.clsUs.F_DangNhap(sConn, "admin", "admin"))
-        Start.clsUs.Load_Users(sConn, Start.clsUs.iUsers)
-        Start.ss.Init_SaleSoft(sConn, Start.clsUs.iUsers)
-        Start.vt.iUser = Start.clsUs.iUsers
-        Start.vt.sUser = Start.clsUs.sTen
-        Start.clsSys.NgayHienTai = Today
-    End Sub
-
-    Public Sub Exec(ByVal sSQL As String, Optional ByVal sConnection As String = Nothing)
-        Using cn As New SqlConnection(If(sConnection, sConn))
-            cn.Open()
-            Using c As New SqlCommand(sSQL, cn)
-                c.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
-    Public Function Value(ByVal sSQL As String, Optional ByVal sConnection As String = Nothing) As Object
-        Using cn As New SqlConnection(If(sConnection, sConn))
-            cn.Open()
-            Using c As New SqlCommand(sSQL, cn)
-                Return c.ExecuteScalar()
-            End Using
-        End Using
-    End Function
-End Class
-
 Public Class JobTests
-    Implements IClassFixture(Of JobFixture)
-    Private ReadOnly fx As JobFixture
+    Implements IClassFixture(Of TestDb)
+    Private ReadOnly fx As TestDb
     Private ReadOnly frm As frmMain
 
-    Public Sub New(ByVal fixture As JobFixture)
-        fx = fixture
-        Vtsoft.VtS.TestAnswers.Clear()
-        Vtsoft.VtS.TestMessages.Clear()
+    Public Sub New(ByVal db As TestDb)
+        fx = db
+        fx.Activate()
         frm = New frmMain
     End Sub
+
+    ''' <summary>The connection string of another database of the SQL stand-in (created on first connect).</summary>
+    Private Function OtherDatabase(ByVal sSuffix As String) As String
+        Dim b As New SqlConnectionStringBuilder(fx.Conn)
+        b.InitialCatalog &= sSuffix
+        Return b.ConnectionString
+    End Function
+
+    Private Shared Function ValueIn(ByVal sConn As String, ByVal sSQL As String) As Object
+        Using cn As New SqlConnection(sConn), c As New SqlCommand(sSQL, cn)
+            cn.Open()
+            Return c.ExecuteScalar()
+        End Using
+    End Function
 
     Private Function Item(ByVal sItem As String) As ToolStripItem
         Return CType(GetType(frmMain).GetProperty(sItem, Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), ToolStripItem)
@@ -101,7 +66,7 @@ Public Class JobTests
     End Function
 
     Private Function Messages() As String
-        Return String.Join(" | ", Vtsoft.VtS.TestMessages)
+        Return fx.Messages
     End Function
 
     ''' <summary>Runs a click that shows a modal form of type T, closing that form once it is shown; the form's count.</summary>
@@ -214,7 +179,7 @@ Public Class JobTests
     <InlineData("mnuHangHoa_ComBo1", "Gán hàng khuyến mãi", "usHangHoa_Combo_1Combo")>
     <InlineData("mnuNhatKy_CongViec", "Nhật ký công việc", "usNewFeed")>
     Public Sub WebsiteMenuItemOpensItsScreenOnTheWebsiteDatabase(ByVal sItem As String, ByVal sCaption As String, ByVal sType As String)
-        Start.clsSys.ConnectWebsite = fx.sConn.Replace(fx.sDatabase, fx.sDatabase & "Web")
+        Start.clsSys.ConnectWebsite = OtherDatabase("Web")
         Try
             Click(sItem)
             Assert.True(frm.tab.TabPages.Count = 1, Messages())
@@ -348,7 +313,7 @@ Public Class JobTests
 
     ''' <summary>The index of code sMa in DM_HangHoa ordered as the catalogue lists it (by Ma).</summary>
     Private Function RowOf(ByVal sMa As String) As Integer
-        Dim dt As DataTable = Start.vt.GetTable(fx.sConn, "SELECT Ma FROM DM_HangHoa ORDER BY Ma", "")
+        Dim dt As DataTable = Start.vt.GetTable(fx.Conn, "SELECT Ma FROM DM_HangHoa ORDER BY Ma", "")
         For i As Integer = 0 To dt.Rows.Count - 1
             If dt.Rows(i)("Ma").ToString = sMa Then Return i
         Next
@@ -369,7 +334,7 @@ Public Class JobTests
         ' Merge ZJ-MOI into ZJ-GOP, through the catalogue named by its alias.
         Vtsoft.VtS.TestAnswers.Enqueue("DM_HangHoa")
         Vtsoft.VtS.TestAnswers.Enqueue(RowOf("ZJ-MOI"))
-        Dim dt As DataTable = Start.vt.GetTable(fx.sConn, "SELECT Ma FROM DM_HangHoa WHERE Ma<>'ZJ-MOI' ORDER BY Ma", "")
+        Dim dt As DataTable = Start.vt.GetTable(fx.Conn, "SELECT Ma FROM DM_HangHoa WHERE Ma<>'ZJ-MOI' ORDER BY Ma", "")
         Vtsoft.VtS.TestAnswers.Enqueue(dt.Rows.IndexOf(dt.Select("Ma='ZJ-GOP'")(0)))
         Vtsoft.VtS.TestAnswers.Enqueue(MsgBoxResult.Yes)
         Click("mnuTI_GopDanhMuc")
@@ -379,9 +344,8 @@ Public Class JobTests
 
     <Fact>
     Public Sub UploadSendsTickedItemsToTheCentralServerOfTheSetting()
-        Dim sCentral As String = fx.sConn.Replace(fx.sDatabase, fx.sDatabase & "TT")
-        fx.Exec("SELECT 1", sCentral)
-        fx.Exec("INSERT INTO HT_Registry (Khoa,GiaTri) VALUES ('Sys.ConnectCentral'," & Start.vt.InsSQL(sCentral, True) & ")")
+        Dim sCentral As String = OtherDatabase("TT")
+        fx.Exec("INSERT INTO HT_Registry (Khoa,GiaTri) VALUES ('Sys.ConnectCentral',@p0)", sCentral)
         fx.Exec("INSERT INTO HT_Registry (Khoa,GiaTri) VALUES ('IDDaiLy','7')")
         fx.Exec("INSERT INTO HT_Registry (Khoa,GiaTri) VALUES ('Sys.TranferData','SELECT UploadWeb AS OK,Ma,Ten,'''' AS NhomHang,'''' AS NuocSanXuat,'''' AS HangSanXuat,GiaLe,GiaSi,GiaNhap,Date1 AS NgayNhap FROM DM_HangHoa WHERE 1=1')")
         fx.Exec("INSERT INTO DM_HangHoa (Ma,Ten,GiaLe,UploadWeb,Date1) VALUES ('ZJ-UP','Gửi lên',5000,1,DATEADD(day,-1,GETDATE()))")
@@ -390,7 +354,7 @@ Public Class JobTests
         ' The button's own click (PerformClick needs a shown window).
         Dim btn As Control = us.Controls.Find("cmdChuyenXuong", True)(0)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(btn, New Object() {EventArgs.Empty})
-        Assert.True(CInt(fx.Value("SELECT COUNT(*) FROM DM_HangHoa WHERE Ma='ZJ-UP'", sCentral)) = 1, Messages())
-        Assert.Equal(7, CInt(fx.Value("SELECT IDDaiLy FROM DM_HangHoa WHERE Ma='ZJ-UP'", sCentral)))
+        Assert.True(CInt(ValueIn(sCentral, "SELECT COUNT(*) FROM DM_HangHoa WHERE Ma='ZJ-UP'")) = 1, Messages())
+        Assert.Equal(7, CInt(ValueIn(sCentral, "SELECT IDDaiLy FROM DM_HangHoa WHERE Ma='ZJ-UP'")))
     End Sub
 End Class

@@ -124,3 +124,140 @@ Public Class StartTests
         End Try
     End Sub
 End Class
+
+' The program's own parts that the first commit calls but did not hold (MdlSaleSoft, the financial drill-downs,
+' clsDanhMuc, frmMain's menu rights, catalogue menu and document-type settings), on a database of their own.
+Public Class ProgramPartsTests
+    Implements IClassFixture(Of TestDb)
+    Private ReadOnly db As TestDb
+
+    Public Sub New(ByVal fixture As TestDb)
+        db = fixture
+        db.Activate()
+    End Sub
+
+    <Fact>
+    Public Sub CustomerPriceIsTheLatestApprovedQuotationElseTheWholesalePrice()
+        db.Exec("INSERT INTO DM_HangHoa (Ma,Ten,GiaLe,GiaSi) VALUES ('G1',N'Giấy',12000,11000)")
+        db.Exec("INSERT INTO DM_KhachHang (Ma,Ten) VALUES ('KG1',N'Khách giá')")
+        Assert.Equal(11000.0, MdlSaleSoft.Get_DonGia_HangHoa("G1", "KG1"))
+        db.ChungTu("BG-G1", "BaoGia", #3/1/2024#, sKhachHang:="KG1", sHangHoa:="G1", dSoLuong:=1)
+        db.Exec("UPDATE SoCai_Detail SET DonGia=10500 WHERE Chung_Tu='BG-G1'")
+        Assert.Equal(11000.0, MdlSaleSoft.Get_DonGia_HangHoa("G1", "KG1"))
+        db.Exec("UPDATE SoCai SET TinhTrang=1 WHERE Chung_Tu='BG-G1'")
+        Assert.Equal(10500.0, MdlSaleSoft.Get_DonGia_HangHoa("G1", "KG1"))
+        db.ChungTu("BG-G2", "BaoGia", #3/5/2024#, sKhachHang:="KG1", sHangHoa:="G1", dSoLuong:=1)
+        db.Exec("UPDATE SoCai_Detail SET DonGia=10200 WHERE Chung_Tu='BG-G2'")
+        db.Exec("UPDATE SoCai SET TinhTrang=1 WHERE Chung_Tu='BG-G2'")
+        Assert.Equal(10200.0, MdlSaleSoft.Get_DonGia_HangHoa("G1", "KG1"))
+        Assert.Equal(11000.0, MdlSaleSoft.Get_DonGia_HangHoa("G1", "KHAC"))
+    End Sub
+
+    <Fact>
+    Public Sub CustomerCheckTellsWhatTheCustomerOwesAtTheDate()
+        db.Exec("INSERT INTO DM_KhachHang (Ma,Ten,DiaChi,DienThoai) VALUES ('KN1',N'Khách nợ',N'Hà Nội','0900')")
+        db.ChungTu("KN1-BL1", "HDBL", #4/1/2024#, dPsCo:=500000, sKhachHang:="KN1")
+        db.ChungTu("KN1-BL2", "HDBL", #4/10/2024#, dPsCo:=200000, sKhachHang:="KN1")
+        MdlSaleSoft.KiemTra_ThongTin_KhachHang("KN1", #4/5/2024#)
+        Assert.Contains("Khách nợ", db.Messages)
+        Assert.Contains("0900", db.Messages)
+        Assert.Contains(Start.vt.FormatNumber1(500000.0, 0), db.Messages)
+        Assert.DoesNotContain(Start.vt.FormatNumber1(700000.0, 0), db.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub OrderWorkTableHoldsOrderLinesWithTheDeliveredQuantity()
+        db.Exec("INSERT INTO DM_HangHoa (Ma,Ten) VALUES ('D1',N'Đèn')")
+        db.ChungTu("DH-1", "PhieuDatHang", #5/2/2024#, sKhachHang:="KD1", sHangHoa:="D1", dSoLuong:=10)
+        db.ChungTu("DH-OLD", "PhieuDatHang", #4/2/2024#, sKhachHang:="KD1", sHangHoa:="D1", dSoLuong:=7)
+        db.ChungTu("DH-1-BB", "HDBB", #5/3/2024#, sKhachHang:="KD1", sHangHoa:="D1", dSoLuong:=4)
+        db.Exec("UPDATE SoCai SET PhieuDatHang='DH-1' WHERE Chung_Tu='DH-1-BB'")
+        Dim sTable As String = MdlSaleSoft.CreatTable_DonDatHang(#5/1/2024#, #5/31/2024#, "")
+        Assert.False(String.IsNullOrEmpty(sTable), db.Messages)
+        Dim dt As DataTable = db.Table("SELECT Chung_Tu,HangHoa,So_Luong,SL_DaGiao FROM " & sTable)
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal("DH-1", dt.Rows(0)("Chung_Tu"))
+        Assert.Equal(10.0, CDbl(dt.Rows(0)("So_Luong")))
+        Assert.Equal(4.0, CDbl(dt.Rows(0)("SL_DaGiao")))
+    End Sub
+
+    <Fact>
+    Public Sub CashWorkTableStartsWithTheOpeningBalance()
+        db.ChungTu("QT-1", "PhieuThu", #6/1/2024#, dPsNo:=300000)
+        db.ChungTu("QT-2", "PhieuThu", #6/10/2024#, dPsNo:=100000)
+        db.ChungTu("QC-1", "PhieuChi", #6/12/2024#, dPsCo:=40000)
+        Dim sTable As String = MdlSaleSoft.CreatTable_QuiTienMat(#6/5/2024#, #6/30/2024#)
+        Assert.False(String.IsNullOrEmpty(sTable), db.Messages)
+        Dim dt As DataTable = db.Table("SELECT Chung_Tu,TenChungTu,Thu,Chi FROM " & sTable & " ORDER BY Ngay,Chung_Tu")
+        Assert.Equal(3, dt.Rows.Count)
+        Assert.Equal("Tồn đầu kỳ", dt.Rows(0)("TenChungTu"))
+        Assert.Equal(300000.0, CDbl(dt.Rows(0)("Thu")))
+        Assert.Equal(100000.0, CDbl(dt.Rows(1)("Thu")))
+        Assert.Equal(40000.0, CDbl(dt.Rows(2)("Chi")))
+    End Sub
+
+    <Fact>
+    Public Sub FinancialDrillDownsListBankBalancesAndOpenDebts()
+        db.Exec("INSERT INTO DM_NganHang (Ma,Ten) VALUES ('VCB',N'Ngân hàng A')")
+        db.ChungTu("NH-1", "BaoCo", #7/1/2024#, dPsNo:=900000, sNganHang:="VCB")
+        db.ChungTu("NH-2", "BaoNo", #7/2/2024#, dPsCo:=150000, sNganHang:="VCB")
+        db.ChungTu("NH-3", "BaoCo", #7/20/2024#, dPsNo:=50000, sNganHang:="VCB")
+        Dim frm As New TI_TienTon_NganHang
+        frm.dtpNgay.Value = #7/10/2024#
+        db.Show(frm)
+        Dim dt As DataTable = CType(frm.grd.DataSource, DataTable)
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal(750000.0, CDbl(dt.Rows(0)("SoTien")))
+        Assert.Contains(Start.vt.FormatNumber1(750000.0, 0), frm.lblTong.Text)
+
+        db.Exec("INSERT INTO DM_KhachHang (Ma,Ten) VALUES ('KT1',N'Khách thu')")
+        db.ChungTu("KT1-BL", "HDBL", #7/3/2024#, dPsCo:=80000, sKhachHang:="KT1")
+        db.ChungTu("KT1-MH", "HDMH", #7/3/2024#, dPsNo:=60000, sKhachHang:="KT1")
+        Dim frmThu As New TI_ChungTu_PhaiThu
+        frmThu.dtpNgay.Value = #7/10/2024#
+        db.Show(frmThu)
+        Dim dtThu As DataTable = CType(frmThu.grd.DataSource, DataTable)
+        Assert.Contains(dtThu.Rows.Cast(Of DataRow), Function(r) CStr(r("Chung_Tu")) = "KT1-BL" AndAlso CDbl(r("ConLai")) = 80000)
+        Dim frmTra As New TI_ChungTu_PhaiTra
+        frmTra.dtpNgay.Value = #7/10/2024#
+        db.Show(frmTra)
+        Dim dtTra As DataTable = CType(frmTra.grd.DataSource, DataTable)
+        Assert.Contains(dtTra.Rows.Cast(Of DataRow), Function(r) CStr(r("Chung_Tu")) = "KT1-MH" AndAlso CDbl(r("ConLai")) = 60000)
+        Assert.DoesNotContain(dtTra.Rows.Cast(Of DataRow), Function(r) CStr(r("Chung_Tu")) = "KT1-BL")
+    End Sub
+
+    <Fact>
+    Public Sub CatalogueRightsMenuRightsAndDocumentTypeSettings()
+        db.Exec("UPDATE HT_DanhMuc SET QuyenThemMoi=',2,',QuyenSua=',2,3,' WHERE BiDanh='DM_ChucVu'")
+        Dim dm As New clsDanhMuc
+        dm.Load_Data("DM_ChucVu")
+        Assert.Equal(",2,", dm.QuyenThemMoi)
+        Assert.Equal(",2,3,", dm.QuyenSua)
+
+        Dim frm As New frmMain
+        Try
+            Start.clsUs.sCamChucNang = "#mnuKho_KiemKho#mnuQui_BaoCao#"
+            frm.Load_PhanQuyen()
+            Assert.False(frm.mnuKho_KiemKho.Available)
+            Assert.False(frm.mnuQui_BaoCao.Available)
+            Assert.True(frm.mnuKho_XuatHuy.Available)
+
+            frm.Load_Menu_DanhMuc()
+            Dim lstTen As New List(Of String)
+            For Each it As ToolStripItem In frm.mnuBangDanhMuc.DropDownItems
+                lstTen.Add(it.Text)
+            Next
+            Assert.Contains("Danh mục hàng hóa", lstTen)
+            Assert.Contains("Danh mục chức vụ", lstTen)
+
+            db.Exec("UPDATE DM_ChungTu SET OK=0 WHERE LoaiCT='HDBB'")
+            frm.Load_CauHinhChungTu()
+            Assert.False(frm.mnuBanBuon.Available)
+            Assert.True(frm.mnuBanLe.Available)
+        Finally
+            db.Exec("UPDATE DM_ChungTu SET OK=1 WHERE LoaiCT='HDBB'")
+            Start.clsUs.sCamChucNang = ""
+            frm.Dispose()
+        End Try
+    End Sub
+End Class

@@ -108,6 +108,17 @@ Public Class StartTests
             Assert.Same(frm, rb.MdiParent)
             Assert.True(rb.Visible)
             Assert.DoesNotContain("Không đăng nhập thành công", String.Join(vbLf, Vtsoft.VtS.TestMessages))
+
+            ' Log in again from the menu: the window still takes input and the catalogue menu is rebuilt.
+            bLogin = False
+            dtHetGio = Now.AddSeconds(60)
+            tmr.Start()
+            frm.mnuDangNhap.PerformClick()
+            tmr.Stop()
+            Assert.True(bLogin, "the login dialog was not shown again")
+            Assert.Equal(1, Start.clsUs.iUsers)
+            Assert.True(XEnabled(frm), "the main window does not take input after logging in again")
+            Assert.Equal(2, frm.mnuBangDanhMuc.DropDownItems.Count)
         Finally
             tmr.Dispose()
             Try

@@ -123,11 +123,13 @@ Public Class Us_Login
                 ' sQuyenPhienBan blocks the login.
                 If InStr(clsUs.sQuyenPhienBan, sAppName, CompareMethod.Text) > 0 Then
                     vt.Msg("Bạn không được phân quyền chạy phiên bản " & sAppName, 1)
+                    clsUs.iUsers = 0
                     Exit Sub
                 End If
             End If
             If clsUs.bDaXoa Then
                 vt.Msg("Người dùng " & vt.Squarebracket(clsUs.sTen) & " đã bị khóa")
+                clsUs.iUsers = 0
                 Exit Sub
             End If
             ss.Init_SaleSoft(vt.ConnectionString, clsUs.iUsers)

@@ -138,7 +138,6 @@ Public Class usChucVu
             If InStr(clsDM.QuyenThemMoi, "," & clsUs.IDQuyen & ",") > 0 Or ss.CoQuyen(False) Then cmdNew.Enabled = True Else cmdNew.Enabled = False
             If InStr(clsDM.QuyenSua, "," & clsUs.IDQuyen & ",") > 0 Or ss.CoQuyen(False) Then colSua.Visible = True Else colSua.Visible = False
             If InStr(clsDM.QuyenXoa, "," & clsUs.IDQuyen & ",") > 0 Or ss.CoQuyen(False) Then colXoa.Visible = True Else colXoa.Visible = False
-            clsDM = Nothing
         Catch ex As Exception
             vt.Msg1(ex.Message)
         End Try

@@ -51,7 +51,7 @@ Public Class usChuyenHang
             End If
             Dim sSQL As String
             sSQL = sSQL1
-            If vt.Rong(sWhere) = False Then sSQL += vbCr & "AND " & sWhere
+            If vt.Rong(sWhere) = False Then sSQL += vbCr & IIf(InStr(sSQL1, "WHERE", CompareMethod.Text) > 0, "AND ", "WHERE ") & sWhere
             vt.Load_Data_Grid(grd, sSQL, "ChuyenHang", vt.ConnectionString)
         Catch ex As Exception
             vt.Msg1(ex.Message)

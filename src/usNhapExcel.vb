@@ -499,10 +499,12 @@ Public Class usNhapExcel
             Next
 
             ' Setting cmd to Nothing makes Save_Data open a fresh connection on the next run.
-            cmd.Connection.Close()
-            cmd.Connection.Dispose()
-            cmd.Dispose()
-            cmd = Nothing
+            If Not cmd Is Nothing Then
+                cmd.Connection.Close()
+                cmd.Connection.Dispose()
+                cmd.Dispose()
+                cmd = Nothing
+            End If
             ' Saves the mapping under the chosen marketplace so GetSourceExcel can restore it next
             ' time.
             If Not vt.Rong(cboTMDT.Value) Then

@@ -110,8 +110,6 @@ Public Class ChucVuTests
         Assert.False(us.colSua.Visible)
         Assert.False(us.colXoa.Visible)
         db.Exec("UPDATE HT_DanhMuc SET QuyenThemMoi=NULL,QuyenSua=',2,' WHERE BiDanh='DM_ChucVu'")
-        ' KiemTraQuyen left the shared clsDM Nothing (usChucVu.vb:141): without a new one the second screen keeps every right.
-        Start.clsDM = New clsDanhMuc
         us = Open()
         Assert.False(us.cmdNew.Enabled)
         Assert.True(us.colSua.Visible)

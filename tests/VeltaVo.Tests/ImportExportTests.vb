@@ -54,13 +54,11 @@ Public Class ImportExportTests
         Assert.Equal(5000.0, CDbl(dt.Rows(0)("Phi_GiaoDich")) + CDbl(dt.Rows(1)("Phi_GiaoDich")))
         Assert.Equal(sCols.Replace(",", "#"), db.Value("SELECT ArrField FROM DM_TMDT WHERE Ma='SHOPEE'"))
 
-        ' A new screen of the same marketplace takes the saved pairing; a known order line is updated, not added.
+        ' A second run on the same screen that only updates a known order line: updated, not added, no error.
         Vtsoft.VtS.TestMessages.Clear()
-        us = New usNhapExcel With {.SanTMDT = "SHOPEE", .TinhTrangNhap = "0"}
-        db.Show(us)
-        us.Init_Control(db.Conn)
         Import(us, Workbook(sCols, New Object() {"O2", "Mũ", "Đen", "2024-05-07 09:30", 25000.0, 2.0, 1000.0}), False)
         Assert.Contains("thành công 1 đơn hàng", db.Messages)
+        Assert.DoesNotContain("lỗi", db.Messages)
         Assert.Equal(3, CInt(db.Value("SELECT COUNT(*) FROM SoCai_TMDT")))
         Assert.Equal(50000.0, CDbl(db.Value("SELECT TienHang FROM SoCai_TMDT WHERE MaDonHang='O2'")))
     End Sub

@@ -39,6 +39,7 @@ Public Class LoginTests
         frm.txtUserName.Text = "khoa" : frm.txtPassword.Text = "khoa"
         frm.cmdOK.PerformClick()
         Assert.Contains("[Bị khóa] đã bị khóa", db.Messages)
+        Assert.Equal(0, Start.clsUs.iUsers)
         Assert.False(frm.IsDisposed)
         Assert.False(Start.ss.CoQuyen(False))
         Assert.Equal(0, CInt(db.Value("SELECT COUNT(*) FROM HT_NhatKy")))

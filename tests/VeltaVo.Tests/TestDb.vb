@@ -38,8 +38,6 @@ Public Class TestDb
         Start.vt.ConnectionString = Conn
         Start.clsSys.Load_SysParam(Conn)
         Start.clsSys.NgayHienTai = Today
-        ' usChucVu.KiemTraQuyen sets the shared clsDM to Nothing; each test starts with it as Start made it.
-        If Start.clsDM Is Nothing Then Start.clsDM = New clsDanhMuc
         Login("admin", "admin")
     End Sub
 

@@ -41,15 +41,16 @@ Partial Public Class frmMain
         Me.Load_Menu_DanhMuc()
     End Sub
     ''' <summary>
-    ''' Fills "Danh mục" (mnuBangDanhMuc) with one item per catalogue of HT_DanhMuc; a click
-    ''' opens the catalogue (Vtsoft.usDanhMuc with that BiDanh) in a new tab.
+    ''' Fills "Danh mục" (mnuBangDanhMuc) with one item per catalogue of HT_DanhMuc that is not a
+    ''' system one; a click opens the catalogue (Vtsoft.usDanhMuc with that BiDanh) in a new tab.
+    ''' The system catalogues open from mnuDanhMuc (HT_DanhMuc) and mnuHT_ChungTu (DM_ChungTu).
     ''' </summary>
     Public Sub Load_Menu_DanhMuc()
         Try
             mnuBangDanhMuc.DropDownItems.Clear()
             ' Nobody logged in (the start failed): no database to read the catalogues from.
             If clsUs.iUsers = 0 Then Exit Sub
-            Dim sSQL As String = "SELECT BiDanh,TenHienThi FROM HT_DanhMuc ORDER BY STT,BiDanh"
+            Dim sSQL As String = "SELECT BiDanh,TenHienThi FROM HT_DanhMuc WHERE HeThong=0 ORDER BY STT,BiDanh"
             Dim dt As DataTable = vt.GetTable(vt.ConnectionString, sSQL, "")
             If dt Is Nothing Then Exit Sub
             For Each r As DataRow In dt.Rows
@@ -65,7 +66,7 @@ Partial Public Class frmMain
             vt.Msg1(ex.Message)
         End Try
     End Sub
-    Private Sub mnuBangDanhMuc_Item_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuBangDanhMuc_Item_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDanhMuc.Click, mnuHT_ChungTu.Click
         Try
             Dim mnu As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
             Dim us As New Vtsoft.usDanhMuc

@@ -571,6 +571,7 @@ Partial Class frmMain
         '
         Me.mnuHT_ChungTu.Name = "mnuHT_ChungTu"
         Me.mnuHT_ChungTu.Text = "Cấu hình chứng từ"
+        Me.mnuHT_ChungTu.Tag = "DM_ChungTu"
         '
         'mnuHT_ChuoiCuaHang
         '
@@ -591,6 +592,7 @@ Partial Class frmMain
         '
         Me.mnuDanhMuc.Name = "mnuDanhMuc"
         Me.mnuDanhMuc.Text = "Định nghĩa danh mục"
+        Me.mnuDanhMuc.Tag = "HT_DanhMuc"
         '
         'mnuBangDanhMuc
         '

@@ -96,6 +96,10 @@ INSERT INTO HT_DanhMuc (STT,BiDanh,TenBang,TenHienThi,TruongKhoa,TruongSapXep,Tr
 GO
 INSERT INTO HT_DanhMuc (STT,BiDanh,TenBang,TenHienThi,TruongKhoa,TruongSapXep,TruongTimKiem,HeThong) VALUES (2,N'DM_ChucVu',N'DM_ChucVu',N'Danh mục chức vụ',N'Ma',N'ViTri',N'Ten',0)
 GO
+INSERT INTO HT_DanhMuc (STT,BiDanh,TenBang,TenHienThi,TruongKhoa,TruongSapXep,TruongTimKiem,HeThong) VALUES (90,N'HT_DanhMuc',N'HT_DanhMuc',N'Định nghĩa danh mục',N'BiDanh',N'STT',N'TenHienThi',1)
+GO
+INSERT INTO HT_DanhMuc (STT,BiDanh,TenBang,TenHienThi,TruongKhoa,TruongSapXep,TruongTimKiem,HeThong) VALUES (91,N'DM_ChungTu',N'DM_ChungTu',N'Cấu hình chứng từ',N'LoaiCT',N'LoaiCT',N'Ten',1)
+GO
 INSERT INTO HT_DanhMuc_ChiTiet (BiDanh,Truong,KieuDuLieu,STT,TenHienThi) VALUES (N'DM_HangHoa',N'Ma',N'nvarchar',1,N'Mã hàng')
 GO
 INSERT INTO HT_DanhMuc_ChiTiet (BiDanh,Truong,KieuDuLieu,STT,TenHienThi) VALUES (N'DM_HangHoa',N'Ten',N'nvarchar',2,N'Tên hàng')

@@ -169,6 +169,17 @@ Public Class JobTests
         LastTab(sCaption, sType)
     End Sub
 
+    ' The system catalogues (the catalogue definitions and the document types) open in the catalogue screen.
+    <Fact>
+    Public Sub SystemCatalogueMenusOpenTheirCatalogue()
+        Click("mnuDanhMuc")
+        Dim us As Vtsoft.usDanhMuc = CType(LastTab("Định nghĩa danh mục", "usDanhMuc"), Vtsoft.usDanhMuc)
+        Assert.Contains(CType(us.grd.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) CStr(r("BiDanh")) = "DM_HangHoa")
+        Click("mnuHT_ChungTu")
+        us = CType(LastTab("Cấu hình chứng từ", "usDanhMuc"), Vtsoft.usDanhMuc)
+        Assert.Contains(CType(us.grd.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) CStr(r("LoaiCT")) = "CDKT")
+    End Sub
+
     ' The website jobs open on the website database of the setting (here a database on this machine).
     <Theory>
     <InlineData("mnuWeb_TruyCap", "Thống kê đăng nhập Website", "usTruyCap")>

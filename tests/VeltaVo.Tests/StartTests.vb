@@ -260,6 +260,7 @@ Public Class ProgramPartsTests
             Next
             Assert.Contains("Danh mục hàng hóa", lstTen)
             Assert.Contains("Danh mục chức vụ", lstTen)
+            Assert.DoesNotContain("Cấu hình chứng từ", lstTen)
 
             db.Exec("UPDATE DM_ChungTu SET OK=0 WHERE LoaiCT='HDBB'")
             frm.Load_CauHinhChungTu()

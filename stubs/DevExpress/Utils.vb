@@ -1,7 +1,38 @@
 ' Replaces DevExpress.Utils and DevExpress.Data (DevExpress WinForms, not available here):
-' the enums, appearance objects and format settings the screens use, on System.Windows.Forms.
+' the enums, appearance objects and format settings the screens use, on System.Windows.Forms; also the
+' collection base the grid, band and tab collections share.
+Imports System.Collections.ObjectModel
 
 Namespace DevExpress.Utils
+
+    ''' <summary>The parts of an owner (columns, bands, pages, sort entries): Add and AddRange skip Nothing and
+    ''' items already in; Added and Removed tell the owner.</summary>
+    Public MustInherit Class PartCollection(Of T As Class)
+        Inherits Collection(Of T)
+
+        Public Sub AddRange(ByVal items As T())
+            For Each x As T In items
+                Add(x)
+            Next
+        End Sub
+
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As T)
+            If item Is Nothing OrElse Contains(item) Then Return
+            MyBase.InsertItem(index, item)
+            Added(item)
+        End Sub
+
+        Protected Overrides Sub RemoveItem(ByVal index As Integer)
+            Dim item As T = Me(index)
+            MyBase.RemoveItem(index)
+            Removed(item, index)
+        End Sub
+
+        Protected MustOverride Sub Added(ByVal item As T)
+
+        Protected Overridable Sub Removed(ByVal item As T, ByVal index As Integer)
+        End Sub
+    End Class
 
     Public Enum DefaultBoolean
         [True] = 0
@@ -11,23 +42,18 @@ Namespace DevExpress.Utils
 
     Public Enum FormatType
         None = 0
-        Numeric = 1
         DateTime = 2
         Custom = 3
     End Enum
 
     Public Enum HorzAlignment
         [Default] = 0
-        Near = 1
         Center = 2
-        Far = 3
     End Enum
 
     Public Enum VertAlignment
         [Default] = 0
-        Top = 1
         Center = 2
-        Bottom = 3
     End Enum
 
     ''' <summary>Display format of a column or editor: FormatString is either composite ("{0:n0}") or a plain pattern ("dd/MM/yyyy").</summary>
@@ -35,17 +61,16 @@ Namespace DevExpress.Utils
         Public Property FormatString As String = ""
         Public Property FormatType As FormatType = FormatType.None
 
-        Public Function GetDisplayText(ByVal value As Object) As String
+        ''' <summary>The value as text in sFmt ("" for Nothing or DBNull; the plain text when sFmt does not fit the value).</summary>
+        Friend Shared Function Apply(ByVal sFmt As String, ByVal value As Object) As String
             If value Is Nothing OrElse IsDBNull(value) Then Return ""
-            Dim sFmt As String = FormatString
-            If String.IsNullOrEmpty(sFmt) OrElse FormatType = FormatType.None Then Return Convert.ToString(value)
+            If String.IsNullOrEmpty(sFmt) Then Return Convert.ToString(value)
             Try
                 If sFmt.Contains("{0") Then Return String.Format(sFmt, value)
                 If TypeOf value Is IFormattable Then Return DirectCast(value, IFormattable).ToString(sFmt, Nothing)
-                Return Convert.ToString(value)
             Catch ex As Exception
-                Return Convert.ToString(value)
             End Try
+            Return Convert.ToString(value)
         End Function
     End Class
 
@@ -109,10 +134,9 @@ Namespace DevExpress.Utils
         Inherits AppearanceObject
     End Class
 
+    ''' <summary>Only passed to the EditorButton constructor, which keeps nothing of it.</summary>
     Public Class KeyShortcut
-        Public ReadOnly Property Key As Keys
         Public Sub New(ByVal key As Keys)
-            Me.Key = key
         End Sub
     End Class
 
@@ -126,16 +150,11 @@ Namespace DevExpress.Data
     Public Enum SummaryItemType
         None = 0
         Sum = 1
-        Min = 2
-        Max = 3
-        Count = 4
-        Average = 5
     End Enum
 
     Public Enum ColumnSortOrder
         None = 0
         Ascending = 1
-        Descending = 2
     End Enum
 
     Public Class SelectionChangedEventArgs
@@ -143,15 +162,5 @@ Namespace DevExpress.Data
     End Class
 
     Public Delegate Sub SelectionChangedEventHandler(ByVal sender As Object, ByVal e As SelectionChangedEventArgs)
-
-End Namespace
-
-Namespace DevExpress.LookAndFeel
-
-    ' Imported by RibbonMainForm; nothing of it is used.
-    Public Enum LookAndFeelStyle
-        Flat = 0
-        Skin = 1
-    End Enum
 
 End Namespace

@@ -10,7 +10,6 @@ Namespace DevExpress.XtraBars
         Public Property Caption As String = ""
         Public Property Id As Integer
         Public Property Name As String = ""
-        Public Property Glyph As Image
         Public Property LargeGlyph As Image
     End Class
 
@@ -28,9 +27,6 @@ Namespace DevExpress.XtraBars
 
         Public Property Name As String = ""
         Public Property Ribbon As Ribbon.RibbonControl
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(ByVal container As IContainer)
             If container IsNot Nothing Then container.Add(Me)
@@ -135,9 +131,6 @@ Namespace DevExpress.XtraBars.Ribbon
     Public Class ApplicationMenu
         Inherits PopupMenu
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal container As IContainer)
             MyBase.New(container)
         End Sub
@@ -158,15 +151,11 @@ Namespace DevExpress.XtraBars.Alerter
     End Class
 
     ''' <summary>Shows a small notice window (caption in bold, then the text) at the bottom right of the
-    ''' owner's screen; it closes itself after AutoCloseDelay milliseconds or on click.</summary>
+    ''' owner's screen, above those still shown; it closes itself after 7 seconds or on click.</summary>
     Public Class AlertControl
         Inherits Component
 
-        Public Property AutoCloseDelay As Integer = 7000
-        Public ReadOnly Property AlertForms As New List(Of Form)
-
-        Public Sub New()
-        End Sub
+        Private ReadOnly lstForms As New List(Of Form)
 
         Public Sub New(ByVal container As IContainer)
             If container IsNot Nothing Then container.Add(Me)
@@ -186,8 +175,8 @@ Namespace DevExpress.XtraBars.Alerter
             frm.Controls.Add(lblText)
             frm.Controls.Add(lblCaption)
             Dim scr As Rectangle = If(owner IsNot Nothing, Screen.FromControl(owner), Screen.PrimaryScreen).WorkingArea
-            frm.Location = New Point(scr.Right - frm.Width - 8, scr.Bottom - frm.Height - 8 - AlertForms.Count * (frm.Height + 4))
-            Dim tmr As New Timer With {.Interval = Math.Max(AutoCloseDelay, 1)}
+            frm.Location = New Point(scr.Right - frm.Width - 8, scr.Bottom - frm.Height - 8 - lstForms.Count * (frm.Height + 4))
+            Dim tmr As New Timer With {.Interval = 7000}
             AddHandler tmr.Tick, Sub(s, e)
                                      tmr.Stop()
                                      frm.Close()
@@ -195,21 +184,12 @@ Namespace DevExpress.XtraBars.Alerter
             AddHandler lblText.Click, Sub(s, e) frm.Close()
             AddHandler frm.FormClosed, Sub(s, e)
                                            tmr.Dispose()
-                                           AlertForms.Remove(frm)
+                                           lstForms.Remove(frm)
                                        End Sub
-            AlertForms.Add(frm)
+            lstForms.Add(frm)
             If owner IsNot Nothing Then frm.Show(owner) Else frm.Show()
             tmr.Start()
         End Sub
-    End Class
-
-End Namespace
-
-Namespace DevExpress.XtraBars.Customization
-
-    ' Imported by RibbonMainForm; nothing of it is used.
-    Public Class CustomizationForm
-        Inherits Form
     End Class
 
 End Namespace

@@ -76,7 +76,7 @@ Namespace DevExpress.XtraEditors
 #End Region
 
 #Region "PictureEdit"
-    ''' <summary>Shows the Image in EditValue; Properties.SizeMode chooses stretch/zoom/clip.</summary>
+    ''' <summary>Shows the Image in EditValue; Properties.SizeMode chooses stretch or clip.</summary>
     Public Class PictureEdit
         Inherits PictureBox
 
@@ -98,11 +98,7 @@ Namespace DevExpress.XtraEditors
         End Property
 
         Private Sub Properties_Changed(ByVal sender As Object, ByVal e As EventArgs)
-            Select Case Properties.SizeMode
-                Case PictureSizeMode.Stretch : SizeMode = PictureBoxSizeMode.StretchImage
-                Case PictureSizeMode.Zoom : SizeMode = PictureBoxSizeMode.Zoom
-                Case Else : SizeMode = PictureBoxSizeMode.Normal
-            End Select
+            SizeMode = If(Properties.SizeMode = PictureSizeMode.Stretch, PictureBoxSizeMode.StretchImage, PictureBoxSizeMode.Normal)
             MyBase.BorderStyle = If(Properties.BorderStyle = BorderStyles.NoBorder, System.Windows.Forms.BorderStyle.None, System.Windows.Forms.BorderStyle.FixedSingle)
             If Not Properties.Appearance.BackColor.IsEmpty Then BackColor = Properties.Appearance.BackColor
         End Sub
@@ -173,9 +169,7 @@ Namespace DevExpress.XtraEditors
         Public Overrides Property Text As String
             Get
                 If oValue Is Nothing Then Return ""
-                Dim s As String = FormatString
-                If s.Contains("{0") Then Return String.Format(CultureInfo.InvariantCulture, s, oValue)
-                Return CDate(oValue).ToString(s, CultureInfo.InvariantCulture)
+                Return CDate(oValue).ToString(FormatString, CultureInfo.InvariantCulture)
             End Get
             Set(ByVal value As String)
                 If String.IsNullOrEmpty(value) Then
@@ -190,7 +184,7 @@ Namespace DevExpress.XtraEditors
         Private Sub ShowValue()
             bSetting = True
             Try
-                dtp.CustomFormat = If(oValue Is Nothing, " ", FormatString.Replace("{0:", "").Replace("}", ""))
+                dtp.CustomFormat = If(oValue Is Nothing, " ", FormatString)
                 If oValue IsNot Nothing Then
                     Dim d As Date = CDate(oValue)
                     If d < dtp.MinDate Then d = dtp.MinDate
@@ -229,10 +223,8 @@ End Namespace
 Namespace DevExpress.XtraEditors.Controls
 
     Public Enum ButtonPredefines
-        Glyph = 0
         Close = 1
         Combo = 2
-        Ellipsis = 3
     End Enum
 
     Public Enum BorderStyles
@@ -244,50 +236,21 @@ Namespace DevExpress.XtraEditors.Controls
     Public Enum PictureSizeMode
         Clip = 0
         Stretch = 1
-        Zoom = 2
     End Enum
 
+    ''' <summary>A button of a button editor. The screens only register their buttons (no editor shows them),
+    ''' so nothing of the constructor arguments is kept.</summary>
     Public Class EditorButton
-        Public Property Kind As ButtonPredefines = ButtonPredefines.Ellipsis
-        Public Property Caption As String = ""
-        Public Property Width As Integer = -1
-        Public Property Enabled As Boolean = True
-        Public Property Visible As Boolean = True
-        Public Property IsLeft As Boolean
-        Public Property ImageLocation As ImageLocation
-        Public Property Image As Image
-        Public Property Shortcut As KeyShortcut
-        Public Property Appearance As AppearanceObject
-        Public Property ToolTip As String = ""
-        Public Property Tag As Object
-        Public Property SuperTip As SuperToolTip
-        Public Property EnableImageTransparency As Boolean
-
         Public Sub New()
         End Sub
 
         Public Sub New(ByVal kind As ButtonPredefines)
-            Me.Kind = kind
         End Sub
 
         Public Sub New(ByVal kind As ButtonPredefines, ByVal caption As String, ByVal width As Integer, ByVal enabled As Boolean,
                        ByVal visible As Boolean, ByVal isLeft As Boolean, ByVal imageLocation As ImageLocation, ByVal image As Image,
                        ByVal shortcut As KeyShortcut, ByVal appearance As AppearanceObject, ByVal toolTip As String, ByVal tag As Object,
                        ByVal superTip As SuperToolTip, ByVal enableImageTransparency As Boolean)
-            Me.Kind = kind
-            Me.Caption = caption
-            Me.Width = width
-            Me.Enabled = enabled
-            Me.Visible = visible
-            Me.IsLeft = isLeft
-            Me.ImageLocation = imageLocation
-            Me.Image = image
-            Me.Shortcut = shortcut
-            Me.Appearance = appearance
-            Me.ToolTip = toolTip
-            Me.Tag = tag
-            Me.SuperTip = superTip
-            Me.EnableImageTransparency = enableImageTransparency
         End Sub
     End Class
 

@@ -7,24 +7,21 @@ Imports DevExpress.Utils
 Imports DevExpress.XtraEditors.Repository
 Imports DevExpress.XtraGrid.Columns
 Imports DevExpress.XtraGrid.Views.Base
-Imports DevExpress.XtraGrid.Views.Grid
-Imports DevExpress.XtraGrid.Views.BandedGrid
 
 Namespace DevExpress.XtraGrid
 
-    ''' <summary>Shows its DataSource (DataTable, DataView, DataSet + DataMember, BindingSource, IList) through MainView.</summary>
+    ''' <summary>Shows its DataSource (a DataTable, a DataSet, or a BindingSource over either) through MainView.</summary>
     Public Class GridControl
         Inherits UserControl
         Implements ISupportInitialize
 
-        Public Const InvalidRowHandle As Integer = Integer.MinValue
+        Friend Const InvalidRowHandle As Integer = Integer.MinValue
 
         Public ReadOnly Property ViewCollection As New List(Of BaseView)
         Public ReadOnly Property RepositoryItems As New RepositoryItemCollection
 
         Private oMainView As BaseView
         Private oDataSource As Object
-        Private sDataMember As String = ""
 
         Public Sub New()
             MyBase.New()
@@ -35,14 +32,11 @@ Namespace DevExpress.XtraGrid
                 Return oMainView
             End Get
             Set(ByVal value As BaseView)
-                If oMainView Is value Then Return
-                If oMainView IsNot Nothing Then oMainView.Detach()
+                ' The designers set it once, to the grid's only view.
                 oMainView = value
-                If value IsNot Nothing Then
-                    If Not ViewCollection.Contains(value) Then ViewCollection.Add(value)
-                    value.Attach(Me)
-                    value.SetDataSource(oDataSource, sDataMember)
-                End If
+                If value Is Nothing Then Return
+                value.Attach(Me)
+                value.SetDataSource(oDataSource)
             End Set
         End Property
 
@@ -58,23 +52,9 @@ Namespace DevExpress.XtraGrid
             End Get
             Set(ByVal value As Object)
                 oDataSource = value
-                If oMainView IsNot Nothing Then oMainView.SetDataSource(oDataSource, sDataMember)
+                If oMainView IsNot Nothing Then oMainView.SetDataSource(oDataSource)
             End Set
         End Property
-
-        Public Property DataMember As String
-            Get
-                Return sDataMember
-            End Get
-            Set(ByVal value As String)
-                sDataMember = If(value, "")
-                If oMainView IsNot Nothing Then oMainView.SetDataSource(oDataSource, sDataMember)
-            End Set
-        End Property
-
-        Public Sub RefreshDataSource()
-            If oMainView IsNot Nothing Then oMainView.SetDataSource(oDataSource, sDataMember)
-        End Sub
 
         Protected Overrides Sub OnContextMenuStripChanged(ByVal e As EventArgs)
             MyBase.OnContextMenuStripChanged(e)
@@ -85,10 +65,6 @@ Namespace DevExpress.XtraGrid
 
         Friend Sub RaiseChildMouseDown(ByVal child As Control, ByVal e As MouseEventArgs)
             OnMouseDown(New MouseEventArgs(e.Button, e.Clicks, e.X + child.Left, e.Y + child.Top, e.Delta))
-        End Sub
-
-        Friend Sub RaiseChildMouseUp(ByVal child As Control, ByVal e As MouseEventArgs)
-            OnMouseUp(New MouseEventArgs(e.Button, e.Clicks, e.X + child.Left, e.Y + child.Top, e.Delta))
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -112,33 +88,12 @@ Namespace DevExpress.XtraGrid.Columns
     Public Class OptionsColumn
         Public Property AllowEdit As Boolean = True
         Public Property [ReadOnly] As Boolean
-        Public Property AllowSort As DefaultBoolean = DefaultBoolean.Default
     End Class
 
-    ''' <summary>Footer total of a column; SummaryValue is computed over the view's rows when read.</summary>
+    ''' <summary>Footer total of a column (shown by the view when its footer is on).</summary>
     Public Class GridSummaryItem
-        Friend oColumn As GridColumn
         Public Property DisplayFormat As String = ""
         Public Property SummaryType As DevExpress.Data.SummaryItemType = DevExpress.Data.SummaryItemType.None
-
-        Public ReadOnly Property SummaryValue As Object
-            Get
-                If oColumn Is Nothing OrElse oColumn.View Is Nothing Then Return Nothing
-                Return oColumn.View.CalcSummary(oColumn)
-            End Get
-        End Property
-
-        Public Function GetDisplayText(ByVal value As Object) As String
-            If value Is Nothing OrElse IsDBNull(value) Then Return ""
-            Dim sFmt As String = DisplayFormat
-            If String.IsNullOrEmpty(sFmt) Then Return Convert.ToString(value)
-            Try
-                If sFmt.Contains("{0") Then Return String.Format(sFmt, value)
-                If TypeOf value Is IFormattable Then Return DirectCast(value, IFormattable).ToString(sFmt, Nothing)
-            Catch ex As Exception
-            End Try
-            Return Convert.ToString(value)
-        End Function
     End Class
 
     ''' <summary>A column of a view, bound to a field by FieldName.</summary>
@@ -149,75 +104,24 @@ Namespace DevExpress.XtraGrid.Columns
         Friend oView As ColumnView
         Friend iOrderKey As Integer = -1
         Private bVisible As Boolean
-        Private sCaption As String = ""
-        Private sFieldName As String = ""
-        Private iWidth As Integer = 75
-        Private eFixed As FixedStyle = FixedStyle.None
 
         Public Property Name As String = ""
+        Public Property Caption As String = ""
+        Public Property FieldName As String = ""
+        Public Property Width As Integer = 75
         Public Property MinWidth As Integer = 10
+        Public Property Fixed As FixedStyle = FixedStyle.None
         Public Property ColumnEdit As RepositoryItem
         Public ReadOnly Property DisplayFormat As New FormatInfo
         Public ReadOnly Property OptionsColumn As New OptionsColumn
         Public ReadOnly Property SummaryItem As New GridSummaryItem
         Public ReadOnly Property AppearanceCell As New AppearanceObject
         Public ReadOnly Property AppearanceHeader As New AppearanceObject
-        Public Property Tag As Object
 
-        Public Sub New()
-            SummaryItem.oColumn = Me
-        End Sub
-
-        Public ReadOnly Property View As ColumnView
+        Friend ReadOnly Property GetCaption As String
             Get
-                Return oView
+                Return If(Caption = "", FieldName, Caption)
             End Get
-        End Property
-
-        Public Property Caption As String
-            Get
-                Return sCaption
-            End Get
-            Set(ByVal value As String)
-                sCaption = If(value, "")
-                Changed()
-            End Set
-        End Property
-
-        Public ReadOnly Property GetCaption As String
-            Get
-                Return If(sCaption = "", sFieldName, sCaption)
-            End Get
-        End Property
-
-        Public Property FieldName As String
-            Get
-                Return sFieldName
-            End Get
-            Set(ByVal value As String)
-                sFieldName = If(value, "")
-                Changed()
-            End Set
-        End Property
-
-        Public Property Width As Integer
-            Get
-                Return iWidth
-            End Get
-            Set(ByVal value As Integer)
-                iWidth = value
-                Changed()
-            End Set
-        End Property
-
-        Public Property Fixed As FixedStyle
-            Get
-                Return eFixed
-            End Get
-            Set(ByVal value As FixedStyle)
-                eFixed = value
-                Changed()
-            End Set
         End Property
 
         ''' <summary>Shown or hidden; showing a hidden column puts it after the shown ones.</summary>
@@ -256,119 +160,38 @@ Namespace DevExpress.XtraGrid.Columns
             End Set
         End Property
 
-        Public ReadOnly Property SummaryText As String
+        Friend ReadOnly Property SummaryText As String
             Get
-                If SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.None Then Return ""
-                Return SummaryItem.GetDisplayText(SummaryItem.SummaryValue)
+                If SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.None OrElse oView Is Nothing Then Return ""
+                Return FormatInfo.Apply(SummaryItem.DisplayFormat, oView.CalcSummary(Me))
             End Get
         End Property
 
-        Protected Sub Changed()
+        Private Sub Changed()
             If oView IsNot Nothing Then oView.RefreshLayout()
         End Sub
-
-        Public Overrides Function ToString() As String
-            Return GetCaption
-        End Function
     End Class
 
     Public Class GridColumnCollection
-        Implements IEnumerable
+        Inherits PartCollection(Of GridColumn)
 
         Private ReadOnly oView As ColumnView
-        Private ReadOnly lst As New List(Of GridColumn)
 
         Friend Sub New(ByVal view As ColumnView)
             oView = view
         End Sub
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return lst.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As GridColumn
-            Get
-                Return lst(index)
-            End Get
-        End Property
-
-        ''' <summary>By FieldName, then by Name; Nothing when absent.</summary>
-        Default Public ReadOnly Property Item(ByVal fieldName As String) As GridColumn
-            Get
-                Dim c As GridColumn = ColumnByFieldName(fieldName)
-                If c Is Nothing Then c = ColumnByName(fieldName)
-                Return c
-            End Get
-        End Property
-
         Public Function ColumnByFieldName(ByVal fieldName As String) As GridColumn
-            For Each c As GridColumn In lst
+            For Each c As GridColumn In Me
                 If String.Equals(c.FieldName, fieldName, StringComparison.OrdinalIgnoreCase) Then Return c
             Next
             Return Nothing
         End Function
 
-        Public Function ColumnByName(ByVal columnName As String) As GridColumn
-            For Each c As GridColumn In lst
-                If c.Name = columnName Then Return c
-            Next
-            Return Nothing
-        End Function
-
-        Public Sub Add(ByVal column As GridColumn)
-            If column Is Nothing OrElse lst.Contains(column) Then Return
-            lst.Add(column)
+        Protected Overrides Sub Added(ByVal column As GridColumn)
             column.oView = oView
             oView.RefreshLayout()
         End Sub
-
-        Public Function AddField(ByVal fieldName As String) As GridColumn
-            Dim c As New GridColumn With {.FieldName = fieldName, .Caption = fieldName, .Name = "col" & fieldName}
-            Add(c)
-            Return c
-        End Function
-
-        Public Function AddVisible(ByVal fieldName As String, Optional ByVal caption As String = Nothing) As GridColumn
-            Dim c As GridColumn = AddField(fieldName)
-            If caption IsNot Nothing Then c.Caption = caption
-            c.Visible = True
-            Return c
-        End Function
-
-        Public Sub AddRange(ByVal columns As GridColumn())
-            For Each c As GridColumn In columns
-                Add(c)
-            Next
-        End Sub
-
-        Public Sub Remove(ByVal column As GridColumn)
-            If lst.Remove(column) Then
-                column.oView = Nothing
-                oView.RefreshLayout()
-            End If
-        End Sub
-
-        Public Sub Clear()
-            For Each c As GridColumn In lst
-                c.oView = Nothing
-            Next
-            lst.Clear()
-            oView.RefreshLayout()
-        End Sub
-
-        Public Function IndexOf(ByVal column As GridColumn) As Integer
-            Return lst.IndexOf(column)
-        End Function
-
-        Public Function Contains(ByVal column As GridColumn) As Boolean
-            Return lst.Contains(column)
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return lst.ToArray().GetEnumerator()
-        End Function
     End Class
 
     Public Class GridColumnSortInfo
@@ -382,74 +205,36 @@ Namespace DevExpress.XtraGrid.Columns
     End Class
 
     Public Class GridColumnSortInfoCollection
-        Implements IEnumerable
+        Inherits PartCollection(Of GridColumnSortInfo)
 
         Private ReadOnly oView As ColumnView
-        Private ReadOnly lst As New List(Of GridColumnSortInfo)
 
         Friend Sub New(ByVal view As ColumnView)
             oView = view
         End Sub
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return lst.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As GridColumnSortInfo
-            Get
-                Return lst(index)
-            End Get
-        End Property
-
-        Public Sub Add(ByVal info As GridColumnSortInfo)
-            lst.Add(info)
+        Protected Overrides Sub Added(ByVal info As GridColumnSortInfo)
             oView.ApplySort()
         End Sub
-
-        Public Sub AddRange(ByVal infos As GridColumnSortInfo())
-            lst.AddRange(infos)
-            oView.ApplySort()
-        End Sub
-
-        Public Sub Clear()
-            lst.Clear()
-            oView.ApplySort()
-        End Sub
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return lst.ToArray().GetEnumerator()
-        End Function
     End Class
 
 End Namespace
 
 Namespace DevExpress.XtraGrid.Views.Base
 
+    ''' <summary>Raised when another row gets the focus (callers read nothing from it).</summary>
     Public Class FocusedRowChangedEventArgs
         Inherits EventArgs
-        Public ReadOnly Property PrevFocusedRowHandle As Integer
-        Public ReadOnly Property FocusedRowHandle As Integer
-
-        Public Sub New(ByVal prevFocusedRowHandle As Integer, ByVal focusedRowHandle As Integer)
-            Me.PrevFocusedRowHandle = prevFocusedRowHandle
-            Me.FocusedRowHandle = focusedRowHandle
-        End Sub
     End Class
 
     Public Delegate Sub FocusedRowChangedEventHandler(ByVal sender As Object, ByVal e As FocusedRowChangedEventArgs)
 
     Public Class CellValueChangedEventArgs
         Inherits EventArgs
-        Public ReadOnly Property RowHandle As Integer
         Public ReadOnly Property Column As GridColumn
-        Public ReadOnly Property Value As Object
 
-        Public Sub New(ByVal rowHandle As Integer, ByVal column As GridColumn, ByVal value As Object)
-            Me.RowHandle = rowHandle
+        Public Sub New(ByVal column As GridColumn)
             Me.Column = column
-            Me.Value = value
         End Sub
     End Class
 
@@ -480,8 +265,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public MustOverride ReadOnly Property RowCount As Integer
 
         Friend MustOverride Sub Attach(ByVal grid As GridControl)
-        Friend MustOverride Sub Detach()
-        Friend MustOverride Sub SetDataSource(ByVal dataSource As Object, ByVal dataMember As String)
+        Friend MustOverride Sub SetDataSource(ByVal dataSource As Object)
         Friend MustOverride Sub RefreshLayout()
 
         Protected Sub RaiseClick(ByVal e As EventArgs)
@@ -502,7 +286,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
     End Class
 
-    ''' <summary>The data side of a view: its columns, its rows (the bound list, sorted by SortInfo) and the focused cell.</summary>
+    ''' <summary>The data side of a view: its columns, its rows (the bound table, sorted by SortInfo) and the focused cell.</summary>
     Public MustInherit Class ColumnView
         Inherits BaseView
 
@@ -513,12 +297,9 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Event CellValueChanged As CellValueChangedEventHandler
         Public Event SelectionChanged As DevExpress.Data.SelectionChangedEventHandler
 
-        Protected oList As IList
         Protected oView As DataView
-        Private oProps As PropertyDescriptorCollection
         Private oBoundSource As BindingSource
         Private oSource As Object
-        Private sMember As String = ""
         Protected iFocusedRow As Integer = GridControl.InvalidRowHandle
         Protected oFocusedColumn As GridColumn
         Private iSortLock As Integer
@@ -529,18 +310,16 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
 #Region "Data source"
-        Friend Overrides Sub SetDataSource(ByVal dataSource As Object, ByVal dataMember As String)
+        Friend Overrides Sub SetDataSource(ByVal dataSource As Object)
             If oBoundSource IsNot Nothing Then
-                RemoveHandler oBoundSource.ListChanged, AddressOf BoundSource_ListChanged
+                RemoveHandler oBoundSource.ListChanged, AddressOf BoundSource_Changed
                 RemoveHandler oBoundSource.DataSourceChanged, AddressOf BoundSource_Changed
                 RemoveHandler oBoundSource.DataMemberChanged, AddressOf BoundSource_Changed
-                oBoundSource = Nothing
             End If
             oSource = dataSource
-            sMember = If(dataMember, "")
-            If TypeOf dataSource Is BindingSource Then
-                oBoundSource = DirectCast(dataSource, BindingSource)
-                AddHandler oBoundSource.ListChanged, AddressOf BoundSource_ListChanged
+            oBoundSource = TryCast(dataSource, BindingSource)
+            If oBoundSource IsNot Nothing Then
+                AddHandler oBoundSource.ListChanged, AddressOf BoundSource_Changed
                 AddHandler oBoundSource.DataSourceChanged, AddressOf BoundSource_Changed
                 AddHandler oBoundSource.DataMemberChanged, AddressOf BoundSource_Changed
             End If
@@ -548,64 +327,41 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
         Private Sub BoundSource_Changed(ByVal sender As Object, ByVal e As EventArgs)
+            Dim el As ListChangedEventArgs = TryCast(e, ListChangedEventArgs)
+            If el IsNot Nothing AndAlso el.ListChangedType <> ListChangedType.Reset Then Return
             ' DataSource then DataMember set on the same BindingSource: rebind only when the table really changes.
-            Dim o As Object = ResolveTable(oSource, sMember)
-            If o IsNot Nothing AndAlso oView IsNot Nothing AndAlso o Is oView.Table Then Return
+            If oView IsNot Nothing AndAlso ResolveTable(oSource, "") Is oView.Table Then Return
             Rebind()
         End Sub
 
-        Private Sub BoundSource_ListChanged(ByVal sender As Object, ByVal e As ListChangedEventArgs)
-            If e.ListChangedType = ListChangedType.Reset AndAlso ResolveTable(oSource, sMember) IsNot If(oView Is Nothing, Nothing, oView.Table) Then Rebind()
-        End Sub
-
-        Private Shared Function ResolveTable(ByVal src As Object, ByVal member As String) As Object
-            If src Is Nothing Then Return Nothing
+        ''' <summary>The table behind a DataTable, a DataSet (+ member) or a BindingSource over either.</summary>
+        Private Shared Function ResolveTable(ByVal src As Object, ByVal member As String) As DataTable
             If TypeOf src Is BindingSource Then
                 Dim bs As BindingSource = DirectCast(src, BindingSource)
                 Return ResolveTable(bs.DataSource, bs.DataMember)
             End If
-            If TypeOf src Is DataTable Then Return src
-            If TypeOf src Is DataView Then Return src
+            If TypeOf src Is DataTable Then Return DirectCast(src, DataTable)
             If TypeOf src Is DataSet Then
                 Dim ds As DataSet = DirectCast(src, DataSet)
                 If Not String.IsNullOrEmpty(member) AndAlso ds.Tables.Contains(member) Then Return ds.Tables(member)
                 If String.IsNullOrEmpty(member) AndAlso ds.Tables.Count > 0 Then Return ds.Tables(0)
-                Return Nothing
             End If
-            If TypeOf src Is IListSource Then Return DirectCast(src, IListSource).GetList()
-            Return src
+            Return Nothing
         End Function
 
         Private Sub Rebind()
             Dim iPrev As Integer = iFocusedRow
             If oView IsNot Nothing Then RemoveHandler oView.ListChanged, AddressOf List_ListChanged
             oView = Nothing
-            oList = Nothing
-            oProps = Nothing
-            Dim o As Object = ResolveTable(oSource, sMember)
-            If TypeOf o Is DataTable Then
-                oView = New DataView(DirectCast(o, DataTable))
-            ElseIf TypeOf o Is DataView Then
-                Dim dvSrc As DataView = DirectCast(o, DataView)
-                oView = New DataView(dvSrc.Table, dvSrc.RowFilter, dvSrc.Sort, dvSrc.RowStateFilter)
-            ElseIf TypeOf o Is IList Then
-                oList = DirectCast(o, IList)
-            ElseIf TypeOf o Is IEnumerable Then
-                oList = New ArrayList()
-                For Each x As Object In DirectCast(o, IEnumerable)
-                    oList.Add(x)
-                Next
-            End If
-            If oView IsNot Nothing Then
-                oList = oView
+            Dim dt As DataTable = ResolveTable(oSource, "")
+            If dt IsNot Nothing Then
+                oView = New DataView(dt)
                 ApplySortCore()
                 AddHandler oView.ListChanged, AddressOf List_ListChanged
             End If
-            If oList IsNot Nothing Then oProps = ListBindingHelper.GetListItemProperties(oList)
-            If Columns.Count = 0 AndAlso oProps IsNot Nothing Then PopulateColumns()
             iFocusedRow = If(DataRowCount > 0, 0, GridControl.InvalidRowHandle)
             OnDataBound()
-            If iPrev <> iFocusedRow OrElse iFocusedRow = 0 Then RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(iPrev, iFocusedRow))
+            If iPrev <> iFocusedRow OrElse iFocusedRow = 0 Then RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs())
         End Sub
 
         Private Sub List_ListChanged(ByVal sender As Object, ByVal e As ListChangedEventArgs)
@@ -621,44 +377,16 @@ Namespace DevExpress.XtraGrid.Views.Base
             End If
             If iPrev <> iFocusedRow Then
                 SyncFocusToDisplay()
-                RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(iPrev, iFocusedRow))
+                RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs())
             ElseIf e.ListChangedType = ListChangedType.ItemDeleted AndAlso e.NewIndex = iFocusedRow Then
-                RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(iPrev, iFocusedRow))
+                RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs())
             End If
-        End Sub
-
-        ''' <summary>One visible column per field of the bound list (used when the view has no columns).</summary>
-        Public Sub PopulateColumns()
-            If oProps Is Nothing Then Return
-            iInit += 1
-            Try
-                Columns.Clear()
-                For Each p As PropertyDescriptor In oProps
-                    Columns.AddVisible(p.Name)
-                Next
-            Finally
-                iInit -= 1
-            End Try
-            RefreshLayout()
         End Sub
 
         Friend Function FieldType(ByVal fieldName As String) As Type
-            If oView IsNot Nothing Then
-                If oView.Table.Columns.Contains(fieldName) Then Return oView.Table.Columns(fieldName).DataType
-                Return Nothing
-            End If
-            If oProps IsNot Nothing Then
-                Dim p As PropertyDescriptor = oProps.Find(fieldName, True)
-                If p IsNot Nothing Then Return p.PropertyType
-            End If
-            Return Nothing
+            If oView Is Nothing OrElse Not oView.Table.Columns.Contains(fieldName) Then Return Nothing
+            Return oView.Table.Columns(fieldName).DataType
         End Function
-
-        Friend ReadOnly Property DataList As IList
-            Get
-                Return oList
-            End Get
-        End Property
 #End Region
 
 #Region "Sorting"
@@ -674,7 +402,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             For Each si As GridColumnSortInfo In SortInfo
                 If si.Column Is Nothing OrElse si.SortOrder = DevExpress.Data.ColumnSortOrder.None Then Continue For
                 If Not oView.Table.Columns.Contains(si.Column.FieldName) Then Continue For
-                lst.Add("[" & si.Column.FieldName.Replace("]", "\]") & "]" & If(si.SortOrder = DevExpress.Data.ColumnSortOrder.Descending, " DESC", " ASC"))
+                lst.Add("[" & si.Column.FieldName.Replace("]", "\]") & "] ASC")
             Next
             Try
                 oView.Sort = String.Join(",", lst.ToArray())
@@ -712,38 +440,22 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public ReadOnly Property DataRowCount As Integer
             Get
-                If oList Is Nothing Then Return 0
-                Return oList.Count
+                If oView Is Nothing Then Return 0
+                Return oView.Count
             End Get
         End Property
 
-        Public Function IsValidRowHandle(ByVal rowHandle As Integer) As Boolean
-            Return rowHandle >= 0 AndAlso rowHandle < DataRowCount
-        End Function
-
-        Public Function GetRow(ByVal rowHandle As Integer) As Object
-            If Not IsValidRowHandle(rowHandle) Then Return Nothing
-            Return oList(rowHandle)
-        End Function
-
-        Public Function GetDataRow(ByVal rowHandle As Integer) As DataRow
-            Dim drv As DataRowView = TryCast(GetRow(rowHandle), DataRowView)
-            If drv Is Nothing Then Return Nothing
-            Return drv.Row
+        ''' <summary>The row behind a handle; Nothing for a bad handle.</summary>
+        Friend Function GetRow(ByVal rowHandle As Integer) As DataRowView
+            If rowHandle < 0 OrElse rowHandle >= DataRowCount Then Return Nothing
+            Return oView(rowHandle)
         End Function
 
         ''' <summary>The field's value in the row (hidden columns too; DBNull passed through); Nothing for a bad handle or field.</summary>
         Public Function GetRowCellValue(ByVal rowHandle As Integer, ByVal fieldName As String) As Object
-            Dim o As Object = GetRow(rowHandle)
-            If o Is Nothing OrElse fieldName Is Nothing Then Return Nothing
-            If TypeOf o Is DataRowView Then
-                Dim drv As DataRowView = DirectCast(o, DataRowView)
-                If Not drv.Row.Table.Columns.Contains(fieldName) Then Return Nothing
-                Return drv(fieldName)
-            End If
-            Dim p As PropertyDescriptor = If(oProps Is Nothing, Nothing, oProps.Find(fieldName, True))
-            If p Is Nothing Then Return Nothing
-            Return p.GetValue(o)
+            Dim drv As DataRowView = GetRow(rowHandle)
+            If drv Is Nothing OrElse fieldName Is Nothing OrElse Not drv.Row.Table.Columns.Contains(fieldName) Then Return Nothing
+            Return drv(fieldName)
         End Function
 
         Public Function GetRowCellValue(ByVal rowHandle As Integer, ByVal column As GridColumn) As Object
@@ -751,37 +463,13 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return GetRowCellValue(rowHandle, column.FieldName)
         End Function
 
-        Public Function GetFocusedRowCellValue(ByVal fieldName As String) As Object
-            Return GetRowCellValue(iFocusedRow, fieldName)
-        End Function
-
-        Public Function GetFocusedRowCellValue(ByVal column As GridColumn) As Object
-            Return GetRowCellValue(iFocusedRow, column)
-        End Function
-
-        ''' <summary>The cell text as shown: the column's DisplayFormat applied.</summary>
-        Public Function GetRowCellDisplayText(ByVal rowHandle As Integer, ByVal column As GridColumn) As String
-            If column Is Nothing Then Return ""
-            Return column.DisplayFormat.GetDisplayText(GetRowCellValue(rowHandle, column))
-        End Function
-
         ''' <summary>Writes the value into the bound row, then raises CellValueChanged.</summary>
         Public Sub SetRowCellValue(ByVal rowHandle As Integer, ByVal fieldName As String, ByVal value As Object)
-            Dim o As Object = GetRow(rowHandle)
-            If o Is Nothing Then Return
-            If value Is Nothing Then value = DBNull.Value
-            If TypeOf o Is DataRowView Then
-                Dim drv As DataRowView = DirectCast(o, DataRowView)
-                If Not drv.Row.Table.Columns.Contains(fieldName) Then Return
-                drv.Row(fieldName) = value
-            Else
-                Dim p As PropertyDescriptor = If(oProps Is Nothing, Nothing, oProps.Find(fieldName, True))
-                If p Is Nothing Then Return
-                p.SetValue(o, If(IsDBNull(value), Nothing, value))
-            End If
-            Dim col As GridColumn = Columns.ColumnByFieldName(fieldName)
+            Dim drv As DataRowView = GetRow(rowHandle)
+            If drv Is Nothing OrElse Not drv.Row.Table.Columns.Contains(fieldName) Then Return
+            drv.Row(fieldName) = If(value, DBNull.Value)
             OnRowChanged(rowHandle)
-            RaiseCellValueChanged(rowHandle, col, value)
+            RaiseCellValueChanged(Columns.ColumnByFieldName(fieldName))
         End Sub
 
         Public Sub SetRowCellValue(ByVal rowHandle As Integer, ByVal column As GridColumn, ByVal value As Object)
@@ -789,71 +477,37 @@ Namespace DevExpress.XtraGrid.Views.Base
             SetRowCellValue(rowHandle, column.FieldName, value)
         End Sub
 
-        Public Sub SetFocusedRowCellValue(ByVal fieldName As String, ByVal value As Object)
-            SetRowCellValue(iFocusedRow, fieldName, value)
-        End Sub
-
-        ''' <summary>Index of the row's DataRow in its DataTable.Rows (or of the item in the bound list).</summary>
+        ''' <summary>Index of the row's DataRow in its DataTable.Rows.</summary>
         Public Function GetDataSourceRowIndex(ByVal rowHandle As Integer) As Integer
-            Dim o As Object = GetRow(rowHandle)
-            If o Is Nothing Then Return -1
-            If TypeOf o Is DataRowView Then
-                Dim r As DataRow = DirectCast(o, DataRowView).Row
-                Return r.Table.Rows.IndexOf(r)
-            End If
-            Return rowHandle
+            Dim drv As DataRowView = GetRow(rowHandle)
+            If drv Is Nothing Then Return -1
+            Return drv.Row.Table.Rows.IndexOf(drv.Row)
         End Function
 
         Public Function GetSelectedRows() As Integer()
-            If IsValidRowHandle(iFocusedRow) Then Return New Integer() {iFocusedRow}
-            Return New Integer() {}
+            If GetRow(iFocusedRow) Is Nothing Then Return New Integer() {}
+            Return New Integer() {iFocusedRow}
         End Function
 
-        Public Function CalcSummary(ByVal column As GridColumn) As Object
-            If column Is Nothing Then Return Nothing
-            Dim iCount As Integer = DataRowCount
-            Select Case column.SummaryItem.SummaryType
-                Case DevExpress.Data.SummaryItemType.Count
-                    Return iCount
-                Case DevExpress.Data.SummaryItemType.None
-                    Return Nothing
-            End Select
-            Dim dSum As Decimal = 0, dMin As Decimal = 0, dMax As Decimal = 0, n As Integer = 0
-            For i As Integer = 0 To iCount - 1
+        ''' <summary>The footer total of a column: the sum of its numeric values over the rows.</summary>
+        Friend Function CalcSummary(ByVal column As GridColumn) As Object
+            Dim dSum As Decimal = 0
+            For i As Integer = 0 To DataRowCount - 1
                 Dim v As Object = GetRowCellValue(i, column)
-                If v Is Nothing OrElse IsDBNull(v) OrElse Not IsNumeric(v) Then Continue For
-                Dim d As Decimal = Convert.ToDecimal(v)
-                If n = 0 OrElse d < dMin Then dMin = d
-                If n = 0 OrElse d > dMax Then dMax = d
-                dSum += d
-                n += 1
+                If IsNumeric(v) Then dSum += Convert.ToDecimal(v)
             Next
-            Select Case column.SummaryItem.SummaryType
-                Case DevExpress.Data.SummaryItemType.Sum : Return dSum
-                Case DevExpress.Data.SummaryItemType.Min : Return If(n = 0, CObj(Nothing), dMin)
-                Case DevExpress.Data.SummaryItemType.Max : Return If(n = 0, CObj(Nothing), dMax)
-                Case DevExpress.Data.SummaryItemType.Average : Return If(n = 0, CObj(Nothing), dSum / n)
-            End Select
-            Return Nothing
+            Return dSum
         End Function
 #End Region
 
 #Region "Focus"
-        Public Property FocusedRowHandle As Integer
+        Public ReadOnly Property FocusedRowHandle As Integer
             Get
                 Return iFocusedRow
             End Get
-            Set(ByVal value As Integer)
-                If Not IsValidRowHandle(value) Then Return
-                If value = iFocusedRow Then Return
-                Dim iPrev As Integer = iFocusedRow
-                iFocusedRow = value
-                SyncFocusToDisplay()
-                RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(iPrev, iFocusedRow))
-            End Set
         End Property
 
-        Public Property FocusedColumn As GridColumn
+        Public ReadOnly Property FocusedColumn As GridColumn
             Get
                 If oFocusedColumn Is Nothing Then
                     Dim lst As List(Of GridColumn) = VisibleColumns
@@ -861,23 +515,18 @@ Namespace DevExpress.XtraGrid.Views.Base
                 End If
                 Return oFocusedColumn
             End Get
-            Set(ByVal value As GridColumn)
-                oFocusedColumn = value
-                SyncFocusToDisplay()
-            End Set
         End Property
 
         ''' <summary>Called by the display when the user moves to another cell.</summary>
         Protected Sub SetFocusFromDisplay(ByVal rowHandle As Integer, ByVal column As GridColumn)
             If column IsNot Nothing Then oFocusedColumn = column
-            If rowHandle = iFocusedRow OrElse Not IsValidRowHandle(rowHandle) Then Return
-            Dim iPrev As Integer = iFocusedRow
+            If rowHandle = iFocusedRow OrElse GetRow(rowHandle) Is Nothing Then Return
             iFocusedRow = rowHandle
-            RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(iPrev, iFocusedRow))
+            RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs())
         End Sub
 
-        Protected Sub RaiseCellValueChanged(ByVal rowHandle As Integer, ByVal column As GridColumn, ByVal value As Object)
-            RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(rowHandle, column, value))
+        Protected Sub RaiseCellValueChanged(ByVal column As GridColumn)
+            RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(column))
         End Sub
 
         Protected Sub RaiseSelectionChanged()
@@ -887,7 +536,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
 #Region "Column order"
         ''' <summary>The shown columns in display order.</summary>
-        Public Overridable ReadOnly Property VisibleColumns As List(Of GridColumn)
+        Friend Overridable ReadOnly Property VisibleColumns As List(Of GridColumn)
             Get
                 Dim lst As New List(Of GridColumn)
                 For Each c As GridColumn In Columns

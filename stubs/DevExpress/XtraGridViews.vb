@@ -15,7 +15,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property AllowDeleteRows As DefaultBoolean = DefaultBoolean.Default
         Public Property AutoExpandAllGroups As Boolean
         Public Property FocusLeaveOnTab As Boolean
-        Public Property Editable As Boolean = True
     End Class
 
     Public Class GridOptionsView
@@ -30,7 +29,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
     Public Class GridOptionsSelection
         Public Property EnableAppearanceFocusedCell As Boolean = True
         Public Property EnableAppearanceHideSelection As Boolean = True
-        Public Property MultiSelect As Boolean
     End Class
 
     Public Class GridOptionsNavigation
@@ -60,14 +58,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public ReadOnly Property VertLine As New AppearanceObject
     End Class
 
+    ''' <summary>Raised when a row is clicked (callers read nothing from it).</summary>
     Public Class RowClickEventArgs
-        Inherits MouseEventArgs
-        Public ReadOnly Property RowHandle As Integer
-
-        Public Sub New(ByVal e As MouseEventArgs, ByVal rowHandle As Integer)
-            MyBase.New(e.Button, e.Clicks, e.X, e.Y, e.Delta)
-            Me.RowHandle = rowHandle
-        End Sub
+        Inherits EventArgs
     End Class
 
     Public Delegate Sub RowClickEventHandler(ByVal sender As Object, ByVal e As RowClickEventArgs)
@@ -145,14 +138,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             grid.Controls.Add(lblCaption)
             dgv.ContextMenuStrip = grid.ContextMenuStrip
             RefreshLayout()
-        End Sub
-
-        Friend Overrides Sub Detach()
-            If oGrid Is Nothing Then Return
-            oGrid.Controls.Remove(dgv)
-            oGrid.Controls.Remove(pnlFooter)
-            oGrid.Controls.Remove(lblCaption)
-            oGrid.Controls.Remove(pnlBands)
         End Sub
 #End Region
 
@@ -244,7 +229,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
 
         Private Function IsEditable(ByVal c As GridColumn) As Boolean
-            Return c IsNot Nothing AndAlso c.OptionsColumn.AllowEdit AndAlso Not c.OptionsColumn.ReadOnly AndAlso OptionsBehavior.Editable
+            Return c IsNot Nothing AndAlso c.OptionsColumn.AllowEdit AndAlso Not c.OptionsColumn.ReadOnly
         End Function
 
         ''' <summary>Flips an editable Boolean cell: the value goes into the bound row, then CellValueChanged is raised.</summary>
@@ -275,7 +260,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 dgv.DataSource = Nothing
                 RefreshLayout()
                 bSync = True
-                dgv.DataSource = DataList
+                dgv.DataSource = oView
             Catch ex As Exception
             Finally
                 bSync = False
@@ -310,7 +295,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
 
         ''' <summary>The colour a RowStyle handler gives the row (Color.Empty when none).</summary>
-        Public Function GetRowBackColor(ByVal rowHandle As Integer) As Color
+        Private Function GetRowBackColor(ByVal rowHandle As Integer) As Color
             Dim a As New AppearanceObject
             RaiseEvent RowStyle(Me, New RowStyleEventArgs(rowHandle, a))
             Return a.BackColor
@@ -342,8 +327,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private Sub dgv_CellMouseClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles dgv.CellMouseClick
             If e.RowIndex < 0 Then Return
             If e.Button = MouseButtons.Left Then ToggleCheck(e.RowIndex, e.ColumnIndex)
-            Dim pt As Rectangle = dgv.GetCellDisplayRectangle(Math.Max(e.ColumnIndex, 0), e.RowIndex, False)
-            RaiseEvent RowClick(Me, New RowClickEventArgs(New MouseEventArgs(e.Button, e.Clicks, pt.X + e.X, pt.Y + e.Y, e.Delta), e.RowIndex))
+            RaiseEvent RowClick(Me, New RowClickEventArgs())
         End Sub
 
         Private Sub dgv_Click(ByVal sender As Object, ByVal e As EventArgs) Handles dgv.Click
@@ -358,10 +342,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If oGrid IsNot Nothing Then oGrid.RaiseChildMouseDown(dgv, e)
         End Sub
 
-        Private Sub dgv_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles dgv.MouseUp
-            If oGrid IsNot Nothing Then oGrid.RaiseChildMouseUp(dgv, e)
-        End Sub
-
         Private Sub dgv_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles dgv.KeyDown
             If e.KeyCode = Keys.Space AndAlso dgv.CurrentCell IsNot Nothing Then
                 ToggleCheck(dgv.CurrentCell.RowIndex, dgv.CurrentCell.ColumnIndex)
@@ -371,7 +351,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private Sub dgv_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgv.CellValueChanged
             If bSync OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
             Dim col As GridColumn = TryCast(dgv.Columns(e.ColumnIndex).Tag, GridColumn)
-            Dim drv As DataRowView = TryCast(GetRow(e.RowIndex), DataRowView)
+            Dim drv As DataRowView = GetRow(e.RowIndex)
             If drv IsNot Nothing AndAlso drv.IsEdit Then
                 Try
                     drv.EndEdit()
@@ -380,7 +360,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             End If
             SetFocusFromDisplay(e.RowIndex, col)
             pnlFooter.Invalidate()
-            RaiseCellValueChanged(e.RowIndex, col, GetRowCellValue(e.RowIndex, col))
+            RaiseCellValueChanged(col)
         End Sub
 
         Private Sub dgv_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles dgv.DataError
@@ -407,7 +387,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     Return
                 End If
                 If col.DisplayFormat.FormatType <> FormatType.None AndAlso col.DisplayFormat.FormatString <> "" Then
-                    e.Value = col.DisplayFormat.GetDisplayText(e.Value)
+                    e.Value = FormatInfo.Apply(col.DisplayFormat.FormatString, e.Value)
                     e.FormattingApplied = True
                 End If
             Catch ex As Exception
@@ -448,51 +428,21 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
     Public Class BandedGridColumn
         Inherits GridColumn
         Friend oBand As GridBand
-
-        Public ReadOnly Property OwnerBand As GridBand
-            Get
-                Return oBand
-            End Get
-        End Property
     End Class
 
     Public Class GridBandColumnCollection
-        Implements IEnumerable
+        Inherits PartCollection(Of BandedGridColumn)
 
         Private ReadOnly oBand As GridBand
-        Private ReadOnly lst As New List(Of BandedGridColumn)
 
         Friend Sub New(ByVal band As GridBand)
             oBand = band
         End Sub
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return lst.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As BandedGridColumn
-            Get
-                Return lst(index)
-            End Get
-        End Property
-
-        Public Sub Add(ByVal column As BandedGridColumn)
-            If column Is Nothing Then Return
-            If column.oBand IsNot Nothing AndAlso column.oBand IsNot oBand Then column.oBand.Columns.lst.Remove(column)
-            If Not lst.Contains(column) Then lst.Add(column)
+        Protected Overrides Sub Added(ByVal column As BandedGridColumn)
             column.oBand = oBand
             If oBand.oView IsNot Nothing Then oBand.oView.RefreshLayout()
         End Sub
-
-        Public Function IndexOf(ByVal column As BandedGridColumn) As Integer
-            Return lst.IndexOf(column)
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return lst.ToArray().GetEnumerator()
-        End Function
     End Class
 
     ''' <summary>A band: a header over a run of columns; bands and their columns set the column order.</summary>
@@ -503,7 +453,6 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
         Public Property Caption As String = ""
         Public Property Name As String = ""
         Public Property Width As Integer
-        Public Property Visible As Boolean = True
         Public Property Fixed As FixedStyle = FixedStyle.None
         Public ReadOnly Property AppearanceHeader As New AppearanceObject
         Public ReadOnly Property Columns As GridBandColumnCollection
@@ -511,52 +460,21 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
         Public Sub New()
             Columns = New GridBandColumnCollection(Me)
         End Sub
-
-        Public ReadOnly Property View As BandedGridView
-            Get
-                Return oView
-            End Get
-        End Property
     End Class
 
     Public Class GridBandCollection
-        Implements IEnumerable
+        Inherits PartCollection(Of GridBand)
 
         Private ReadOnly oView As BandedGridView
-        Private ReadOnly lst As New List(Of GridBand)
 
         Friend Sub New(ByVal view As BandedGridView)
             oView = view
         End Sub
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return lst.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As GridBand
-            Get
-                Return lst(index)
-            End Get
-        End Property
-
-        Public Sub Add(ByVal band As GridBand)
-            If band Is Nothing OrElse lst.Contains(band) Then Return
-            lst.Add(band)
+        Protected Overrides Sub Added(ByVal band As GridBand)
             band.oView = oView
             oView.RefreshLayout()
         End Sub
-
-        Public Sub AddRange(ByVal bands As GridBand())
-            For Each b As GridBand In bands
-                Add(b)
-            Next
-        End Sub
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return lst.ToArray().GetEnumerator()
-        End Function
     End Class
 
     ''' <summary>A GridView whose column order is band by band, each band's columns in the order added.</summary>
@@ -570,18 +488,17 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
             Bands = New GridBandCollection(Me)
         End Sub
 
-        Public Overrides ReadOnly Property VisibleColumns As List(Of GridColumn)
+        Friend Overrides ReadOnly Property VisibleColumns As List(Of GridColumn)
             Get
                 Dim lst As New List(Of GridColumn)
                 If Bands Is Nothing Then Return MyBase.VisibleColumns
                 For Each b As GridBand In Bands
-                    If Not b.Visible Then Continue For
                     For Each c As BandedGridColumn In b.Columns
                         If c.Visible AndAlso Columns.Contains(c) Then lst.Add(c)
                     Next
                 Next
                 For Each c As GridColumn In MyBase.VisibleColumns
-                    If Not lst.Contains(c) AndAlso (Not TypeOf c Is BandedGridColumn OrElse DirectCast(c, BandedGridColumn).OwnerBand Is Nothing) Then lst.Add(c)
+                    If Not lst.Contains(c) AndAlso (Not TypeOf c Is BandedGridColumn OrElse DirectCast(c, BandedGridColumn).oBand Is Nothing) Then lst.Add(c)
                 Next
                 Return lst
             End Get

@@ -1,27 +1,14 @@
 ' Replaces DevExpress.XtraTab (DevExpress WinForms, not available here): XtraTabControl, XtraTabPage and
 ' ClosePageButtonEventArgs, on System.Windows.Forms. Each page header carries a close button that raises
 ' CloseButtonClick with the page; a page with PageVisible = False shows neither header nor content.
+Imports System.Collections.ObjectModel
 Imports System.ComponentModel
 
 Namespace DevExpress.XtraTab
 
-    Public Enum ClosePageButtonShowMode
-        [Default] = 0
-        InAllTabPageHeaders = 1
-        InActiveTabPageHeader = 2
-        InAllTabPagesAndTabControlHeader = 3
-    End Enum
-
-    Public Interface IXtraTabPage
-        ReadOnly Property TabControl As XtraTabControl
-        Property Text As String
-        Property PageVisible As Boolean
-    End Interface
-
     ''' <summary>A page of an XtraTabControl: a Panel that holds the screen.</summary>
     Public Class XtraTabPage
         Inherits Panel
-        Implements IXtraTabPage
 
         Private bPageVisible As Boolean = True
         Friend oTabControl As XtraTabControl
@@ -52,14 +39,8 @@ Namespace DevExpress.XtraTab
             pnlHeader.Controls.Add(lblCaption)
         End Sub
 
-        Public ReadOnly Property TabControl As XtraTabControl Implements IXtraTabPage.TabControl
-            Get
-                Return oTabControl
-            End Get
-        End Property
-
         <Browsable(True), EditorBrowsable(EditorBrowsableState.Always)>
-        Public Overrides Property Text As String Implements IXtraTabPage.Text
+        Public Overrides Property Text As String
             Get
                 Return MyBase.Text
             End Get
@@ -69,7 +50,7 @@ Namespace DevExpress.XtraTab
             End Set
         End Property
 
-        Public Property PageVisible As Boolean Implements IXtraTabPage.PageVisible
+        Public Property PageVisible As Boolean
             Get
                 Return bPageVisible
             End Get
@@ -89,73 +70,34 @@ Namespace DevExpress.XtraTab
         End Sub
     End Class
 
+    ''' <summary>The pages of a tab control; adding or removing one tells the control.</summary>
     Public Class XtraTabPageCollection
-        Implements IEnumerable
+        Inherits Collection(Of XtraTabPage)
 
         Private ReadOnly oOwner As XtraTabControl
-        Private ReadOnly lst As New List(Of XtraTabPage)
 
         Friend Sub New(ByVal owner As XtraTabControl)
             oOwner = owner
         End Sub
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return lst.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As XtraTabPage
-            Get
-                Return lst(index)
-            End Get
-        End Property
-
-        Public Function Add(ByVal page As XtraTabPage) As XtraTabPage
-            lst.Add(page)
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal page As XtraTabPage)
+            MyBase.InsertItem(index, page)
             oOwner.PageAdded(page)
-            Return page
-        End Function
-
-        Public Function Add(ByVal text As String) As XtraTabPage
-            Dim page As New XtraTabPage
-            page.Text = text
-            Return Add(page)
-        End Function
-
-        Public Sub Remove(ByVal page As XtraTabPage)
-            Dim i As Integer = lst.IndexOf(page)
-            If i < 0 Then Return
-            lst.RemoveAt(i)
-            oOwner.PageRemoved(page, i)
         End Sub
 
-        Public Sub RemoveAt(ByVal index As Integer)
-            Remove(lst(index))
+        Protected Overrides Sub RemoveItem(ByVal index As Integer)
+            Dim page As XtraTabPage = Item(index)
+            MyBase.RemoveItem(index)
+            oOwner.PageRemoved(page, index)
         End Sub
-
-        Public Function IndexOf(ByVal page As XtraTabPage) As Integer
-            Return lst.IndexOf(page)
-        End Function
-
-        Public Function Contains(ByVal page As XtraTabPage) As Boolean
-            Return lst.Contains(page)
-        End Function
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return lst.ToArray().GetEnumerator()
-        End Function
     End Class
 
     ''' <summary>Tab host: a header strip (one caption and close button per visible page) over the selected page.</summary>
     Public Class XtraTabControl
         Inherits UserControl
-        Implements ISupportInitialize
 
         Public ReadOnly Property TabPages As XtraTabPageCollection
-        Public Property ClosePageButtonShowMode As ClosePageButtonShowMode = ClosePageButtonShowMode.InAllTabPageHeaders
         Public Event CloseButtonClick As EventHandler
-        Public Event SelectedPageChanged As EventHandler
 
         Private ReadOnly pnlHeaders As New FlowLayoutPanel
         Private ReadOnly pnlBody As New Panel
@@ -184,7 +126,6 @@ Namespace DevExpress.XtraTab
                 If oSelected Is value Then Return
                 oSelected = value
                 ShowSelected()
-                RaiseEvent SelectedPageChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -220,7 +161,6 @@ Namespace DevExpress.XtraTab
             If oSelected Is page Then
                 oSelected = Nothing
                 SelectNear(iIndex)
-                RaiseEvent SelectedPageChanged(Me, EventArgs.Empty)
             End If
             UpdateHeaders()
         End Sub
@@ -231,7 +171,6 @@ Namespace DevExpress.XtraTab
                 oSelected = Nothing
                 page.Visible = False
                 SelectNear(TabPages.IndexOf(page))
-                RaiseEvent SelectedPageChanged(Me, EventArgs.Empty)
             ElseIf page.PageVisible AndAlso oSelected Is Nothing Then
                 SelectedTabPage = page
             End If
@@ -262,15 +201,7 @@ Namespace DevExpress.XtraTab
             For Each p As XtraTabPage In TabPages
                 p.pnlHeader.BackColor = If(p Is oSelected, SystemColors.Window, SystemColors.Control)
                 p.lblCaption.Font = New Font(Font, If(p Is oSelected, FontStyle.Bold, FontStyle.Regular))
-                p.lblClose.Visible = (ClosePageButtonShowMode <> ClosePageButtonShowMode.Default) AndAlso
-                    (ClosePageButtonShowMode <> ClosePageButtonShowMode.InActiveTabPageHeader OrElse p Is oSelected)
             Next
-        End Sub
-
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
     End Class
 
@@ -281,9 +212,9 @@ Namespace DevExpress.XtraTab.ViewInfo
     Public Class ClosePageButtonEventArgs
         Inherits EventArgs
 
-        Public ReadOnly Property Page As IXtraTabPage
+        Public ReadOnly Property Page As XtraTabPage
 
-        Public Sub New(ByVal page As IXtraTabPage)
+        Public Sub New(ByVal page As XtraTabPage)
             Me.Page = page
         End Sub
     End Class

@@ -162,17 +162,17 @@ Namespace Vtsoft
         Public sFTPPass As String = ""
 
         ''' <summary>
-        ''' Reads the FTP address and account from the settings table (HT_Registry rows "FTP.RemoteURL", "FTP.User",
-        ''' "FTP.Password", the password stored with VtS.PasswordCode), through the connection given to VtS.SetConnection.
-        ''' No row means no address: nothing is downloaded.
+        ''' Reads the FTP address and account the program's FTP settings dialog (Salesoft clsSystem.FTP_Config) saves in
+        ''' HT_Registry: "Sys.FTP_Server", "Sys.FTP_User", "Sys.FTP_Pass" (coded with VtS.PasswordCode), through the
+        ''' connection given to VtS.SetConnection. No row means no address: nothing is downloaded.
         ''' </summary>
         Public Sub Get_FTP_Salesoft()
             Dim vt As New VtS
             Dim sConn As String = VtS.sConnection
             If vt.Rong(sConn) Then Return
-            RemoteURL = vt.NullToString(vt.Get_Reg_System(sConn, "FTP.RemoteURL", ""))
-            sFTPUser = vt.NullToString(vt.Get_Reg_System(sConn, "FTP.User", ""))
-            sFTPPass = vt.PasswordDeCode(vt.NullToString(vt.Get_Reg_System(sConn, "FTP.Password", "")))
+            RemoteURL = vt.NullToString(vt.Get_Reg_System(sConn, "Sys.FTP_Server", ""))
+            sFTPUser = vt.NullToString(vt.Get_Reg_System(sConn, "Sys.FTP_User", ""))
+            sFTPPass = vt.PasswordDeCode(vt.NullToString(vt.Get_Reg_System(sConn, "Sys.FTP_Pass", "")))
         End Sub
     End Class
 End Namespace

@@ -1,95 +1,10 @@
 ' Replaces the maker's Vtsoft entry controls (vtsNumber, vtsText, vtsMaskEdit, vtsSearch, vtsTextBox, vtsCombobox,
 ' vtsCommand, vtsCondition, usAlert): written from the callers on System.Windows.Forms. Controls that load their own
-' data read through SqlClient with their ConnectionString, or else the one given to vt.SetConnection (VtS.sConnection),
-' and load nothing while both are empty (in the designer or before login).
-Imports System.Data.SqlClient
+' data read through CtlData (VtS.vb) with their ConnectionString, or else the one given to vt.SetConnection
+' (VtS.sConnection), and load nothing while both are empty (in the designer or before login).
 Imports System.Globalization
 
 Namespace Vtsoft
-
-#Region "Data access shared by the controls"
-    Friend Module CtlData
-        ''' <summary>The control's own connection string, else the library-wide one.</summary>
-        Public Function Conn(ByVal sOwn As String) As String
-            If Not String.IsNullOrEmpty(sOwn) Then Return sOwn
-            Return If(VtS.sConnection, "")
-        End Function
-
-        ''' <summary>Runs a SELECT with optional parameters (name, value, name, value, ...).</summary>
-        Public Function GetTable(ByVal sConn As String, ByVal sSQL As String, ByVal ParamArray arrPar() As Object) As DataTable
-            Dim dt As New DataTable()
-            Using cnn As New SqlConnection(sConn)
-                Using cmd As New SqlCommand(sSQL, cnn)
-                    For i As Integer = 0 To arrPar.Length - 2 Step 2
-                        cmd.Parameters.AddWithValue(CStr(arrPar(i)), If(arrPar(i + 1), DBNull.Value))
-                    Next
-                    Using da As New SqlDataAdapter(cmd)
-                        da.Fill(dt)
-                    End Using
-                End Using
-            End Using
-            Return dt
-        End Function
-
-        Public Function Execute(ByVal sConn As String, ByVal sSQL As String, ByVal ParamArray arrPar() As Object) As Integer
-            Using cnn As New SqlConnection(sConn)
-                cnn.Open()
-                Using cmd As New SqlCommand(sSQL, cnn)
-                    For i As Integer = 0 To arrPar.Length - 2 Step 2
-                        cmd.Parameters.AddWithValue(CStr(arrPar(i)), If(arrPar(i + 1), DBNull.Value))
-                    Next
-                    Return cmd.ExecuteNonQuery()
-                End Using
-            End Using
-        End Function
-
-        ''' <summary>Appends a condition to a SELECT that may already hold WHERE / ORDER BY.</summary>
-        Public Function AddWhere(ByVal sSQL As String, ByVal sCond As String) As String
-            If String.IsNullOrEmpty(Trim(sCond)) Then Return sSQL
-            Dim iOrder As Integer = sSQL.LastIndexOf(" ORDER BY ", StringComparison.OrdinalIgnoreCase)
-            Dim sTail As String = ""
-            If iOrder > 0 Then sTail = sSQL.Substring(iOrder) : sSQL = sSQL.Substring(0, iOrder)
-            If sSQL.IndexOf(" WHERE ", StringComparison.OrdinalIgnoreCase) > 0 OrElse sSQL.IndexOf(vbCr & "WHERE ", StringComparison.OrdinalIgnoreCase) > 0 Then
-                sSQL &= " AND (" & sCond & ")"
-            Else
-                sSQL &= " WHERE " & sCond
-            End If
-            Return sSQL & sTail
-        End Function
-
-        ''' <summary>True while tests drive the program (vt's TestAnswers set): dialogs then take their answer from that queue.</summary>
-        Public Function TestMode() As Boolean
-            Return VtS.TestAnswers IsNot Nothing
-        End Function
-
-        ''' <summary>The next queued test answer, noting the prompt; False when the queue is empty.</summary>
-        Public Function NextAnswer(ByVal sPrompt As String, ByRef oAnswer As Object) As Boolean
-            VtS.TestMessages.Add(sPrompt)
-            If VtS.TestAnswers Is Nothing OrElse VtS.TestAnswers.Count = 0 Then Return False
-            oAnswer = VtS.TestAnswers.Dequeue()
-            Return True
-        End Function
-
-        ''' <summary>A message through vt.Msg (so tests see it and answer it).</summary>
-        Public Function Msg(ByVal sPrompt As String, Optional ByVal style As MsgBoxStyle = MsgBoxStyle.Exclamation) As MsgBoxResult
-            Return New VtS().Msg(sPrompt, style)
-        End Function
-
-        Public Function NullStr(ByVal v As Object) As String
-            If v Is Nothing OrElse IsDBNull(v) Then Return ""
-            Return v.ToString()
-        End Function
-
-        ''' <summary>Moves the focus on from c, as Enter does in these controls.</summary>
-        Public Sub NextControl(ByVal c As Control)
-            Dim p As Control = c.Parent
-            Do While p IsNot Nothing AndAlso p.Parent IsNot Nothing AndAlso Not TypeOf p Is Form
-                p = p.Parent
-            Loop
-            If p IsNot Nothing Then p.SelectNextControl(c, True, True, True, True)
-        End Sub
-    End Module
-#End Region
 
 #Region "vtsEditBase: the text-like controls"
     ''' <summary>A UserControl holding one TextBox: the common part of vtsNumber, vtsText, vtsMaskEdit, vtsSearch, vtsTextBox.</summary>
@@ -603,16 +518,15 @@ Namespace Vtsoft
         End Sub
     End Class
 
-    ''' <summary>Pick list used by vtsTextBox: a filter box over a grid of the rows; Enter or double-click chooses.</summary>
-    Public Class frmChon
+    ''' <summary>Pick list of vtsTextBox and vt.XemDanhMuc: a filter box over a grid of the rows; Enter or double-click chooses.</summary>
+    Friend Class frmChon
         Inherits Form
-        Public WithEvents txtLoc As New TextBox()
-        Public WithEvents grd As New DataGridView()
+        Private WithEvents txtLoc As New TextBox()
+        Private WithEvents grd As New DataGridView()
         Private dv As DataView
-        Public rChon As DataRow
+        Private rChon As DataRow
 
         Public Sub New()
-            Text = "Chọn"
             Size = New Size(560, 420)
             StartPosition = FormStartPosition.CenterParent
             KeyPreview = True
@@ -627,8 +541,9 @@ Namespace Vtsoft
         End Sub
 
         ''' <summary>The chosen row, Nothing when cancelled. Under test the answer is the row index in the list filtered by sLoc.</summary>
-        Public Shared Function Chon(ByVal sConn As String, ByVal sSQL As String, ByVal sLoc As String, ByVal owner As Form) As DataRow
+        Public Shared Function Chon(ByVal sConn As String, ByVal sSQL As String, ByVal sLoc As String, ByVal owner As Form, Optional ByVal sTitle As String = "Chọn") As DataRow
             Using f As New frmChon()
+                f.Text = sTitle
                 f.dv = New DataView(GetTable(sConn, sSQL))
                 f.grd.DataSource = f.dv
                 f.txtLoc.Text = sLoc
@@ -887,8 +802,8 @@ Namespace Vtsoft
 #End Region
 
 #Region "vtsCommand"
-    ''' <summary>Toolbar of 26 buttons numbered 0..25; a click raises VtsClick(number). The Show* properties and Visible1 show
-    ''' or hide single buttons; Text, ToolTipText and Enable are per button.</summary>
+    ''' <summary>Toolbar of 26 buttons numbered 0..25; a click raises VtsClick(number). The Show* properties (set by the
+    ''' designers) and Visible1 show or hide single buttons; Text, ToolTipText and Enable are per button.</summary>
     Public Class vtsCommand
         Inherits UserControl
         ''' <summary>Button numbers as the VtsClick handlers switch on them (0 reload, 3 add, 14 Excel, 16 print, 25 close).
@@ -963,237 +878,150 @@ Namespace Vtsoft
             End Set
         End Property
 
-        Public Property Enable(ByVal b As Button) As Boolean
-            Get
-                Return arrButton(b).Enabled
-            End Get
+        Public WriteOnly Property Enable(ByVal b As Button) As Boolean
             Set(ByVal value As Boolean)
                 arrButton(b).Enabled = value
             End Set
         End Property
 
-        Public Overloads Property Text(ByVal b As Button) As String
-            Get
-                Return arrButton(b).Text
-            End Get
+        Public WriteOnly Overloads Property Text(ByVal b As Button) As String
             Set(ByVal value As String)
                 arrButton(b).Text = value
             End Set
         End Property
 
-        Public Property ToolTipText(ByVal b As Button) As String
-            Get
-                Return arrButton(b).ToolTipText
-            End Get
+        Public WriteOnly Property ToolTipText(ByVal b As Button) As String
             Set(ByVal value As String)
                 arrButton(b).ToolTipText = value
             End Set
         End Property
 
-        Public Property ShowRefresh As Boolean
-            Get
-                Return Visible1(Button.Refresh)
-            End Get
+        Public WriteOnly Property ShowRefresh As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Refresh) = v
             End Set
         End Property
-        Public Property ShowLoadData As Boolean
-            Get
-                Return Visible1(Button.LoadData)
-            End Get
+        Public WriteOnly Property ShowLoadData As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.LoadData) = v
             End Set
         End Property
-        Public Property ShowFind As Boolean
-            Get
-                Return Visible1(Button.Find)
-            End Get
+        Public WriteOnly Property ShowFind As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Find) = v
             End Set
         End Property
-        Public Property ShowAddNew As Boolean
-            Get
-                Return Visible1(Button.Add_New)
-            End Get
+        Public WriteOnly Property ShowAddNew As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Add_New) = v
             End Set
         End Property
-        Public Property ShowSave As Boolean
-            Get
-                Return Visible1(Button.Save)
-            End Get
+        Public WriteOnly Property ShowSave As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Save) = v
             End Set
         End Property
-        Public Property ShowEdit As Boolean
-            Get
-                Return Visible1(Button.Edit)
-            End Get
+        Public WriteOnly Property ShowEdit As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Edit) = v
             End Set
         End Property
-        Public Property ShowDelete As Boolean
-            Get
-                Return Visible1(Button.Delete)
-            End Get
+        Public WriteOnly Property ShowDelete As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Delete) = v
             End Set
         End Property
-        Public Property ShowUndo As Boolean
-            Get
-                Return Visible1(Button.Undo)
-            End Get
+        Public WriteOnly Property ShowUndo As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Undo) = v
             End Set
         End Property
-        Public Property ShowConfirm As Boolean
-            Get
-                Return Visible1(Button.Confirm)
-            End Get
+        Public WriteOnly Property ShowConfirm As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Confirm) = v
             End Set
         End Property
-        Public Property ShowDetail As Boolean
-            Get
-                Return Visible1(Button.Detail)
-            End Get
+        Public WriteOnly Property ShowDetail As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Detail) = v
             End Set
         End Property
-        Public Property ShowFilter As Boolean
-            Get
-                Return Visible1(Button.Filter)
-            End Get
+        Public WriteOnly Property ShowFilter As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Filter) = v
             End Set
         End Property
-        Public Property ShowProcess As Boolean
-            Get
-                Return Visible1(Button.Process)
-            End Get
+        Public WriteOnly Property ShowProcess As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Process) = v
             End Set
         End Property
-        Public Property ShowReplan As Boolean
-            Get
-                Return Visible1(Button.Replan)
-            End Get
+        Public WriteOnly Property ShowReplan As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Replan) = v
             End Set
         End Property
-        Public Property ShowReport As Boolean
-            Get
-                Return Visible1(Button.Report)
-            End Get
+        Public WriteOnly Property ShowReport As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Report) = v
             End Set
         End Property
-        Public Property ShowExcel As Boolean
-            Get
-                Return Visible1(Button.Export_Excel)
-            End Get
+        Public WriteOnly Property ShowExcel As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Export_Excel) = v
             End Set
         End Property
-        Public Property ShowHelp As Boolean
-            Get
-                Return Visible1(Button.Help)
-            End Get
+        Public WriteOnly Property ShowHelp As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Help) = v
             End Set
         End Property
-        Public Property ShowPrint As Boolean
-            Get
-                Return Visible1(Button.Print)
-            End Get
+        Public WriteOnly Property ShowPrint As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Print) = v
             End Set
         End Property
-        Public Property ShowProfile As Boolean
-            Get
-                Return Visible1(Button.Profile)
-            End Get
+        Public WriteOnly Property ShowProfile As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Profile) = v
             End Set
         End Property
-        Public Property ShowCtrl1 As Boolean
-            Get
-                Return Visible1(Button.Ctrl1)
-            End Get
+        Public WriteOnly Property ShowCtrl1 As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Ctrl1) = v
             End Set
         End Property
-        Public Property ShowCtrl2 As Boolean
-            Get
-                Return Visible1(Button.Ctrl2)
-            End Get
+        Public WriteOnly Property ShowCtrl2 As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Ctrl2) = v
             End Set
         End Property
-        Public Property ShowCtrl3 As Boolean
-            Get
-                Return Visible1(Button.Ctrl3)
-            End Get
+        Public WriteOnly Property ShowCtrl3 As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Ctrl3) = v
             End Set
         End Property
-        Public Property ShowCtrl4 As Boolean
-            Get
-                Return Visible1(Button.Ctrl4)
-            End Get
+        Public WriteOnly Property ShowCtrl4 As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Ctrl4) = v
             End Set
         End Property
-        Public Property ShowCtrl5 As Boolean
-            Get
-                Return Visible1(Button.Ctrl5)
-            End Get
+        Public WriteOnly Property ShowCtrl5 As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Ctrl5) = v
             End Set
         End Property
-        Public Property ShowCtrl6 As Boolean
-            Get
-                Return Visible1(Button.Ctrl6)
-            End Get
+        Public WriteOnly Property ShowCtrl6 As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Ctrl6) = v
             End Set
         End Property
-        Public Property ShowCtrl7 As Boolean
-            Get
-                Return Visible1(Button.Ctrl7)
-            End Get
+        Public WriteOnly Property ShowCtrl7 As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Ctrl7) = v
             End Set
         End Property
-        Public Property ShowQuit As Boolean
-            Get
-                Return Visible1(Button.Quit)
-            End Get
+        Public WriteOnly Property ShowQuit As Boolean
             Set(ByVal v As Boolean)
                 Visible1(Button.Quit) = v
             End Set

@@ -14,14 +14,14 @@ Namespace Vtsoft
         Public bChoice As Boolean
         Public sDirFile As String = ""
         Public xlSheet As XL.Worksheet
-        Public xlApp As XL.Application
+        Private xlApp As XL.Application
         Private xlBook As XL.Workbook
 
-        Public WithEvents txtFile As New TextBox()
-        Public WithEvents cmdBrowse As New Button()
-        Public WithEvents cboSheet As New ComboBox()
-        Public WithEvents cmdOK As New Button()
-        Public WithEvents cmdCancel As New Button()
+        Private WithEvents txtFile As New TextBox()
+        Private WithEvents cmdBrowse As New Button()
+        Private WithEvents cboSheet As New ComboBox()
+        Private WithEvents cmdOK As New Button()
+        Private WithEvents cmdCancel As New Button()
 
         Public Sub New()
             Text = "Chọn file Excel"
@@ -41,7 +41,7 @@ Namespace Vtsoft
         End Sub
 
         ''' <summary>Opens the workbook named in txtFile and lists its sheets.</summary>
-        Public Function OpenFile() As Boolean
+        Private Function OpenFile() As Boolean
             Try
                 CloseBook()
                 cboSheet.Items.Clear()
@@ -118,11 +118,11 @@ Namespace Vtsoft
         Public WithEvents lvwExcel As New ListView()
         Public lvwTemp As New ListView()
         Public WithEvents lvwTable As New ListView()
-        Public WithEvents lvwMap As New ListView()
-        Public WithEvents cmdAdd As New Button()
-        Public WithEvents cmdRemove As New Button()
-        Public WithEvents cmdOK As New Button()
-        Public WithEvents cmdCancel As New Button()
+        Private WithEvents lvwMap As New ListView()
+        Private WithEvents cmdAdd As New Button()
+        Private WithEvents cmdRemove As New Button()
+        Private WithEvents cmdOK As New Button()
+        Private WithEvents cmdCancel As New Button()
         Public Fields As String = ""
         Public ExcelColumns As String = ""
 
@@ -156,7 +156,7 @@ Namespace Vtsoft
         End Function
 
         ''' <summary>Pairs Excel column i with a field.</summary>
-        Public Sub AddPair(ByVal iExcel As Integer, ByVal sField As String)
+        Private Sub AddPair(ByVal iExcel As Integer, ByVal sField As String)
             For Each it As ListViewItem In lvwMap.Items
                 If it.SubItems(1).Text = sField Then lvwMap.Items.Remove(it) : Exit For
             Next
@@ -181,7 +181,7 @@ Namespace Vtsoft
         End Sub
 
         ''' <summary>Pairs each Excel caption equal to a field name (ignoring case), when no pair was made yet.</summary>
-        Public Sub AutoPair()
+        Private Sub AutoPair()
             If lvwMap.Items.Count > 0 Then Exit Sub
             For i As Integer = 0 To lvwExcel.Items.Count - 1
                 For Each f As ListViewItem In lvwTable.Items
@@ -232,14 +232,13 @@ Namespace Vtsoft
         Public Property ConnectionString As String
         Public Property ReportCode As String
 
-        Public WithEvents lblTen As New Label()
-        Public dtpTuNgay As New DateTimePicker()
-        Public dtpDenNgay As New DateTimePicker()
-        Public txtDieuKien As New TextBox()
-        Public WithEvents cmdXem As New Button()
-        Public WithEvents cmdDong As New Button()
-        Public grd As New DataGridView()
-        Public dtData As DataTable
+        Private lblTen As New Label()
+        Private dtpTuNgay As New DateTimePicker()
+        Private dtpDenNgay As New DateTimePicker()
+        Private txtDieuKien As New TextBox()
+        Private WithEvents cmdXem As New Button()
+        Private WithEvents cmdDong As New Button()
+        Private grd As New DataGridView()
 
         Public Sub New()
             Dim pnl As New FlowLayoutPanel() With {.Dock = DockStyle.Top, .Height = 58, .WrapContents = True}
@@ -287,7 +286,7 @@ Namespace Vtsoft
         End Sub
 
         ''' <summary>Runs the report: BeforeOpenReport, then its data into the grid.</summary>
-        Public Sub XemBaoCao()
+        Private Sub XemBaoCao()
             Dim r As DataRow = ReportRow()
             If r Is Nothing Then Throw New InvalidOperationException("Không có báo cáo " & ReportCode)
             Dim clsR As New clsReport()
@@ -300,13 +299,12 @@ Namespace Vtsoft
             Dim sConn As String = CtlData.Conn(ConnectionString)
             If sSQL <> "" Then
                 sSQL = sSQL.Replace("{TuNgay}", "@TuNgay").Replace("{DenNgay}", "@DenNgay").Replace("{DieuKien}", If(clsR.sCond = "", "1=1", clsR.sCond))
-                dtData = CtlData.GetTable(sConn, sSQL, "@TuNgay", clsR.TuNgay, "@DenNgay", clsR.DenNgay)
+                grd.DataSource = CtlData.GetTable(sConn, sSQL, "@TuNgay", clsR.TuNgay, "@DenNgay", clsR.DenNgay)
             ElseIf Col(r, "Tmp_BangTrungGian") <> "" Then
-                dtData = CtlData.GetTable(sConn, "SELECT * FROM [" & Col(r, "Tmp_BangTrungGian").Replace("]", "]]") & "]")
+                grd.DataSource = CtlData.GetTable(sConn, "SELECT * FROM [" & Col(r, "Tmp_BangTrungGian").Replace("]", "]]") & "]")
             Else
-                dtData = New DataTable()
+                grd.DataSource = New DataTable()
             End If
-            grd.DataSource = dtData
         End Sub
 
         Private Sub cmdXem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdXem.Click

@@ -4,26 +4,17 @@ Namespace Vtsoft
     Public Class ReportViewer
         Inherits Form
 
-        Public ReadOnly Property ReportName As String
-        Public ReadOnly Property Table As DataTable
-        Public ReadOnly Property ParamNames As String
-        Public ReadOnly Property ParamValues As String
-
         ''' <param name="sParamNames">names separated by "#"</param>
         ''' <param name="sParamValues">values separated by "#", in the same order</param>
-        Public Sub New(ByVal sReportName As String, ByVal dt As DataTable, Optional ByVal sParamNames As String = "", Optional ByVal sParamValues As String = "")
-            ReportName = If(sReportName, "")
-            Table = If(dt, New DataTable())
-            ParamNames = If(sParamNames, "")
-            ParamValues = If(sParamValues, "")
-
-            Text = "Báo cáo: " & ReportName
+        Public Sub New(ByVal sReportName As String, ByVal dt As DataTable, ByVal sParamNames As String, ByVal sParamValues As String)
+            Dim sName As String = If(sReportName, ""), dtData As DataTable = If(dt, New DataTable())
+            Text = "Báo cáo: " & sName
             StartPosition = FormStartPosition.CenterScreen
             Size = New Size(900, 600)
 
             Dim lbl As New Label With {.Dock = DockStyle.Top, .AutoSize = False, .Height = 44, .Padding = New Padding(6)}
-            Dim sInfo As String = "Báo cáo " & ReportName & " (" & Table.Rows.Count & " dòng)"
-            Dim names() As String = ParamNames.Split("#"c), values() As String = ParamValues.Split("#"c)
+            Dim sInfo As String = "Báo cáo " & sName & " (" & dtData.Rows.Count & " dòng)"
+            Dim names() As String = If(sParamNames, "").Split("#"c), values() As String = If(sParamValues, "").Split("#"c)
             Dim pars As New List(Of String)
             For i As Integer = 0 To names.Length - 1
                 If names(i).Trim = "" Then Continue For
@@ -33,7 +24,7 @@ Namespace Vtsoft
             lbl.Text = sInfo
 
             Dim grd As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False,
-                                              .AllowUserToDeleteRows = False, .DataSource = Table}
+                                              .AllowUserToDeleteRows = False, .DataSource = dtData}
             Controls.Add(grd)
             Controls.Add(lbl)
         End Sub

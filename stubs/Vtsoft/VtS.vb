@@ -7,6 +7,149 @@ Imports System.IO
 Imports System.Text
 
 Namespace Vtsoft
+    ''' <summary>
+    ''' The data helpers of the library, used by VtS and by the controls that load their own data: each statement on
+    ''' its own connection, parameters given as name, value, name, value, ... (Nothing = NULL); and the test switch.
+    ''' </summary>
+    Friend Module CtlData
+        ''' <summary>The control's own connection string, else the library-wide one.</summary>
+        Public Function Conn(ByVal sOwn As String) As String
+            If Not String.IsNullOrEmpty(sOwn) Then Return sOwn
+            Return If(VtS.sConnection, "")
+        End Function
+
+        Private Function NewCommand(ByVal cn As SqlConnection, ByVal sSQL As String, ByVal arrPar() As Object) As SqlCommand
+            Dim cmd As New SqlCommand(sSQL, cn)
+            For i As Integer = 0 To arrPar.Length - 2 Step 2
+                cmd.Parameters.AddWithValue(CStr(arrPar(i)), If(arrPar(i + 1), DBNull.Value))
+            Next
+            Return cmd
+        End Function
+
+        ''' <summary>Runs f on a command of its own open connection.</summary>
+        Public Function Run(Of T)(ByVal sConn As String, ByVal sSQL As String, ByVal arrPar() As Object, ByVal f As Func(Of SqlCommand, T)) As T
+            Using cn As New SqlConnection(sConn)
+                cn.Open()
+                Using cmd As SqlCommand = NewCommand(cn, sSQL, arrPar)
+                    Return f(cmd)
+                End Using
+            End Using
+        End Function
+
+        Public Function Scalar(ByVal sConn As String, ByVal sSQL As String, ByVal ParamArray arrPar() As Object) As Object
+            Return Run(sConn, sSQL, arrPar, Function(c) c.ExecuteScalar())
+        End Function
+
+        Public Function NonQuery(ByVal sConn As String, ByVal sSQL As String, ByVal ParamArray arrPar() As Object) As Integer
+            Return Run(sConn, sSQL, arrPar, Function(c) c.ExecuteNonQuery())
+        End Function
+
+        Public Function GetTable(ByVal sConn As String, ByVal sSQL As String, ByVal ParamArray arrPar() As Object) As DataTable
+            Return Run(sConn, sSQL, arrPar, Function(c)
+                                                Dim dt As New DataTable()
+                                                Using da As New SqlDataAdapter(c)
+                                                    da.Fill(dt)
+                                                End Using
+                                                Return dt
+                                            End Function)
+        End Function
+
+        ''' <summary>An open reader that closes its own connection when the caller closes it.</summary>
+        Public Function Reader(ByVal sConn As String, ByVal sSQL As String, ByVal ParamArray arrPar() As Object) As SqlDataReader
+            Dim cn As New SqlConnection(sConn)
+            Try
+                cn.Open()
+                Return NewCommand(cn, sSQL, arrPar).ExecuteReader(CommandBehavior.CloseConnection)
+            Catch
+                cn.Dispose()
+                Throw
+            End Try
+        End Function
+
+        ''' <summary>Positions of a top-level keyword (outside brackets, quotes and parentheses) in a statement.</summary>
+        Private Function TopLevelIndex(ByVal sql As String, ByVal sWord As String, Optional ByVal bLast As Boolean = False) As Integer
+            Dim iDepth As Integer = 0, iFound As Integer = -1
+            Dim cQuote As Char = Nothing
+            Dim i As Integer = 0
+            Do While i < sql.Length
+                Dim c As Char = sql(i)
+                If cQuote <> Nothing Then
+                    If c = cQuote Then cQuote = Nothing
+                ElseIf c = "'"c Then
+                    cQuote = "'"c
+                ElseIf c = "["c Then
+                    cQuote = "]"c
+                ElseIf c = "("c Then
+                    iDepth += 1
+                ElseIf c = ")"c Then
+                    iDepth -= 1
+                ElseIf iDepth = 0 AndAlso String.Compare(sql, i, sWord, 0, sWord.Length, StringComparison.OrdinalIgnoreCase) = 0 _
+                    AndAlso (i = 0 OrElse Not (Char.IsLetterOrDigit(sql(i - 1)) OrElse sql(i - 1) = "_"c)) _
+                    AndAlso (i + sWord.Length >= sql.Length OrElse Not (Char.IsLetterOrDigit(sql(i + sWord.Length)) OrElse sql(i + sWord.Length) = "_"c)) Then
+                    iFound = i
+                    If Not bLast Then Return i
+                End If
+                i += 1
+            Loop
+            Return iFound
+        End Function
+
+        ''' <summary>Splits off a closing top-level ORDER BY clause.</summary>
+        Public Function SplitOrderBy(ByVal sql As String, ByRef sOrder As String) As String
+            sOrder = ""
+            Dim i As Integer = TopLevelIndex(sql, "ORDER BY", True)
+            If i < 0 Then Return sql
+            sOrder = sql.Substring(i)
+            Return sql.Substring(0, i)
+        End Function
+
+        ''' <summary>Adds an extra condition to a SELECT: a WHERE of its own, or AND-ed to the one it has.</summary>
+        Public Function AddWhere(ByVal sql As String, ByVal sWhere As String) As String
+            If String.IsNullOrWhiteSpace(sWhere) Then Return sql
+            Dim sOrder As String = ""
+            Dim s As String = SplitOrderBy(sql, sOrder).TrimEnd()
+            If TopLevelIndex(s, "WHERE") >= 0 Then
+                s &= vbCrLf & " AND (" & sWhere & ")"
+            Else
+                s &= vbCrLf & " WHERE " & sWhere
+            End If
+            If sOrder <> "" Then s &= vbCrLf & sOrder
+            Return s
+        End Function
+
+        ''' <summary>True while tests drive the program (VtS.TestAnswers set): dialogs then take their answer from that queue.</summary>
+        Public Function TestMode() As Boolean
+            Return VtS.TestAnswers IsNot Nothing
+        End Function
+
+        ''' <summary>Notes the prompt in VtS.TestMessages and takes the next queued test answer; False when the queue is empty.</summary>
+        Public Function NextAnswer(ByVal sPrompt As String, ByRef oAnswer As Object) As Boolean
+            VtS.TestMessages.Add(sPrompt)
+            If VtS.TestAnswers Is Nothing OrElse VtS.TestAnswers.Count = 0 Then Return False
+            oAnswer = VtS.TestAnswers.Dequeue()
+            Return True
+        End Function
+
+        ''' <summary>A message through vt.Msg (so tests see it and answer it).</summary>
+        Public Function Msg(ByVal sPrompt As String, Optional ByVal style As MsgBoxStyle = MsgBoxStyle.Exclamation) As MsgBoxResult
+            Return New VtS().Msg(sPrompt, style)
+        End Function
+
+        Public Function NullStr(ByVal v As Object) As String
+            If v Is Nothing OrElse IsDBNull(v) Then Return ""
+            Return v.ToString()
+        End Function
+
+        ''' <summary>Moves the focus on from c, as Enter does in these controls.</summary>
+        Public Sub NextControl(ByVal c As Control)
+            Dim p As Control = c.Parent
+            Do While p IsNot Nothing AndAlso p.Parent IsNot Nothing AndAlso Not TypeOf p Is Form
+                p = p.Parent
+            Loop
+            If p IsNot Nothing Then p.SelectNextControl(c, True, True, True, True)
+        End Sub
+    End Module
+
     Public Class VtS
 
 #Region "Types"
@@ -51,94 +194,7 @@ Namespace Vtsoft
         Public Property old_value As Object
 #End Region
 
-#Region "Connection and reading"
-        Private Shared Function OpenConnection(ByVal conn As String) As SqlConnection
-            Dim cn As New SqlConnection(conn)
-            cn.Open()
-            Return cn
-        End Function
-
-        Private Shared Function Scalar(ByVal conn As String, ByVal sql As String, ByVal ParamArray pars() As SqlParameter) As Object
-            Using cn As SqlConnection = OpenConnection(conn)
-                Using c As New SqlCommand(sql, cn)
-                    If pars IsNot Nothing Then c.Parameters.AddRange(pars)
-                    Return c.ExecuteScalar()
-                End Using
-            End Using
-        End Function
-
-        Private Shared Function NonQuery(ByVal conn As String, ByVal sql As String, ByVal ParamArray pars() As SqlParameter) As Integer
-            Using cn As SqlConnection = OpenConnection(conn)
-                Using c As New SqlCommand(sql, cn)
-                    If pars IsNot Nothing Then c.Parameters.AddRange(pars)
-                    Return c.ExecuteNonQuery()
-                End Using
-            End Using
-        End Function
-
-        ''' <summary>An open reader that closes its own connection when the caller closes it.</summary>
-        Private Shared Function Reader(ByVal conn As String, ByVal sql As String) As SqlDataReader
-            Dim cn As SqlConnection = OpenConnection(conn)
-            Try
-                Dim c As New SqlCommand(sql, cn)
-                Return c.ExecuteReader(CommandBehavior.CloseConnection)
-            Catch
-                cn.Close()
-                Throw
-            End Try
-        End Function
-
-        ''' <summary>Positions of a top-level keyword (outside brackets, quotes and parentheses) in a statement.</summary>
-        Private Shared Function TopLevelIndex(ByVal sql As String, ByVal sWord As String, Optional ByVal bLast As Boolean = False) As Integer
-            Dim iDepth As Integer = 0, iFound As Integer = -1
-            Dim cQuote As Char = Nothing
-            Dim i As Integer = 0
-            Do While i < sql.Length
-                Dim c As Char = sql(i)
-                If cQuote <> Nothing Then
-                    If c = cQuote Then cQuote = Nothing
-                ElseIf c = "'"c Then
-                    cQuote = "'"c
-                ElseIf c = "["c Then
-                    cQuote = "]"c
-                ElseIf c = "("c Then
-                    iDepth += 1
-                ElseIf c = ")"c Then
-                    iDepth -= 1
-                ElseIf iDepth = 0 AndAlso String.Compare(sql, i, sWord, 0, sWord.Length, StringComparison.OrdinalIgnoreCase) = 0 _
-                    AndAlso (i = 0 OrElse Not (Char.IsLetterOrDigit(sql(i - 1)) OrElse sql(i - 1) = "_"c)) _
-                    AndAlso (i + sWord.Length >= sql.Length OrElse Not (Char.IsLetterOrDigit(sql(i + sWord.Length)) OrElse sql(i + sWord.Length) = "_"c)) Then
-                    iFound = i
-                    If Not bLast Then Return i
-                End If
-                i += 1
-            Loop
-            Return iFound
-        End Function
-
-        ''' <summary>Splits off a closing top-level ORDER BY clause.</summary>
-        Private Shared Function SplitOrderBy(ByVal sql As String, ByRef sOrder As String) As String
-            sOrder = ""
-            Dim i As Integer = TopLevelIndex(sql, "ORDER BY", True)
-            If i < 0 Then Return sql
-            sOrder = sql.Substring(i)
-            Return sql.Substring(0, i)
-        End Function
-
-        ''' <summary>Adds an extra condition to a SELECT: a WHERE of its own, or AND-ed to the one it has.</summary>
-        Friend Shared Function AddWhere(ByVal sql As String, ByVal sWhere As String) As String
-            If String.IsNullOrWhiteSpace(sWhere) Then Return sql
-            Dim sOrder As String = ""
-            Dim s As String = SplitOrderBy(sql, sOrder).TrimEnd()
-            If TopLevelIndex(s, "WHERE") >= 0 Then
-                s &= vbCrLf & " AND (" & sWhere & ")"
-            Else
-                s &= vbCrLf & " WHERE " & sWhere
-            End If
-            If sOrder <> "" Then s &= vbCrLf & sOrder
-            Return s
-        End Function
-
+#Region "SQL shaping"
         ''' <summary>A SELECT made usable as a derived table: its closing ORDER BY dropped unless it has a TOP n.</summary>
         Private Shared Function AsDerived(ByVal sql As String, ByVal sWhere As String) As String
             Dim s As String = AddWhere(sql, sWhere)
@@ -174,8 +230,9 @@ Namespace Vtsoft
 
         Public Function TestConnection(ByVal conn As String) As Boolean
             Try
-                Using cn As SqlConnection = OpenConnection(conn)
-                    Return cn.State = ConnectionState.Open
+                Using cn As New SqlConnection(conn)
+                    cn.Open()
+                    Return True
                 End Using
             Catch ex As Exception
                 Return False
@@ -214,13 +271,7 @@ Namespace Vtsoft
         End Function
 
         Public Function GetTable(ByVal conn As String, ByVal sql As String, ByVal where As String) As DataTable
-            Dim dt As New DataTable()
-            Using cn As SqlConnection = OpenConnection(conn)
-                Using da As New SqlDataAdapter(AddWhere(sql, where), cn)
-                    da.Fill(dt)
-                End Using
-            End Using
-            Return dt
+            Return CtlData.GetTable(conn, AddWhere(sql, where))
         End Function
 
         Public Function GetRecordsetFromSQL(ByVal oleConn As String, ByVal sql As String, ByVal where As String, ByVal mode As Integer) As ADODB.Recordset
@@ -243,7 +294,7 @@ Namespace Vtsoft
 
         Public Function GetValueType2(ByVal conn As String, ByVal table As String, ByVal field As String, ByVal value As Object) As Object
             Dim sType As String = NullToString(Scalar(conn, "SELECT DATA_TYPE FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME=@t AND COLUMN_NAME=@f",
-                New SqlParameter("@t", table), New SqlParameter("@f", field)))
+                "@t", table, "@f", field))
             Return Literal(sType, value, False)
         End Function
 
@@ -293,7 +344,7 @@ Namespace Vtsoft
 
         Public Function ExistField(ByVal conn As String, ByVal table As String, ByVal field As String) As Boolean
             Return NullToNumber(Scalar(conn, "SELECT COUNT(*) FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME=@t AND COLUMN_NAME=@f",
-                New SqlParameter("@t", table), New SqlParameter("@f", field))) > 0
+                "@t", table, "@f", field)) > 0
         End Function
 
         ''' <summary>Copies the rows of a SELECT into the user's next free work table tmp_Table&lt;user&gt;_NNN; "" on failure.</summary>
@@ -301,7 +352,7 @@ Namespace Vtsoft
             Try
                 Dim sPrefix As String = "tmp_Table" & user.ToString
                 Dim sMax As String = NullToString(Scalar(conn, "SELECT MAX(TABLE_NAME) FROM INFORMATION_SCHEMA.TABLES WHERE TABLE_NAME LIKE @p AND LEN(TABLE_NAME)=@n",
-                    New SqlParameter("@p", sPrefix & "_%"), New SqlParameter("@n", sPrefix.Length + 4)))
+                    "@p", sPrefix & "_%", "@n", sPrefix.Length + 4))
                 Dim sTable As String = If(Rong(sMax), sPrefix & "_000", AddValToStr(sMax, 1))
                 NonQuery(conn, "SELECT * INTO " & sTable & " FROM " & AsDerived(sql, ""))
                 Return sTable
@@ -319,12 +370,11 @@ Namespace Vtsoft
             Try
                 If Rong(fileName) Then fileName = dbName & "_" & Now.ToString("yyyyMMdd_HHmmss", CultureInfo.InvariantCulture) & ".bak"
                 Dim sFile As String = Path.Combine(dir, fileName)
-                Using cn As SqlConnection = OpenConnection(conn)
-                    Using c As New SqlCommand("BACKUP DATABASE " & Squarebracket(dbName) & " TO DISK = " & InsSQL(sFile, True) & " WITH INIT", cn)
+                Run(conn, "BACKUP DATABASE " & Squarebracket(dbName) & " TO DISK = " & InsSQL(sFile, True) & " WITH INIT", {},
+                    Function(c)
                         c.CommandTimeout = 0
-                        c.ExecuteNonQuery()
-                    End Using
-                End Using
+                        Return c.ExecuteNonQuery()
+                    End Function)
                 TranLog(conn, "HT_TranLog", "Backup", "Sao lưu dữ liệu", sFile)
                 If showMsg Then Msg("Đã sao lưu dữ liệu vào file " & sFile, MsgBoxStyle.Information)
             Catch ex As Exception
@@ -336,7 +386,7 @@ Namespace Vtsoft
 #Region "Settings, templates, logs"
         ''' <summary>A setting of HT_Registry (Khoa, GiaTri); the default when there is no row or it is NULL.</summary>
         Public Function Get_Reg_System(ByVal conn As String, ByVal key As String, ByVal defaultValue As Object) As Object
-            Dim v As Object = Scalar(conn, "SELECT GiaTri FROM HT_Registry WHERE Khoa=@k", New SqlParameter("@k", key))
+            Dim v As Object = Scalar(conn, "SELECT GiaTri FROM HT_Registry WHERE Khoa=@k", "@k", key)
             If v Is Nothing OrElse TypeOf v Is DBNull Then Return defaultValue
             Return v
         End Function
@@ -344,8 +394,8 @@ Namespace Vtsoft
         Public Sub Save_Reg_System(ByVal conn As String, ByVal key As String, ByVal value As Object, ByVal note As String)
             Try
                 Dim sValue As Object = If(value Is Nothing OrElse TypeOf value Is DBNull, CObj(DBNull.Value), CObj(CStr(value)))
-                If NonQuery(conn, "UPDATE HT_Registry SET GiaTri=@v WHERE Khoa=@k", New SqlParameter("@v", sValue), New SqlParameter("@k", key)) = 0 Then
-                    NonQuery(conn, "INSERT INTO HT_Registry (Khoa,GiaTri) VALUES (@k,@v)", New SqlParameter("@k", key), New SqlParameter("@v", sValue))
+                If NonQuery(conn, "UPDATE HT_Registry SET GiaTri=@v WHERE Khoa=@k", "@v", sValue, "@k", key) = 0 Then
+                    NonQuery(conn, "INSERT INTO HT_Registry (Khoa,GiaTri) VALUES (@k,@v)", "@k", key, "@v", sValue)
                 End If
             Catch ex As Exception
                 Msg1(ex.Message)
@@ -354,13 +404,12 @@ Namespace Vtsoft
 
         ''' <summary>A stored SQL template of HT_MauSQL (Ma, NoiDung); "" when missing.</summary>
         Public Function Get_SQL(ByVal conn As String, ByVal key As String, ByVal flag As Boolean) As String
-            Return NullToString(Scalar(conn, "SELECT NoiDung FROM HT_MauSQL WHERE Ma=@m", New SqlParameter("@m", key)))
+            Return NullToString(Scalar(conn, "SELECT NoiDung FROM HT_MauSQL WHERE Ma=@m", "@m", key))
         End Function
 
         Private Sub TranLog(ByVal conn As String, ByVal table As String, ByVal kind As String, ByVal title As String, ByVal content As String)
             NonQuery(conn, "INSERT INTO " & table & " (Loai,Ngay,TieuDe,NoiDung,User1) VALUES (@l,@n,@t,@c,@u)",
-                New SqlParameter("@l", kind), New SqlParameter("@n", SqlDbType.DateTime) With {.Value = Today},
-                New SqlParameter("@t", NullToString(title)), New SqlParameter("@c", NullToString(content)), New SqlParameter("@u", iUser))
+                "@l", kind, "@n", Today, "@t", NullToString(title), "@c", NullToString(content), "@u", iUser)
         End Sub
 
         ''' <summary>An audit row (Loai, Ngay = today, TieuDe, NoiDung, User1 = iUser) in the named log table.</summary>
@@ -376,8 +425,7 @@ Namespace Vtsoft
         Public Sub Save_Diary(ByVal workstation As String, ByVal version As Object)
             Try
                 NonQuery(ConnectionString, "INSERT INTO HT_NhatKy (Ngay,MayTram,Ma_User) VALUES (@n,@m,@u)",
-                    New SqlParameter("@n", SqlDbType.DateTime) With {.Value = Today},
-                    New SqlParameter("@m", NullToString(workstation)), New SqlParameter("@u", iUser))
+                    "@n", Today, "@m", NullToString(workstation), "@u", iUser)
             Catch ex As Exception
                 Msg1(ex.Message)
             End Try
@@ -643,7 +691,7 @@ Namespace Vtsoft
         Public Function CoQuyen(Optional ByVal showMsg As Boolean = False, Optional ByVal key As String = "") As Boolean
             Dim b As Boolean = False
             Try
-                If iUser <> 0 Then b = BToI(Scalar(ConnectionString, "SELECT QuanTriHeThong FROM HT_Users WHERE Key1=@k", New SqlParameter("@k", iUser))) = 1
+                If iUser <> 0 Then b = BToI(Scalar(ConnectionString, "SELECT QuanTriHeThong FROM HT_Users WHERE Key1=@k", "@k", iUser)) = 1
             Catch ex As Exception
                 b = False
             End Try
@@ -655,7 +703,7 @@ Namespace Vtsoft
         Public Function ReCheckPassword(ByVal conn As String, ByVal s As String) As Boolean
             Dim sPass As String = ESP_Input("Xin vui lòng nhập lại mật khẩu của bạn", "Xác nhận mật khẩu", "", "*")
             If sPass = "" Then Return False
-            Dim sStored As String = NullToString(Scalar(conn, "SELECT MatKhau FROM HT_Users WHERE Key1=@k", New SqlParameter("@k", iUser)))
+            Dim sStored As String = NullToString(Scalar(conn, "SELECT MatKhau FROM HT_Users WHERE Key1=@k", "@k", iUser))
             If sStored <> "" AndAlso sStored = PasswordCode(sPass) Then Return True
             Msg("Mật khẩu không đúng !", MsgBoxStyle.Exclamation)
             Return False
@@ -679,7 +727,7 @@ Namespace Vtsoft
 
         ''' <summary>Downloads url/[remoteDir/]fileName from the FTP address its caller gives into localDir.</summary>
         Public Sub DownLoadFileFromFTP(ByVal url As String, ByVal localDir As String, ByVal fileName As String, ByVal user As String, ByVal pass As String, ByVal remoteDir As String)
-            If Rong(url) Then Throw New InvalidOperationException("Chưa khai báo địa chỉ FTP (HT_Registry: FTP.RemoteURL).")
+            If Rong(url) Then Throw New InvalidOperationException("Chưa khai báo địa chỉ FTP (HT_Registry: Sys.FTP_Server).")
             Dim sUrl As String = url.TrimEnd("/"c)
             If Not sUrl.StartsWith("ftp://", StringComparison.OrdinalIgnoreCase) Then sUrl = "ftp://" & sUrl
             If Not Rong(remoteDir) Then sUrl &= "/" & remoteDir.Trim("/"c)
@@ -703,25 +751,10 @@ Namespace Vtsoft
 #End Region
 
 #Region "Messages and input"
-        Private Shared Function Title() As String
-            Return "Thông báo"
-        End Function
-
-        Private Shared Function TestMode() As Boolean
-            Return TestAnswers IsNot Nothing
-        End Function
-
-        Private Shared Function NextAnswer(ByRef answer As Object) As Boolean
-            If TestAnswers Is Nothing OrElse TestAnswers.Count = 0 Then Return False
-            answer = TestAnswers.Dequeue()
-            Return True
-        End Function
-
         Public Function Msg(ByVal prompt As String, Optional ByVal style As MsgBoxStyle = MsgBoxStyle.OkOnly) As MsgBoxResult
             If TestMode() Then
-                TestMessages.Add(prompt)
                 Dim a As Object = Nothing
-                If NextAnswer(a) Then Return CType(CInt(a), MsgBoxResult)
+                If NextAnswer(prompt, a) Then Return CType(CInt(a), MsgBoxResult)
                 Select Case style And 7
                     Case MsgBoxStyle.YesNo, MsgBoxStyle.YesNoCancel : Return MsgBoxResult.Yes
                     Case MsgBoxStyle.RetryCancel : Return MsgBoxResult.Retry
@@ -729,7 +762,7 @@ Namespace Vtsoft
                     Case Else : Return MsgBoxResult.Ok
                 End Select
             End If
-            Return MsgBox(prompt, style, Title())
+            Return MsgBox(prompt, style, "Thông báo")
         End Function
 
         Public Sub Msg1(ByVal prompt As String)
@@ -739,9 +772,8 @@ Namespace Vtsoft
         ''' <summary>A modal input box; the typed text, "" when cancelled.</summary>
         Public Function ESP_Input(ByVal prompt As String, ByVal title As String, ByVal defaultValue As Object, ByVal passwordChar As String, Optional ByVal kind As TypeControl = TypeControl.TextBox, Optional ByVal x As Integer = 0) As String
             If TestMode() Then
-                TestMessages.Add(prompt)
                 Dim a As Object = Nothing
-                If NextAnswer(a) Then Return NullToString(a)
+                If NextAnswer(prompt, a) Then Return NullToString(a)
                 Return NullToString(defaultValue)
             End If
             Using frm As New Form()
@@ -771,9 +803,8 @@ Namespace Vtsoft
         ''' <summary>Shows the SQL text for editing; the edited text when accepted, "" otherwise.</summary>
         Public Function ViewSourceSQL(ByVal sql As String, ByVal title As String, ByVal flag As Boolean, ByVal s As String, ByVal kind As SourceType, ByVal okText As String) As Object
             If TestMode() Then
-                TestMessages.Add(title)
                 Dim a As Object = Nothing
-                If NextAnswer(a) Then Return NullToString(a)
+                If NextAnswer(title, a) Then Return NullToString(a)
                 Return NullToString(sql)
             End If
             Using frm As New Form()
@@ -793,60 +824,11 @@ Namespace Vtsoft
             End Using
         End Function
 
-        ''' <summary>A list to choose one row from; the chosen row or Nothing.</summary>
-        Private Function ChooseRow(ByVal title As String, ByVal dt As DataTable) As DataRow
-            If TestMode() Then
-                TestMessages.Add(title)
-                Dim a As Object = Nothing
-                If Not NextAnswer(a) OrElse a Is Nothing Then Return Nothing
-                Dim i As Integer = CInt(a)
-                If i < 0 OrElse i >= dt.Rows.Count Then Return Nothing
-                Return dt.Rows(i)
-            End If
-            Using frm As New Form()
-                frm.Text = title
-                frm.StartPosition = FormStartPosition.CenterScreen
-                frm.ClientSize = New Size(760, 480)
-                frm.KeyPreview = True
-                Dim txt As New TextBox With {.Dock = DockStyle.Top}
-                Dim grd As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False,
-                                                  .SelectionMode = DataGridViewSelectionMode.FullRowSelect, .MultiSelect = False,
-                                                  .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.DisplayedCells}
-                Dim dv As New DataView(dt)
-                grd.DataSource = dv
-                AddHandler txt.TextChanged, Sub(s, e)
-                                                Dim sText As String = txt.Text.Replace("'", "''").Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]")
-                                                Dim conds As New List(Of String)
-                                                If sText <> "" Then
-                                                    For Each c As DataColumn In dt.Columns
-                                                        If c.DataType Is GetType(String) Then conds.Add("[" & c.ColumnName & "] LIKE '%" & sText & "%'")
-                                                    Next
-                                                End If
-                                                dv.RowFilter = String.Join(" OR ", conds)
-                                            End Sub
-                Dim chosen As DataRow = Nothing
-                Dim choose As Action = Sub()
-                                           If grd.CurrentRow IsNot Nothing AndAlso grd.CurrentRow.Index >= 0 AndAlso grd.CurrentRow.Index < dv.Count Then
-                                               chosen = dv(grd.CurrentRow.Index).Row
-                                               frm.DialogResult = DialogResult.OK
-                                           End If
-                                       End Sub
-                AddHandler grd.CellDoubleClick, Sub(s, e) choose()
-                AddHandler frm.KeyDown, Sub(s, e)
-                                            If e.KeyCode = Keys.Enter Then e.Handled = True : choose()
-                                            If e.KeyCode = Keys.Escape Then frm.DialogResult = DialogResult.Cancel
-                                        End Sub
-                frm.Controls.Add(grd) : frm.Controls.Add(txt)
-                If frm.ShowDialog() <> DialogResult.OK Then Return Nothing
-                Return chosen
-            End Using
-        End Function
-
         ''' <summary>Opens catalogue biDanh (HT_DanhMuc) filtered by where; the chosen row's fieldReturn, "" when cancelled.</summary>
         Public Function XemDanhMuc(ByVal conn As String, ByVal biDanh As String, ByVal where As String, ByVal fieldReturn As String, ByVal user As Integer) As String
             Try
                 Dim sTable As String = "", sTitle As String = biDanh, sOrder As String = ""
-                Using rd As SqlDataReader = Reader(conn, "SELECT * FROM HT_DanhMuc WHERE BiDanh=" & InsSQL(biDanh, True))
+                Using rd As SqlDataReader = Reader(conn, "SELECT * FROM HT_DanhMuc WHERE BiDanh=@b", "@b", biDanh)
                     If rd.Read() Then
                         sTable = NullToString(rd("TenBang"))
                         If Not Rong(rd("TenHienThi")) Then sTitle = NullToString(rd("TenHienThi"))
@@ -857,9 +839,8 @@ Namespace Vtsoft
                 Dim sSQL As String = "SELECT * FROM " & sTable
                 If Not Rong(where) Then sSQL &= " WHERE " & where
                 If Not Rong(sOrder) Then sSQL &= " ORDER BY " & sOrder
-                Dim dt As DataTable = GetTable(conn, sSQL, "")
-                Dim r As DataRow = ChooseRow(sTitle, dt)
-                If r Is Nothing OrElse Not dt.Columns.Contains(fieldReturn) Then Return ""
+                Dim r As DataRow = frmChon.Chon(conn, sSQL, "", Form.ActiveForm, sTitle)
+                If r Is Nothing OrElse Not r.Table.Columns.Contains(fieldReturn) Then Return ""
                 Return NullToString(r(fieldReturn))
             Catch ex As Exception
                 Msg1(ex.Message)
@@ -1015,7 +996,7 @@ Namespace Vtsoft
 
         Private Function ColumnTypes(ByVal conn As String, ByVal table As String) As Dictionary(Of String, String)
             Dim d As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-            Using rd As SqlDataReader = Reader(conn, "SELECT COLUMN_NAME,DATA_TYPE FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME=" & InsSQL(table, True))
+            Using rd As SqlDataReader = Reader(conn, "SELECT COLUMN_NAME,DATA_TYPE FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME=@t", "@t", table)
                 Do While rd.Read()
                     d(NullToString(rd(0))) = NullToString(rd(1))
                 Loop
@@ -1136,14 +1117,13 @@ Namespace Vtsoft
         End Sub
 
         ''' <summary>Where an export goes: a rooted fileName as it is; otherwise the test answer or a save dialog ("" = cancelled).</summary>
-        Private Function ExportPath(ByVal fileName As String) As String
+        Friend Function ExportPath(ByVal fileName As String) As String
             Dim sName As String = If(Rong(fileName), "DanhSach", fileName)
             If Not sName.EndsWith(".xlsx", StringComparison.OrdinalIgnoreCase) Then sName &= ".xlsx"
             If Path.IsPathRooted(sName) Then Return sName
             If TestMode() Then
-                TestMessages.Add(sName)
                 Dim a As Object = Nothing
-                If NextAnswer(a) Then Return NullToString(a)
+                If NextAnswer(sName, a) Then Return NullToString(a)
                 Return Path.Combine(Path.GetTempPath(), sName)
             End If
             Using dlg As New SaveFileDialog()
@@ -1154,37 +1134,17 @@ Namespace Vtsoft
             End Using
         End Function
 
-        Private Sub WriteXlsx(ByVal sFile As String, ByVal headers As List(Of String), ByVal rows As List(Of Object()))
-            Using wb As New ClosedXML.Excel.XLWorkbook()
-                Dim ws = wb.Worksheets.Add("Sheet1")
-                For j As Integer = 0 To headers.Count - 1
-                    ws.Cell(1, j + 1).Value = headers(j)
-                    ws.Cell(1, j + 1).Style.Font.Bold = True
-                Next
-                For i As Integer = 0 To rows.Count - 1
-                    For j As Integer = 0 To rows(i).Length - 1
-                        Dim v As Object = rows(i)(j)
-                        If v Is Nothing OrElse TypeOf v Is DBNull Then Continue For
-                        If TypeOf v Is Boolean OrElse TypeOf v Is Date OrElse IsNumericType(v) Then
-                            ws.Cell(i + 2, j + 1).Value = v
-                        Else
-                            ws.Cell(i + 2, j + 1).SetValue(v.ToString)
-                        End If
-                    Next
-                Next
-                ws.Columns().AdjustToContents()
-                wb.SaveAs(sFile)
-            End Using
+        ''' <summary>Writes the headers and rows to an .xlsx file through the workbook writer of the Excel replacement.</summary>
+        Private Shared Sub WriteXlsx(ByVal sFile As String, ByVal headers As List(Of String), ByVal rows As List(Of Object()))
+            Dim dt As New DataTable()
+            For j As Integer = 0 To headers.Count - 1
+                dt.Columns.Add("C" & j, GetType(Object)).Caption = headers(j)
+            Next
+            For Each r As Object() In rows
+                dt.Rows.Add(r)
+            Next
+            Microsoft.Office.Interop.Excel.ExcelFile.SaveTable(dt, sFile)
         End Sub
-
-        Private Shared Function IsNumericType(ByVal v As Object) As Boolean
-            Select Case Type.GetTypeCode(v.GetType)
-                Case TypeCode.Byte, TypeCode.SByte, TypeCode.Int16, TypeCode.UInt16, TypeCode.Int32, TypeCode.UInt32, TypeCode.Int64, TypeCode.UInt64,
-                     TypeCode.Single, TypeCode.Double, TypeCode.Decimal
-                    Return True
-            End Select
-            Return False
-        End Function
 
         ''' <summary>Writes the visible columns and rows of a grid (header text on one line) to an .xlsx file.</summary>
         Public Sub ExportExcel(ByVal grd As DataGridView, Optional ByVal fileName As String = "")

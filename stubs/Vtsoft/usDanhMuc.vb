@@ -2,8 +2,6 @@
 ' The catalogue of an alias (sAlias = HT_DanhMuc.BiDanh) is its table HT_DanhMuc.TenBang with key TruongKhoa, filter
 ' DieuKien and order TruongSapXep; its columns are the HT_DanhMuc_ChiTiet rows (ORDER BY STT), a column with TuBang /
 ' TruongLuu / TruongHienThi showing the looked-up name. Columns whose CamQuyenXem holds ",<user id>," are not read.
-Imports System.Data.SqlClient
-
 Namespace Vtsoft
 
     Public Class usDanhMuc
@@ -20,13 +18,13 @@ Namespace Vtsoft
         Public Property ConnectionString As String
         Public Property sAlias As String = ""
 
-        Public WithEvents txtTimKiem As New TextBox()
+        Private WithEvents txtTimKiem As New TextBox()
         Public WithEvents grd As New DataGridView()
         Private WithEvents bar As New ToolStrip()
         Private sTenBang, sTruongKhoa, sSQLChon, sDieuKien, sSapXep As String
         Private lstTimKiem As New List(Of String)
         Private dtChiTiet As DataTable
-        Public dtData As DataTable
+        Private dtData As DataTable
         Private sLastKey As String
 
         Public Sub New()
@@ -109,7 +107,7 @@ Namespace Vtsoft
         End Function
 
         ''' <summary>Loads the rows, filtered by the search box over the text columns.</summary>
-        Public Sub Load_Data()
+        Private Sub Load_Data()
             If String.IsNullOrEmpty(sSQLChon) Then Exit Sub
             Dim sSQL As String = sSQLChon
             If sDieuKien <> "" Then sSQL = CtlData.AddWhere(sSQL, sDieuKien)
@@ -130,7 +128,7 @@ Namespace Vtsoft
         End Sub
 
         ''' <summary>Key of the current row ("" when none).</summary>
-        Public ReadOnly Property sValue As String
+        Private ReadOnly Property sValue As String
             Get
                 If grd.CurrentRow Is Nothing OrElse grd.CurrentRow.Index < 0 OrElse dtData Is Nothing Then Return ""
                 Dim drv = TryCast(grd.CurrentRow.DataBoundItem, DataRowView)
@@ -193,16 +191,12 @@ Namespace Vtsoft
             For Each c As DataGridViewColumn In grd.Columns
                 s &= c.Name & "=" & c.Width & ";"
             Next
-            If CtlData.Execute(sConn, "UPDATE HT_Registry SET GiaTri=@V WHERE Khoa=@K", "@V", s, "@K", sKhoaCot) = 0 Then
-                CtlData.Execute(sConn, "INSERT INTO HT_Registry (Khoa, GiaTri) VALUES (@K, @V)", "@K", sKhoaCot, "@V", s)
-            End If
+            Call New VtS().Save_Reg_System(sConn, sKhoaCot, s, "")
         End Sub
 
         Private Sub Load_KichThuocCot()
             Try
-                Dim dt As DataTable = CtlData.GetTable(sConn, "SELECT GiaTri FROM HT_Registry WHERE Khoa=@K", "@K", sKhoaCot)
-                If dt.Rows.Count = 0 Then Exit Sub
-                For Each s As String In CtlData.NullStr(dt.Rows(0)(0)).Split(";"c)
+                For Each s As String In CtlData.NullStr(New VtS().Get_Reg_System(sConn, sKhoaCot, "")).Split(";"c)
                     Dim a() As String = s.Split("="c)
                     If a.Length = 2 AndAlso grd.Columns.Contains(a(0)) AndAlso IsNumeric(a(1)) Then grd.Columns(a(0)).Width = CInt(a(1))
                 Next
@@ -230,7 +224,7 @@ Namespace Vtsoft
             If String.IsNullOrEmpty(sTenBang) OrElse sValue = "" Then Exit Sub
             If CtlData.Msg("Bạn có chắc chắn muốn xóa " & Q(sValue) & " không?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) <> MsgBoxResult.Yes Then Exit Sub
             Try
-                CtlData.Execute(sConn, "DELETE FROM " & Q(sTenBang) & " WHERE " & Q(sTruongKhoa) & "=@K", "@K", sValue)
+                CtlData.NonQuery(sConn, "DELETE FROM " & Q(sTenBang) & " WHERE " & Q(sTruongKhoa) & "=@K", "@K", sValue)
                 Load_Data()
             Catch ex As Exception
                 CtlData.Msg(ex.Message)
@@ -249,24 +243,15 @@ Namespace Vtsoft
 #End Region
 
 #Region "Excel, print, custom actions"
-        ''' <summary>Writes the shown columns to an .xlsx file chosen by the user.</summary>
+        ''' <summary>Writes the shown columns to an .xlsx file chosen by the user (vt's export file choice).</summary>
         Public Sub Export_Excel()
             If dtData Is Nothing Then Exit Sub
-            If CtlData.TestMode() Then
-                Dim a As Object = Nothing
-                If CtlData.NextAnswer("Excel", a) AndAlso CtlData.NullStr(a) <> "" Then Export_Excel(CStr(a))
-                Exit Sub
-            End If
-            Using dlg As New SaveFileDialog()
-                dlg.Filter = "Excel (*.xlsx)|*.xlsx"
-                dlg.FileName = sAlias & ".xlsx"
-                If dlg.ShowDialog(FindForm()) <> DialogResult.OK Then Exit Sub
-                Export_Excel(dlg.FileName)
-            End Using
+            Dim sFile As String = New VtS().ExportPath(sAlias)
+            If sFile <> "" Then Export_Excel(sFile)
         End Sub
 
         ''' <summary>Writes the shown columns, with their captions, to sFile.</summary>
-        Public Sub Export_Excel(ByVal sFile As String)
+        Private Sub Export_Excel(ByVal sFile As String)
             Dim dt As New DataTable()
             Dim lst As New List(Of DataGridViewColumn)
             For Each c As DataGridViewColumn In grd.Columns
@@ -326,11 +311,11 @@ Namespace Vtsoft
 
     ''' <summary>Edit dialog of one catalogue row: one box per base-table field of HT_DanhMuc_ChiTiet (all columns when none),
     ''' a list for a looked-up field. Saves with parameters.</summary>
-    Public Class frmSuaDanhMuc
+    Friend Class frmSuaDanhMuc
         Inherits Form
-        Public pnl As New TableLayoutPanel()
-        Public WithEvents cmdOK As New Button()
-        Public dicO As New Dictionary(Of String, Control)(StringComparer.OrdinalIgnoreCase)
+        Private pnl As New TableLayoutPanel()
+        Private WithEvents cmdOK As New Button()
+        Private dicO As New Dictionary(Of String, Control)(StringComparer.OrdinalIgnoreCase)
 
         Public Sub New()
             StartPosition = FormStartPosition.CenterParent
@@ -412,7 +397,7 @@ Namespace Vtsoft
         End Function
 
         ''' <summary>Writes the boxes to the table (INSERT for a new row, UPDATE by key otherwise).</summary>
-        Public Sub Ghi()
+        Private Sub Ghi()
             Dim a() As Object = CType(Tag, Object())
             Dim sConn As String = CStr(a(0)), sTable As String = CStr(a(1)), sKey As String = CStr(a(2)), sKeyValue As String = CStr(a(3))
             Dim dtCols As DataTable = CType(a(4), DataTable)
@@ -436,10 +421,10 @@ Namespace Vtsoft
             Next
             If sCols = "" Then Exit Sub
             If sKeyValue Is Nothing Then
-                CtlData.Execute(sConn, "INSERT INTO [" & sTable & "] (" & sCols.Substring(1) & ") VALUES (" & sVals.Substring(1) & ")", lstPar.ToArray())
+                CtlData.NonQuery(sConn, "INSERT INTO [" & sTable & "] (" & sCols.Substring(1) & ") VALUES (" & sVals.Substring(1) & ")", lstPar.ToArray())
             Else
                 lstPar.Add("@Khoa") : lstPar.Add(sKeyValue)
-                CtlData.Execute(sConn, "UPDATE [" & sTable & "] SET " & sSet.Substring(1) & " WHERE [" & sKey & "]=@Khoa", lstPar.ToArray())
+                CtlData.NonQuery(sConn, "UPDATE [" & sTable & "] SET " & sSet.Substring(1) & " WHERE [" & sKey & "]=@Khoa", lstPar.ToArray())
             End If
         End Sub
 

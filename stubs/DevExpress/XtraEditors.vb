@@ -30,7 +30,6 @@ Namespace DevExpress.XtraEditors
         Private Sub Appearance_Changed(ByVal sender As Object, ByVal e As EventArgs)
             If Appearance.Font IsNot Nothing Then Font = Appearance.Font
             If Not Appearance.ForeColor.IsEmpty Then ForeColor = Appearance.ForeColor
-            If Not Appearance.BackColor.IsEmpty Then BackColor = Appearance.BackColor
         End Sub
     End Class
 
@@ -63,8 +62,6 @@ Namespace DevExpress.XtraEditors
 
         Private Sub Appearance_Changed(ByVal sender As Object, ByVal e As EventArgs)
             If Not Appearance.BackColor.IsEmpty Then BackColor = Appearance.BackColor
-            If Not Appearance.ForeColor.IsEmpty Then ForeColor = Appearance.ForeColor
-            If Appearance.Font IsNot Nothing Then Font = Appearance.Font
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit

@@ -1,8 +1,8 @@
 ' Replaces DevExpress.XtraTab (DevExpress WinForms, not available here): XtraTabControl, XtraTabPage and
 ' ClosePageButtonEventArgs, on System.Windows.Forms. Each page header carries a close button that raises
 ' CloseButtonClick with the page; a page with PageVisible = False shows neither header nor content.
-Imports System.Collections.ObjectModel
 Imports System.ComponentModel
+Imports DevExpress.Utils
 
 Namespace DevExpress.XtraTab
 
@@ -72,7 +72,7 @@ Namespace DevExpress.XtraTab
 
     ''' <summary>The pages of a tab control; adding or removing one tells the control.</summary>
     Public Class XtraTabPageCollection
-        Inherits Collection(Of XtraTabPage)
+        Inherits PartCollection(Of XtraTabPage)
 
         Private ReadOnly oOwner As XtraTabControl
 
@@ -80,14 +80,11 @@ Namespace DevExpress.XtraTab
             oOwner = owner
         End Sub
 
-        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal page As XtraTabPage)
-            MyBase.InsertItem(index, page)
+        Protected Overrides Sub Added(ByVal page As XtraTabPage)
             oOwner.PageAdded(page)
         End Sub
 
-        Protected Overrides Sub RemoveItem(ByVal index As Integer)
-            Dim page As XtraTabPage = Item(index)
-            MyBase.RemoveItem(index)
+        Protected Overrides Sub Removed(ByVal page As XtraTabPage, ByVal index As Integer)
             oOwner.PageRemoved(page, index)
         End Sub
     End Class

@@ -1,12 +1,12 @@
 ' Replaces the Microsoft.Office.Interop.Excel interop assembly (Excel automation through COM): only the members the
-' program and the Vtsoft library use. Workbooks are read and written for real as .xlsx files through ClosedXML
-' (a NuGet package); there is no Excel process. The Application class carries Excel's ProgId.
+' program, the Vtsoft library and the tests use. Workbooks are read and written for real as .xlsx files through
+' ClosedXML (a NuGet package); there is no Excel process. The Application class carries Excel's ProgId.
 '
 ' For the VtS helper (vt.ExportExcel, vt.Export_Excel_xTraGrid):
 '     Microsoft.Office.Interop.Excel.ExcelFile.SaveTable(dt As DataTable, sPath As String, Optional sSheet As String = "Sheet1")
 '   writes a DataTable to an .xlsx file (captions in row 1, values from row 2, column widths fitted);
-'     Microsoft.Office.Interop.Excel.ExcelFile.LoadTable(sPath As String, Optional iSheet As Integer = 1) As DataTable
-'   reads a sheet back (row 1 = column names, values as text).
+'     Microsoft.Office.Interop.Excel.ExcelFile.LoadTable(sPath As String) As DataTable
+'   reads a sheet back (row 1 = column names, values as text; the tests read exports back with it).
 Imports System.Runtime.InteropServices
 Imports ClosedXML.Excel
 
@@ -16,94 +16,37 @@ Namespace Microsoft.Office.Interop.Excel
     <ProgId("Excel.Application")>
     Public Class Application
         Public ReadOnly Property Workbooks As New Workbooks()
-        Public Property Visible As Boolean
-        Public Property DisplayAlerts As Boolean = True
         Public Sub Quit()
             Workbooks.Close()
         End Sub
     End Class
 
     Public Class Workbooks
-        Implements IEnumerable
         Private lst As New List(Of Workbook)
-        Public Function Open(ByVal Filename As String, Optional ByVal UpdateLinks As Object = Nothing, Optional ByVal [ReadOnly] As Object = Nothing) As Workbook
+        Public Function Open(ByVal Filename As String) As Workbook
             Dim wb As New Workbook(New XLWorkbook(Filename), Filename)
             lst.Add(wb)
             Return wb
         End Function
-        Public Function Add(Optional ByVal Template As Object = Nothing) As Workbook
-            Dim x As New XLWorkbook()
-            x.Worksheets.Add("Sheet1")
-            Dim wb As New Workbook(x, "")
-            lst.Add(wb)
-            Return wb
-        End Function
-        Public ReadOnly Property Count As Integer
-            Get
-                Return lst.Count
-            End Get
-        End Property
-        Default Public ReadOnly Property Item(ByVal index As Object) As Workbook
-            Get
-                Return lst(CInt(index) - 1)
-            End Get
-        End Property
-        Public Sub Close()
-            For Each wb As Workbook In lst.ToArray()
-                wb.Close(False)
+        Friend Sub Close()
+            For Each wb As Workbook In lst
+                wb.X.Dispose()
             Next
             lst.Clear()
         End Sub
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return lst.GetEnumerator()
-        End Function
     End Class
 
     Public Class Workbook
         Friend X As XLWorkbook
-        Private sFullName As String
-        Friend Sub New(ByVal wb As XLWorkbook, ByVal sPath As String)
-            X = wb : sFullName = sPath
-        End Sub
         Public ReadOnly Property FullName As String
-            Get
-                Return sFullName
-            End Get
-        End Property
-        Public ReadOnly Property Name As String
-            Get
-                Return IO.Path.GetFileName(sFullName)
-            End Get
-        End Property
+        Friend Sub New(ByVal wb As XLWorkbook, ByVal sPath As String)
+            X = wb : FullName = sPath
+        End Sub
         Public ReadOnly Property Worksheets As Sheets
             Get
                 Return New Sheets(Me)
             End Get
         End Property
-        Public ReadOnly Property Sheets As Sheets
-            Get
-                Return New Sheets(Me)
-            End Get
-        End Property
-        Public ReadOnly Property ActiveSheet As Worksheet
-            Get
-                Return New Worksheet(X.Worksheet(1))
-            End Get
-        End Property
-        Public Sub Save()
-            If sFullName = "" Then Throw New InvalidOperationException("Excel: the workbook has no file name; use SaveAs.")
-            X.SaveAs(sFullName)
-        End Sub
-        Public Sub SaveAs(ByVal Filename As Object)
-            sFullName = CStr(Filename)
-            X.SaveAs(sFullName)
-        End Sub
-        Public Sub Close(Optional ByVal SaveChanges As Object = Nothing)
-            If X Is Nothing Then Exit Sub
-            If SaveChanges IsNot Nothing AndAlso CBool(SaveChanges) AndAlso sFullName <> "" Then X.SaveAs(sFullName)
-            X.Dispose()
-            X = Nothing
-        End Sub
     End Class
 
     Public Class Sheets
@@ -112,21 +55,12 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub New(ByVal w As Workbook)
             wb = w
         End Sub
-        Public ReadOnly Property Count As Integer
+        ''' <summary>Sheets(1-based index).</summary>
+        Default Public ReadOnly Property Item(ByVal index As Integer) As Worksheet
             Get
-                Return wb.X.Worksheets.Count
+                Return New Worksheet(wb.X.Worksheet(index))
             End Get
         End Property
-        ''' <summary>Sheets(1-based index) or Sheets(name).</summary>
-        Default Public ReadOnly Property Item(ByVal index As Object) As Worksheet
-            Get
-                If TypeOf index Is String Then Return New Worksheet(wb.X.Worksheet(CStr(index)))
-                Return New Worksheet(wb.X.Worksheet(CInt(index)))
-            End Get
-        End Property
-        Public Function Add() As Worksheet
-            Return New Worksheet(wb.X.Worksheets.Add())
-        End Function
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Dim l As New List(Of Worksheet)
             For Each ws As IXLWorksheet In wb.X.Worksheets
@@ -141,31 +75,15 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub New(ByVal ws As IXLWorksheet)
             X = ws
         End Sub
-        Public Property Name As String
+        Public ReadOnly Property Name As String
             Get
                 Return X.Name
             End Get
-            Set(ByVal value As String)
-                X.Name = value
-            End Set
         End Property
-        ''' <summary>All cells of the sheet: Cells(row, column) gives one cell (1-based; column also as letters).</summary>
+        ''' <summary>All cells of the sheet: Cells(row, column) gives one cell (1-based).</summary>
         Public ReadOnly Property Cells As Range
             Get
                 Return New Range(X, 0, 0)
-            End Get
-        End Property
-        ''' <summary>Last row and column holding a value (0 when the sheet is empty).</summary>
-        Public ReadOnly Property LastRow As Integer
-            Get
-                Dim r = X.LastRowUsed()
-                Return If(r Is Nothing, 0, r.RowNumber())
-            End Get
-        End Property
-        Public ReadOnly Property LastColumn As Integer
-            Get
-                Dim c = X.LastColumnUsed()
-                Return If(c Is Nothing, 0, c.ColumnNumber())
             End Get
         End Property
     End Class
@@ -178,81 +96,23 @@ Namespace Microsoft.Office.Interop.Excel
             ws = w : iRow = r : iCol = c
         End Sub
 
-        Default Public ReadOnly Property Item(ByVal RowIndex As Object, Optional ByVal ColumnIndex As Object = Nothing) As Range
+        Default Public ReadOnly Property Item(ByVal RowIndex As Integer, ByVal ColumnIndex As Integer) As Range
             Get
-                Dim c As Integer
-                If TypeOf ColumnIndex Is String Then
-                    c = XLHelper.GetColumnNumberFromLetter(CStr(ColumnIndex))
-                Else
-                    c = CInt(ColumnIndex)
-                End If
-                Return New Range(ws, Math.Max(iRow, 1) + CInt(RowIndex) - 1, Math.Max(iCol, 1) + c - 1)
-            End Get
-        End Property
-
-        Private Function Cell() As IXLCell
-            If iRow < 1 OrElse iCol < 1 Then Throw New InvalidOperationException("Excel: give a cell as Cells(row, column).")
-            Return ws.Cell(iRow, iCol)
-        End Function
-
-        Public ReadOnly Property Row As Integer
-            Get
-                Return iRow
-            End Get
-        End Property
-        Public ReadOnly Property Column As Integer
-            Get
-                Return iCol
+                Return New Range(ws, RowIndex, ColumnIndex)
             End Get
         End Property
 
         ''' <summary>The cell's value as Excel gives it: Nothing when empty, Double for numbers, Date, Boolean or String.</summary>
-        Public Property Value As Object
+        Public ReadOnly Property Value As Object
             Get
-                Dim c = Cell()
+                If iRow < 1 OrElse iCol < 1 Then Throw New InvalidOperationException("Excel: give a cell as Cells(row, column).")
+                Dim c = ws.Cell(iRow, iCol)
                 If c.IsEmpty() Then Return Nothing
                 Dim v As Object = c.Value
                 If TypeOf v Is String AndAlso CStr(v) = "" Then Return Nothing
                 If TypeOf v Is Integer OrElse TypeOf v Is Long OrElse TypeOf v Is Decimal OrElse TypeOf v Is Single Then Return CDbl(v)
                 Return v
             End Get
-            Set(ByVal v As Object)
-                Dim c = Cell()
-                If v Is Nothing OrElse IsDBNull(v) Then
-                    c.Clear()
-                ElseIf TypeOf v Is String Then
-                    c.SetValue(CStr(v))
-                    c.DataType = XLDataType.Text
-                Else
-                    c.Value = v
-                End If
-            End Set
-        End Property
-
-        Public Property Value2 As Object
-            Get
-                Return Value
-            End Get
-            Set(ByVal v As Object)
-                Value = v
-            End Set
-        End Property
-
-        ''' <summary>The text shown in the cell.</summary>
-        Public ReadOnly Property Text As Object
-            Get
-                Return ExcelFile.CellText(Cell())
-            End Get
-        End Property
-
-        ''' <summary>Column width in characters.</summary>
-        Public Property ColumnWidth As Object
-            Get
-                Return ws.Column(Math.Max(iCol, 1)).Width
-            End Get
-            Set(ByVal v As Object)
-                ws.Column(Math.Max(iCol, 1)).Width = CDbl(v)
-            End Set
         End Property
 
         ''' <summary>Width in points, as Excel's Range.Width: (characters * 7 + 5) pixels at 0.75 point each.</summary>
@@ -322,11 +182,11 @@ Namespace Microsoft.Office.Interop.Excel
             End Using
         End Sub
 
-        ''' <summary>Reads a sheet (1-based) into a DataTable: row 1 names the columns, the values are text.</summary>
-        Public Shared Function LoadTable(ByVal sPath As String, Optional ByVal iSheet As Integer = 1) As DataTable
+        ''' <summary>Reads the first sheet into a DataTable: row 1 names the columns, the values are text.</summary>
+        Public Shared Function LoadTable(ByVal sPath As String) As DataTable
             Dim dt As New DataTable()
             Using wb As New XLWorkbook(sPath)
-                Dim ws = wb.Worksheet(iSheet)
+                Dim ws = wb.Worksheet(1)
                 Dim lr = ws.LastRowUsed(), lc = ws.LastColumnUsed()
                 If lr Is Nothing Then Return dt
                 Dim nCol As Integer = lc.ColumnNumber()

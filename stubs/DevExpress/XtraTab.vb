@@ -168,8 +168,6 @@ Namespace DevExpress.XtraTab
                 oSelected = Nothing
                 page.Visible = False
                 SelectNear(TabPages.IndexOf(page))
-            ElseIf page.PageVisible AndAlso oSelected Is Nothing Then
-                SelectedTabPage = page
             End If
             UpdateHeaders()
         End Sub

@@ -2,7 +2,7 @@
 ' program, the Vtsoft library and the tests use. Workbooks are read and written for real as .xlsx files through
 ' ClosedXML (a NuGet package); there is no Excel process. The Application class carries Excel's ProgId.
 '
-' For the VtS helper (vt.ExportExcel, vt.Export_Excel_xTraGrid):
+' For the Vtsoft exports (vt.ExportExcel, vt.Export_Excel_xTraGrid, usDanhMuc's Excel export):
 '     Microsoft.Office.Interop.Excel.ExcelFile.SaveTable(dt As DataTable, sPath As String, Optional sSheet As String = "Sheet1")
 '   writes a DataTable to an .xlsx file (captions in row 1, values from row 2, column widths fitted);
 '     Microsoft.Office.Interop.Excel.ExcelFile.LoadTable(sPath As String) As DataTable

@@ -153,17 +153,6 @@ Namespace Vtsoft
             End Set
         End Property
 
-        ''' <summary>Parses number text in the current culture (separators allowed) or the invariant one; Nothing when blank or not a number.</summary>
-        Friend Shared Function ParseNumber(ByVal s As String) As Double?
-            If s Is Nothing Then Return Nothing
-            s = s.Trim()
-            If s = "" Then Return Nothing
-            Dim d As Double
-            If Double.TryParse(s, NumberStyles.Any, CultureInfo.CurrentCulture, d) Then Return d
-            If Double.TryParse(s, NumberStyles.Any, CultureInfo.InvariantCulture, d) Then Return d
-            Return Nothing
-        End Function
-
         Private Function Limit(ByVal d As Double) As Double
             Dim m = ParseNumber(Maximum), n = ParseNumber(Minimum)
             If m.HasValue AndAlso d > m.Value Then d = m.Value

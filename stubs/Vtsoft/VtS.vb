@@ -1,6 +1,7 @@
 ' Replaces class VtS of the maker's Vtsoft library (the program's "vt" helper object): data helpers over
 ' System.Data.SqlClient, SQL literal helpers, value helpers, message/input dialogs, Tag-bound form helpers,
-' grid binding and Excel export. Written from the callers in src; the registration checks always refuse.
+' grid binding and Excel export; with CtlData, the data, test-switch and value helpers VtS shares with the Vtsoft
+' controls. Written from the callers in src; the registration checks always refuse.
 Imports System.Data.SqlClient
 Imports System.Globalization
 Imports System.IO
@@ -9,7 +10,8 @@ Imports System.Text
 Namespace Vtsoft
     ''' <summary>
     ''' The data helpers of the library, used by VtS and by the controls that load their own data: each statement on
-    ''' its own connection, parameters given as name, value, name, value, ... (Nothing = NULL); and the test switch.
+    ''' its own connection, parameters given as name, value, name, value, ... (Nothing = NULL); the test switch; small
+    ''' value and focus helpers.
     ''' </summary>
     Friend Module CtlData
         ''' <summary>The control's own connection string, else the library-wide one.</summary>
@@ -133,6 +135,17 @@ Namespace Vtsoft
         ''' <summary>A message through vt.Msg (so tests see it and answer it).</summary>
         Public Function Msg(ByVal sPrompt As String, Optional ByVal style As MsgBoxStyle = MsgBoxStyle.Exclamation) As MsgBoxResult
             Return New VtS().Msg(sPrompt, style)
+        End Function
+
+        ''' <summary>Parses number text in the current culture (separators allowed) or the invariant one; Nothing when blank or not a number.</summary>
+        Public Function ParseNumber(ByVal s As String) As Double?
+            If s Is Nothing Then Return Nothing
+            s = s.Trim()
+            If s = "" Then Return Nothing
+            Dim d As Double
+            If Double.TryParse(s, NumberStyles.Any, CultureInfo.CurrentCulture, d) Then Return d
+            If Double.TryParse(s, NumberStyles.Any, CultureInfo.InvariantCulture, d) Then Return d
+            Return Nothing
         End Function
 
         Public Function NullStr(ByVal v As Object) As String
@@ -317,27 +330,31 @@ Namespace Vtsoft
 
         ''' <summary>SUM of a field over a SELECT; 0 when there are no rows.</summary>
         Public Function GetSumFromSQL(ByVal conn As String, ByVal sql As String, ByVal field As String, Optional ByVal where As String = "") As Object
-            Dim v As Object = Scalar(conn, "SELECT SUM(" & field & ") FROM " & AsDerived(sql, where))
-            If v Is Nothing OrElse TypeOf v Is DBNull Then Return 0
-            Return v
+            Return SumOf(conn, field, AsDerived(sql, where))
         End Function
 
         Public Function SumRecord(ByVal conn As String, ByVal table As String, ByVal field As String, ByVal where As String) As Object
-            Dim v As Object = Scalar(conn, "SELECT SUM(" & field & ") FROM " & Source(table, where))
+            Return SumOf(conn, field, Source(table, where))
+        End Function
+
+        Private Function SumOf(ByVal conn As String, ByVal field As String, ByVal sFrom As String) As Object
+            Dim v As Object = Scalar(conn, "SELECT SUM(" & field & ") FROM " & sFrom)
             If v Is Nothing OrElse TypeOf v Is DBNull Then Return 0
             Return v
         End Function
 
         Public Sub DropTable(ByVal conn As String, ByVal table As String)
-            Try
-                NonQuery(conn, "DROP TABLE " & Squarebracket(table))
-            Catch ex As Exception
-            End Try
+            Drop(conn, "TABLE", table)
         End Sub
 
         Public Sub DropView(ByVal conn As String, ByVal view As String)
+            Drop(conn, "VIEW", view)
+        End Sub
+
+        ''' <summary>DROP TABLE/VIEW; an error (most often: it does not exist) is ignored.</summary>
+        Private Sub Drop(ByVal conn As String, ByVal sKind As String, ByVal sName As String)
             Try
-                NonQuery(conn, "DROP VIEW " & Squarebracket(view))
+                NonQuery(conn, "DROP " & sKind & " " & Squarebracket(sName))
             Catch ex As Exception
             End Try
         End Sub
@@ -494,8 +511,7 @@ Namespace Vtsoft
         End Function
 
         Public Function NullToString(ByVal value As Object) As String
-            If value Is Nothing OrElse TypeOf value Is DBNull Then Return ""
-            Return value.ToString
+            Return NullStr(value)
         End Function
 
         ''' <summary>A number from anything: empty, NULL or not a number gives 0; text may carry thousands separators.</summary>
@@ -503,14 +519,7 @@ Namespace Vtsoft
             If value Is Nothing OrElse TypeOf value Is DBNull Then Return 0
             If TypeOf value Is Boolean Then Return If(CBool(value), 1, 0)
             If TypeOf value Is Date Then Return 0
-            If TypeOf value Is String OrElse TypeOf value Is Char Then
-                Dim s As String = value.ToString.Trim
-                If s = "" Then Return 0
-                Dim d As Double
-                If Double.TryParse(s, NumberStyles.Any, CultureInfo.CurrentCulture, d) Then Return d
-                If Double.TryParse(s, NumberStyles.Any, CultureInfo.InvariantCulture, d) Then Return d
-                Return 0
-            End If
+            If TypeOf value Is String OrElse TypeOf value Is Char Then Return If(ParseNumber(value.ToString), 0)
             Try
                 Return Convert.ToDouble(value, CultureInfo.InvariantCulture)
             Catch ex As Exception
@@ -1117,7 +1126,7 @@ Namespace Vtsoft
         End Sub
 
         ''' <summary>Where an export goes: a rooted fileName as it is; otherwise the test answer or a save dialog ("" = cancelled).</summary>
-        Friend Function ExportPath(ByVal fileName As String) As String
+        Private Function ExportPath(ByVal fileName As String) As String
             Dim sName As String = If(Rong(fileName), "DanhSach", fileName)
             If Not sName.EndsWith(".xlsx", StringComparison.OrdinalIgnoreCase) Then sName &= ".xlsx"
             If Path.IsPathRooted(sName) Then Return sName
@@ -1134,8 +1143,8 @@ Namespace Vtsoft
             End Using
         End Function
 
-        ''' <summary>Writes the headers and rows to an .xlsx file through the workbook writer of the Excel replacement.</summary>
-        Private Shared Sub WriteXlsx(ByVal sFile As String, ByVal headers As List(Of String), ByVal rows As List(Of Object()))
+        ''' <summary>Writes the headers and rows to an .xlsx file through the workbook writer of the Excel replacement, and says so.</summary>
+        Private Sub WriteXlsx(ByVal sFile As String, ByVal headers As List(Of String), ByVal rows As List(Of Object()))
             Dim dt As New DataTable()
             For j As Integer = 0 To headers.Count - 1
                 dt.Columns.Add("C" & j, GetType(Object)).Caption = headers(j)
@@ -1144,6 +1153,7 @@ Namespace Vtsoft
                 dt.Rows.Add(r)
             Next
             Microsoft.Office.Interop.Excel.ExcelFile.SaveTable(dt, sFile)
+            Msg("Đã xuất dữ liệu ra file " & sFile, MsgBoxStyle.Information)
         End Sub
 
         ''' <summary>Writes the visible columns and rows of a grid (header text on one line) to an .xlsx file.</summary>
@@ -1170,7 +1180,6 @@ Namespace Vtsoft
                     rows.Add(a)
                 Next
                 WriteXlsx(sFile, headers, rows)
-                Msg("Đã xuất dữ liệu ra file " & sFile, MsgBoxStyle.Information)
             Catch ex As Exception
                 Msg1(ex.Message)
             End Try
@@ -1220,7 +1229,6 @@ Namespace Vtsoft
                     rows.Add(a)
                 Next
                 WriteXlsx(sFile, headers, rows)
-                Msg("Đã xuất dữ liệu ra file " & sFile, MsgBoxStyle.Information)
             Catch ex As Exception
                 Msg1(ex.Message)
             End Try

@@ -243,32 +243,10 @@ Namespace Vtsoft
 #End Region
 
 #Region "Excel, print, custom actions"
-        ''' <summary>Writes the shown columns to an .xlsx file chosen by the user (vt's export file choice).</summary>
+        ''' <summary>Writes the shown columns and rows to an .xlsx file chosen by the user (vt.ExportExcel of the grid).</summary>
         Public Sub Export_Excel()
             If dtData Is Nothing Then Exit Sub
-            Dim sFile As String = New VtS().ExportPath(sAlias)
-            If sFile <> "" Then Export_Excel(sFile)
-        End Sub
-
-        ''' <summary>Writes the shown columns, with their captions, to sFile.</summary>
-        Private Sub Export_Excel(ByVal sFile As String)
-            Dim dt As New DataTable()
-            Dim lst As New List(Of DataGridViewColumn)
-            For Each c As DataGridViewColumn In grd.Columns
-                If c.Visible Then lst.Add(c)
-            Next
-            lst.Sort(Function(a, b) a.DisplayIndex.CompareTo(b.DisplayIndex))
-            For Each c As DataGridViewColumn In lst
-                dt.Columns.Add(c.Name, dtData.Columns(c.DataPropertyName).DataType).Caption = c.HeaderText
-            Next
-            For Each r As DataRow In dtData.DefaultView.ToTable().Rows
-                Dim n As DataRow = dt.NewRow()
-                For Each c As DataGridViewColumn In lst
-                    n(c.Name) = r(c.DataPropertyName)
-                Next
-                dt.Rows.Add(n)
-            Next
-            Microsoft.Office.Interop.Excel.ExcelFile.SaveTable(dt, sFile, sAlias)
+            Call New VtS().ExportExcel(grd, sAlias)
         End Sub
 
         ''' <summary>Print preview of the rows as plain text lines (report layout is a stand-in).</summary>

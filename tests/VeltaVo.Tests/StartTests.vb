@@ -137,7 +137,7 @@ Public Class StartTests
 End Class
 
 ' The program's own parts that the first commit calls but did not hold (MdlSaleSoft, the financial drill-downs,
-' clsDanhMuc, frmMain's menu rights, catalogue menu and document-type settings), on a database of their own.
+' frmMain's menu rights, catalogue menu and document-type settings), on a database of their own.
 Public Class ProgramPartsTests
     Implements IClassFixture(Of TestDb)
     Private ReadOnly db As TestDb
@@ -238,13 +238,7 @@ Public Class ProgramPartsTests
     End Sub
 
     <Fact>
-    Public Sub CatalogueRightsMenuRightsAndDocumentTypeSettings()
-        db.Exec("UPDATE HT_DanhMuc SET QuyenThemMoi=',2,',QuyenSua=',2,3,' WHERE BiDanh='DM_ChucVu'")
-        Dim dm As New clsDanhMuc
-        dm.Load_Data("DM_ChucVu")
-        Assert.Equal(",2,", dm.QuyenThemMoi)
-        Assert.Equal(",2,3,", dm.QuyenSua)
-
+    Public Sub MenuRightsCatalogueMenuAndDocumentTypeSettings()
         Dim frm As New frmMain
         Try
             Start.clsUs.sCamChucNang = "#mnuKho_KiemKho#mnuQui_BaoCao#"

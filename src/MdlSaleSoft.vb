@@ -90,21 +90,28 @@ Module MdlSaleSoft
                 sThongTin &= vbCr & "Điện thoại: " & dt.Rows(0)("DienThoai").ToString
             End If
             Dim dConLai As Double = 0
-            Dim strSQL As String = ss.Get_SQL(vt.ConnectionString, "BC_CongNoChungTu", "")
-            If Not vt.Rong(strSQL) Then
-                strSQL = Replace(strSQL, "{strCondition1}", " AND SoCai.KhachHang=@p0 AND SoCai.Ngay<=@p1")
-                strSQL = Replace(strSQL, "AND SoCai.Ngay>={TuNgay}", "")
-                strSQL = Replace(strSQL, "{DenNgay}", "@p1")
-                For Each r As DataRow In GetTable_ThamSo(strSQL, sKhachHang, dteNgay).Rows
-                    dConLai += vt.NullToNumber(r("ConLai"))
-                Next
-            End If
+            For Each r As DataRow In CongNoChungTu("BC_CongNoChungTu", dteNgay, sKhachHang).Rows
+                dConLai += vt.NullToNumber(r("ConLai"))
+            Next
             sThongTin &= vbCr & "Còn nợ đến ngày " & vt.FormatDate(dteNgay) & ": " & vt.FormatNumber1(dConLai, 0)
             vt.Msg(sThongTin, MsgBoxStyle.Information)
         Catch ex As Exception
             vt.Msg1(ex.Message)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The documents of debt template sMauSQL (BC_CongNoChungTu, BC_CongNoChungTu_NCC) dated up to
+    ''' dteNgay, from the start, as TI_TinhHinhTaiChinh reads them; sKhachHang keeps one customer's.
+    ''' </summary>
+    Public Function CongNoChungTu(ByVal sMauSQL As String, ByVal dteNgay As Date, Optional ByVal sKhachHang As String = "") As DataTable
+        Dim strSQL As String = ss.Get_SQL(vt.ConnectionString, sMauSQL, "")
+        If vt.Rong(strSQL) Then Return New DataTable
+        strSQL = Replace(strSQL, "{strCondition1}", IIf(vt.Rong(sKhachHang), "", " AND SoCai.KhachHang=@p1") & " AND SoCai.Ngay<=@p0")
+        strSQL = Replace(strSQL, "AND SoCai.Ngay>={TuNgay}", "")
+        strSQL = Replace(strSQL, "{DenNgay}", "@p0")
+        Return GetTable_ThamSo(strSQL, dteNgay, sKhachHang)
+    End Function
 
     ''' <summary>Shows the customer's purchase history (TI_DoanhSoKhachHang).</summary>
     Public Sub XemDoanhSoKhachHang(ByVal sKhachHang As String)

@@ -99,12 +99,7 @@ Public Class TI_ChiTietNgay
     ''' from the start, only those with something left (ConLai &lt;&gt; 0).
     ''' </summary>
     Protected Function Load_CongNo(ByVal sMauSQL As String) As DataTable
-        Dim strSQL As String = ss.Get_SQL(vt.ConnectionString, sMauSQL, "")
-        If vt.Rong(strSQL) Then Return Nothing
-        strSQL = Replace(strSQL, "{strCondition1}", " AND SoCai.Ngay<=@p0")
-        strSQL = Replace(strSQL, "AND SoCai.Ngay>={TuNgay}", "")
-        strSQL = Replace(strSQL, "{DenNgay}", "@p0")
-        Dim dt As DataTable = GetTable_ThamSo(strSQL, dtpNgay.Value.Date)
+        Dim dt As DataTable = CongNoChungTu(sMauSQL, dtpNgay.Value.Date)
         For i As Integer = dt.Rows.Count - 1 To 0 Step -1
             If vt.NullToNumber(dt.Rows(i)("ConLai")) = 0 Then dt.Rows.RemoveAt(i)
         Next
@@ -124,13 +119,13 @@ Public Class TI_TienTon_NganHang
     End Sub
 
     Protected Overrides Function Load_Table() As DataTable
-        Dim sSQL As String = "SELECT SoCai.NganHang,SUM(CASE WHEN DM_ChungTu.TangNganHang=1 THEN ISNULL(SoCai.PsNo,0) ELSE 0 END)"
-        sSQL &= vbCr & "-SUM(CASE WHEN DM_ChungTu.GiamNganHang=1 THEN ISNULL(SoCai.PsCo,0) ELSE 0 END) AS SoTien"
-        sSQL &= vbCr & "FROM SoCai INNER JOIN DM_ChungTu ON SoCai.LoaiCT=DM_ChungTu.LoaiCT"
-        sSQL &= vbCr & "INNER JOIN DM_NganHang ON SoCai.NganHang=DM_NganHang.Ma"
-        sSQL &= vbCr & "WHERE SoCai.Ngay<@p0 AND (DM_ChungTu.TangNganHang=1 OR DM_ChungTu.GiamNganHang=1)"
-        sSQL &= vbCr & "GROUP BY SoCai.NganHang ORDER BY SoCai.NganHang"
-        Return GetTable_ThamSo(sSQL, dtpNgay.Value.Date.AddDays(1))
+        ' The bank's balance at the start of the next day (MdlGeneral.TonNganHangDauKy), as TI_TinhHinhTaiChinh sums it.
+        Dim dt As DataTable = GetTable_ThamSo("SELECT Ma AS NganHang FROM DM_NganHang ORDER BY Ma")
+        dt.Columns.Add("SoTien", GetType(Double))
+        For Each r As DataRow In dt.Rows
+            r("SoTien") = TonNganHangDauKy(DateAdd(DateInterval.Day, 1, dtpNgay.Value), r("NganHang").ToString, 0)
+        Next
+        Return dt
     End Function
 End Class
 

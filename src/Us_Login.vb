@@ -193,8 +193,8 @@ Public Class Us_Login
                 End If
             End If
             frmMain.stsLock.Text = "Ngày khóa sổ :" & vt.FormatDate(clsUs.NgayKhoaSo)
-            ' The login form is disposed before the main form's timer and rights are started.
-            Me.Close() ' ends ShowDialog; Dispose(True) here leaves frmMain disabled under Mono
+            ' The login form is closed before the main form's timer and rights are started.
+            Me.Close()
             frmMain.Timer1.Enabled = True
             frmMain.Load_PhanQuyen()
         Catch ex As Exception

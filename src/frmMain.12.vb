@@ -166,13 +166,7 @@ Partial Public Class frmMain
 
     ''' <summary>Registers a store of the chain (HT_CuaHang_KhaiBao).</summary>
     Private Sub mnuHT_ChuoiCuaHang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHT_ChuoiCuaHang.Click
-        Dim frm As New HT_CuaHang_KhaiBao
-        Try
-            frm.ShowDialog()
-            frm = Nothing
-        Catch ex As Exception
-            vt.Msg1(ex.Message)
-        End Try
+        MoHopThoai(New HT_CuaHang_KhaiBao)
     End Sub
 
     ''' <summary>The card tool button opens what the card menu item opens (mnuQLThe_Click highlights its menu item).</summary>
@@ -185,10 +179,13 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub tlsHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsHelp.Click
-        Dim frm As New about
+        MoHopThoai(New about)
+    End Sub
+
+    ''' <summary>Shows a window of the program as a dialog.</summary>
+    Private Sub MoHopThoai(ByVal frm As Form)
         Try
             frm.ShowDialog()
-            frm = Nothing
         Catch ex As Exception
             vt.Msg1(ex.Message)
         End Try

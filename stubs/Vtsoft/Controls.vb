@@ -11,7 +11,6 @@ Namespace Vtsoft
     Public MustInherit Class vtsEditBase
         Inherits UserControl
         Protected WithEvents txt As New TextBox()
-        Private sOldValue As String = ""
 
         Public Sub New()
             txt.Dock = DockStyle.Fill
@@ -26,18 +25,12 @@ Namespace Vtsoft
             If Not txt.Multiline AndAlso Height <> txt.PreferredHeight AndAlso txt.PreferredHeight > 0 Then Height = txt.PreferredHeight
         End Sub
 
-        ''' <summary>Binding name for the Tag-driven form loading and saving of vt.</summary>
+        ''' <summary>vtsTextBox: its lookup table or SELECT. The other boxes: set by the designers only (always "").</summary>
         Public Property DataSource As String = ""
         ''' <summary>False: Enter moves the focus to the next control.</summary>
         Public Property NotSendKey As Boolean
+        ''' <summary>Set by the designers; nothing reads it back.</summary>
         Public Property OldValue As String
-            Get
-                Return sOldValue
-            End Get
-            Set(ByVal value As String)
-                sOldValue = If(value, "")
-            End Set
-        End Property
 
         Public Property vtsLocked As Boolean
             Get
@@ -1130,19 +1123,13 @@ Namespace Vtsoft
             lbl.Text = sMessage & If(lMax > lMin, " " & lValue & "/" & lMax, "")
         End Sub
 
-        Public Property Min As Long
-            Get
-                Return lMin
-            End Get
+        Public WriteOnly Property Min As Long
             Set(ByVal v As Long)
                 lMin = v : ShowState()
             End Set
         End Property
 
-        Public Property Max As Long
-            Get
-                Return lMax
-            End Get
+        Public WriteOnly Property Max As Long
             Set(ByVal v As Long)
                 lMax = v : ShowState()
             End Set
@@ -1158,10 +1145,7 @@ Namespace Vtsoft
             End Set
         End Property
 
-        Public Property Message As String
-            Get
-                Return sMessage
-            End Get
+        Public WriteOnly Property Message As String
             Set(ByVal v As String)
                 sMessage = If(v, "") : ShowState()
             End Set

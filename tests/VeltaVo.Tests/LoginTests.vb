@@ -1,5 +1,5 @@
-' Login refusals of Us_Login (no working date, wrong password, locked user) and the licence rule of the system
-' settings: the module licence flags stay off whatever HT_Registry holds.
+' Login refusals of Us_Login (no working date, wrong password, locked user) and the licence rules: the module
+' licence flags stay off whatever HT_Registry holds, and a store of the chain is not registered without its code.
 Public Class LoginTests
     Implements IClassFixture(Of TestDb), IDisposable
     Private ReadOnly db As TestDb
@@ -60,5 +60,16 @@ Public Class LoginTests
         Next
         db.Exec("DELETE FROM HT_Registry WHERE Khoa LIKE 'Sys.bQ%'")
         db.Exec("UPDATE HT_Registry SET GiaTri='False' WHERE Khoa='Sys.bTuDongKhoaSo'")
+    End Sub
+
+    <Fact>
+    Public Sub StoreRegistrationRefusesAStoreWithoutItsRegistrationCode()
+        Dim frm As New HT_CuaHang_KhaiBao
+        db.Show(frm)
+        frm.txtTen.Text = "Cửa hàng thử"
+        frm.txtSoHieuDangKy.Text = ""
+        frm.cmdSave.PerformClick()
+        Assert.Contains("Sai mã số đăng ký", db.Messages)
+        Assert.Equal(0, CInt(db.Value("SELECT COUNT(*) FROM HT_CuaHang WHERE Ten=@p0", "Cửa hàng thử")))
     End Sub
 End Class

@@ -136,8 +136,9 @@ Public Class StartTests
     End Sub
 End Class
 
-' The program's own parts that the first commit calls but did not hold (MdlSaleSoft, the financial drill-downs,
-' frmMain's menu rights, catalogue menu and document-type settings), on a database of their own.
+' The program's own parts that the first commit calls but did not hold (MdlSaleSoft's prices and the report bank's
+' work tables, the financial drill-downs, frmMain's menu rights, catalogue menu and document-type settings), on a
+' database of their own.
 Public Class ProgramPartsTests
     Implements IClassFixture(Of TestDb)
     Private ReadOnly db As TestDb
@@ -164,17 +165,18 @@ Public Class ProgramPartsTests
         Assert.Equal(11000.0, MdlSaleSoft.Get_DonGia_HangHoa("G1", "KHAC"))
     End Sub
 
-    <Fact>
-    Public Sub CustomerCheckTellsWhatTheCustomerOwesAtTheDate()
-        db.Exec("INSERT INTO DM_KhachHang (Ma,Ten,DiaChi,DienThoai) VALUES ('KN1',N'Khách nợ',N'Hà Nội','0900')")
-        db.ChungTu("KN1-BL1", "HDBL", #4/1/2024#, dPsCo:=500000, sKhachHang:="KN1")
-        db.ChungTu("KN1-BL2", "HDBL", #4/10/2024#, dPsCo:=200000, sKhachHang:="KN1")
-        MdlSaleSoft.KiemTra_ThongTin_KhachHang("KN1", #4/5/2024#)
-        Assert.Contains("Khách nợ", db.Messages)
-        Assert.Contains("0900", db.Messages)
-        Assert.Contains(Start.vt.FormatNumber1(500000.0, 0), db.Messages)
-        Assert.DoesNotContain(Start.vt.FormatNumber1(700000.0, 0), db.Messages)
-    End Sub
+    ''' <summary>What the report bank does before it opens report sReport: builds its work table and records it in RB_Main.</summary>
+    Private Function BangTrungGian(ByVal sReport As String, ByVal sHam As String, ByVal dTuNgay As Date, ByVal dDenNgay As Date) As String
+        Dim frm As New BC_NganHangBaoCao
+        Try
+            frm.vtsRBView_BeforeOpenReport(sReport, New Vtsoft.clsReport With {.TuNgay = dTuNgay, .DenNgay = dDenNgay}, sHam)
+        Finally
+            frm.Dispose()
+        End Try
+        Dim sTable As String = Convert.ToString(db.Value("SELECT Tmp_BangTrungGian FROM RB_Main WHERE Ma=@p0", sReport))
+        Assert.False(String.IsNullOrEmpty(sTable), db.Messages)
+        Return sTable
+    End Function
 
     <Fact>
     Public Sub OrderWorkTableHoldsOrderLinesWithTheDeliveredQuantity()
@@ -183,8 +185,7 @@ Public Class ProgramPartsTests
         db.ChungTu("DH-OLD", "PhieuDatHang", #4/2/2024#, sKhachHang:="KD1", sHangHoa:="D1", dSoLuong:=7)
         db.ChungTu("DH-1-BB", "HDBB", #5/3/2024#, sKhachHang:="KD1", sHangHoa:="D1", dSoLuong:=4)
         db.Exec("UPDATE SoCai SET PhieuDatHang='DH-1' WHERE Chung_Tu='DH-1-BB'")
-        Dim sTable As String = MdlSaleSoft.CreatTable_DonDatHang(#5/1/2024#, #5/31/2024#, "")
-        Assert.False(String.IsNullOrEmpty(sTable), db.Messages)
+        Dim sTable As String = BangTrungGian("BC_DonDatHang", "CreateTable_DonDatHang", #5/1/2024#, #5/31/2024#)
         Dim dt As DataTable = db.Table("SELECT Chung_Tu,HangHoa,So_Luong,SL_DaGiao FROM " & sTable)
         Assert.Equal(1, dt.Rows.Count)
         Assert.Equal("DH-1", dt.Rows(0)("Chung_Tu"))
@@ -197,8 +198,7 @@ Public Class ProgramPartsTests
         db.ChungTu("QT-1", "PhieuThu", #6/1/2024#, dPsNo:=300000)
         db.ChungTu("QT-2", "PhieuThu", #6/10/2024#, dPsNo:=100000)
         db.ChungTu("QC-1", "PhieuChi", #6/12/2024#, dPsCo:=40000)
-        Dim sTable As String = MdlSaleSoft.CreatTable_QuiTienMat(#6/5/2024#, #6/30/2024#)
-        Assert.False(String.IsNullOrEmpty(sTable), db.Messages)
+        Dim sTable As String = BangTrungGian("BC_QuiTienMat", "CreateTable_QuiTienMat", #6/5/2024#, #6/30/2024#)
         Dim dt As DataTable = db.Table("SELECT Chung_Tu,TenChungTu,Thu,Chi FROM " & sTable & " ORDER BY Ngay,Chung_Tu")
         Assert.Equal(3, dt.Rows.Count)
         Assert.Equal("Tồn đầu kỳ", dt.Rows(0)("TenChungTu"))

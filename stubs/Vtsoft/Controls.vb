@@ -642,9 +642,7 @@ Namespace Vtsoft
         ''' <summary>Reloads the list from DataSource/Condition/OrderBy; bAddBlank puts a blank item (text sBlank) first.</summary>
         Public Sub AddItem(ByVal bAddBlank As Boolean, Optional ByVal sBlank As String = "")
             Dim sConn As String = Conn(ConnectionString), sSQL As String = SourceSQL()
-            Dim dt As New DataTable()
-            dt.Columns.Add("Ma", GetType(Object))
-            dt.Columns.Add("Ten", GetType(String))
+            Dim dt As DataTable = NewItems()
             If bAddBlank Then dt.Rows.Add("", If(sBlank, ""))
             If sConn <> "" AndAlso sSQL <> "" Then
                 Dim src As DataTable = GetTable(sConn, sSQL)
@@ -661,17 +659,20 @@ Namespace Vtsoft
         ''' <summary>Appends one item (key, text) to the list.</summary>
         Public Sub AddNewItem(ByVal sValue As String, ByVal sText As String)
             EnsureLoaded()
-            If dtItems Is Nothing Then Fill(Nothing)
-            dtItems.Rows.Add(sValue, sText)
-            Fill(dtItems)
+            Dim dt As DataTable = If(dtItems, NewItems())
+            dt.Rows.Add(sValue, sText)
+            Fill(dt)
         End Sub
 
+        ''' <summary>An empty item list: key Ma, shown text Ten.</summary>
+        Private Shared Function NewItems() As DataTable
+            Dim dt As New DataTable()
+            dt.Columns.Add("Ma", GetType(Object))
+            dt.Columns.Add("Ten", GetType(String))
+            Return dt
+        End Function
+
         Private Sub Fill(ByVal dt As DataTable)
-            If dt Is Nothing Then
-                dt = New DataTable()
-                dt.Columns.Add("Ma", GetType(Object))
-                dt.Columns.Add("Ten", GetType(String))
-            End If
             dtItems = dt
             bSetting = True
             cbo.BeginUpdate()
@@ -711,9 +712,7 @@ Namespace Vtsoft
 
         Private Sub ShowValue()
             bSetting = True
-            Dim i As Integer = IndexOf(oValue)
-            If i < 0 AndAlso NullStr(oValue) <> "" Then i = -1
-            cbo.SelectedIndex = Math.Min(i, cbo.Items.Count - 1)
+            cbo.SelectedIndex = Math.Min(IndexOf(oValue), cbo.Items.Count - 1)
             bSetting = False
         End Sub
 

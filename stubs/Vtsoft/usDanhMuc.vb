@@ -294,6 +294,8 @@ Namespace Vtsoft
         Private pnl As New TableLayoutPanel()
         Private WithEvents cmdOK As New Button()
         Private dicO As New Dictionary(Of String, Control)(StringComparer.OrdinalIgnoreCase)
+        Private sConn, sTable, sKey, sKeyValue As String
+        Private dtCols As DataTable
 
         Public Sub New()
             StartPosition = FormStartPosition.CenterParent
@@ -356,7 +358,7 @@ Namespace Vtsoft
                     f.pnl.Controls.Add(ctl)
                     f.dicO(sName) = ctl
                 Next
-                f.Tag = New Object() {sConn, sTable, sKey, sKeyValue, dtCols}
+                f.sConn = sConn : f.sTable = sTable : f.sKey = sKey : f.sKeyValue = sKeyValue : f.dtCols = dtCols
                 If CtlData.TestMode() Then
                     ' Under test the answer is "Field=value;Field=value" (Nothing cancels); a looked-up field takes the code.
                     Dim a As Object = Nothing
@@ -376,9 +378,6 @@ Namespace Vtsoft
 
         ''' <summary>Writes the boxes to the table (INSERT for a new row, UPDATE by key otherwise).</summary>
         Private Sub Ghi()
-            Dim a() As Object = CType(Tag, Object())
-            Dim sConn As String = CStr(a(0)), sTable As String = CStr(a(1)), sKey As String = CStr(a(2)), sKeyValue As String = CStr(a(3))
-            Dim dtCols As DataTable = CType(a(4), DataTable)
             Dim lstPar As New List(Of Object), sCols As String = "", sVals As String = "", sSet As String = ""
             Dim i As Integer = 0
             For Each kv In dicO

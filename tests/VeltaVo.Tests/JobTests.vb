@@ -302,8 +302,23 @@ Public Class JobTests
             f.Close()
         Next
         Assert.Equal(New String() {"TI_TinhHinhTaiChinh", "BH_TongHop_CuaHang", "CK_TinhGiaVon"}, lstTen.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub MarketplaceMenuListsTheOrdersAndChangesAStatusOnlyWithThePassword()
+        fx.Exec("INSERT INTO SoCai_TMDT (MaDonHang,TenHang,MaSan,NgayGui,TinhTrang) VALUES ('TM-1',N'Áo','SHOPEE',@p0,0)", Today)
         Click("mnuSanTMDT")
-        LastTab("Sàn TMĐT", "usQL_TMDT")
+        Dim us As usQL_TMDT = CType(LastTab("Sàn TMĐT", "usQL_TMDT"), usQL_TMDT)
+        ' The only order, so the focused row.
+        Assert.True(TestDb.RowOf(us.grdView, "MaDonHang", "TM-1") = 0, Messages())
+        fx.Answer("sai")
+        us.mnuGiaoVanChuyen.PerformClick()
+        Assert.Contains("Mật khẩu bạn vào không hợp lệ", Messages())
+        Assert.Equal(0, CInt(fx.Value("SELECT TinhTrang FROM SoCai_TMDT WHERE MaDonHang='TM-1'")))
+        fx.Answer("")
+        us.mnuGiaoVanChuyen.PerformClick()
+        Assert.Equal(1, CInt(fx.Value("SELECT TinhTrang FROM SoCai_TMDT WHERE MaDonHang='TM-1'")))
+        Assert.Equal(1, CInt(fx.Value("SELECT User2 FROM SoCai_TMDT WHERE MaDonHang='TM-1'")))
     End Sub
 
     <Fact>

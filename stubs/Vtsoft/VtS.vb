@@ -937,11 +937,7 @@ Namespace Vtsoft
         End Function
 
         Private Shared Function IsVts(ByVal c As Control) As Boolean
-            Select Case c.GetType.Name
-                Case "vtsCombobox", "vtsTextBox", "vtsNumber", "vtsMaskEdit", "vtsText", "vtsCondition", "vtsSearch"
-                    Return True
-            End Select
-            Return False
+            Return TypeOf c Is vtsEditBase OrElse TypeOf c Is vtsCombobox OrElse TypeOf c Is vtsCondition
         End Function
 
         ''' <summary>The data-entry controls of a container whose Tag names a column (not descending into Vtsoft controls).</summary>
@@ -958,13 +954,9 @@ Namespace Vtsoft
         End Sub
 
         Private Function ReadControl(ByVal c As Control) As Object
-            Dim o As Object = c
-            Select Case c.GetType.Name
-                Case "vtsCombobox", "vtsTextBox"
-                    Return o.Value
-                Case "vtsNumber"
-                    Return NullToNumber(o.Text)
-            End Select
+            If TypeOf c Is vtsCombobox Then Return CType(c, vtsCombobox).Value
+            If TypeOf c Is vtsTextBox Then Return CType(c, vtsTextBox).Value
+            If TypeOf c Is vtsNumber Then Return NullToNumber(c.Text)
             If TypeOf c Is CheckBox Then Return CType(c, CheckBox).Checked
             If TypeOf c Is NumericUpDown Then Return CType(c, NumericUpDown).Value
             If TypeOf c Is DateTimePicker Then Return CType(c, DateTimePicker).Value
@@ -976,15 +968,10 @@ Namespace Vtsoft
         End Function
 
         Private Sub WriteControl(ByVal c As Control, ByVal v As Object)
-            Dim o As Object = c
-            Select Case c.GetType.Name
-                Case "vtsCombobox", "vtsTextBox"
-                    o.Value = NullToString(v) : Return
-                Case "vtsNumber"
-                    o.Text = If(Rong(v), "", NullToNumber(v).ToString(CultureInfo.CurrentCulture)) : Return
-                Case "vtsMaskEdit"
-                    o.Text = FormatDate(v) : Return
-            End Select
+            If TypeOf c Is vtsCombobox Then CType(c, vtsCombobox).Value = NullToString(v) : Return
+            If TypeOf c Is vtsTextBox Then CType(c, vtsTextBox).Value = NullToString(v) : Return
+            If TypeOf c Is vtsNumber Then c.Text = If(Rong(v), "", NullToNumber(v).ToString(CultureInfo.CurrentCulture)) : Return
+            If TypeOf c Is vtsMaskEdit Then c.Text = FormatDate(v) : Return
             If TypeOf c Is CheckBox Then CType(c, CheckBox).Checked = (BToI(v) = 1) : Return
             If TypeOf c Is NumericUpDown Then
                 Dim n As NumericUpDown = CType(c, NumericUpDown)
@@ -1028,20 +1015,20 @@ Namespace Vtsoft
                 Dim sType As String = ""
                 If cols.Count > 0 Then
                     If Not cols.TryGetValue(sCol, sType) Then Continue For
-                ElseIf c.GetType.Name = "vtsNumber" OrElse TypeOf c Is NumericUpDown Then
+                ElseIf TypeOf c Is vtsNumber OrElse TypeOf c Is NumericUpDown Then
                     sType = "float"
-                ElseIf c.GetType.Name = "vtsMaskEdit" OrElse TypeOf c Is DateTimePicker Then
+                ElseIf TypeOf c Is vtsMaskEdit OrElse TypeOf c Is DateTimePicker Then
                     sType = "datetime"
                 ElseIf TypeOf c Is CheckBox Then
                     sType = "bit"
                 End If
                 names.Add(sCol)
-                values.Add(Literal(sType, ReadControl(c), c.GetType.Name = "vtsNumber"))
+                values.Add(Literal(sType, ReadControl(c), TypeOf c Is vtsNumber))
             Next
             Dim bInsert As Boolean = Rong(where)
-            Dim sUser As String = If(bInsert, "User1", "User2"), sDate As String = If(bInsert, "Date1", "Date2")
-            If cols.ContainsKey(sUser) AndAlso Not names.Contains(sUser) Then names.Add(sUser) : values.Add(user.ToString)
-            If cols.ContainsKey(sDate) AndAlso Not names.Contains(sDate) Then names.Add(sDate) : values.Add(SQLDate(Today))
+            Dim sUserCol As String = If(bInsert, "User1", "User2"), sDateCol As String = If(bInsert, "Date1", "Date2")
+            If cols.ContainsKey(sUserCol) AndAlso Not names.Contains(sUserCol) Then names.Add(sUserCol) : values.Add(user.ToString)
+            If cols.ContainsKey(sDateCol) AndAlso Not names.Contains(sDateCol) Then names.Add(sDateCol) : values.Add(SQLDate(Today))
             If names.Count = 0 Then Return ""
             If bInsert Then
                 Return "INSERT INTO " & table & " (" & String.Join(",", names) & ") VALUES (" & String.Join(",", values) & ")"
@@ -1088,9 +1075,6 @@ Namespace Vtsoft
             For Each c As Control In list
                 If TypeOf c Is DateTimePicker Then
                     CType(c, DateTimePicker).Value = Today
-                ElseIf c.GetType.Name = "vtsMaskEdit" Then
-                    Dim o As Object = c
-                    o.Text = ""
                 Else
                     WriteControl(c, Nothing)
                 End If

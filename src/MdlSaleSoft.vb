@@ -12,12 +12,12 @@ Module MdlSaleSoft
 
     Private m_frmReportBank As BC_NganHangBaoCao
     ''' <summary>
-    ''' The report-bank window. A new one is made when there is none or the last one was closed
-    ''' (its Disposed handler sets this to Nothing).
+    ''' The report-bank window. A new one is made when there is none (its Disposed handler sets
+    ''' this to Nothing when it is closed).
     ''' </summary>
     Public Property frmReportBank() As BC_NganHangBaoCao
         Get
-            If m_frmReportBank Is Nothing OrElse m_frmReportBank.IsDisposed Then m_frmReportBank = New BC_NganHangBaoCao
+            If m_frmReportBank Is Nothing Then m_frmReportBank = New BC_NganHangBaoCao
             Return m_frmReportBank
         End Get
         Set(ByVal value As BC_NganHangBaoCao)

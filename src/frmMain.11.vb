@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-Imports Vtsoft
 ''' <summary>
 ''' frmMain members that the other frmMain files and the login forms call: the menu rights
 ''' (Load_PhanQuyen), the catalogue menu (Load_Menu_DanhMuc), the document-type settings of the

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-Imports Vtsoft
 ''' <summary>
 ''' frmMain handlers for menu items, tool buttons and the timer that had no handler: the reports of
 ''' frmControler (M_VtSoft.Show_Form), the system settings, backup and tools, the report bank, the
@@ -256,9 +254,10 @@ Partial Public Class frmMain
     Private Sub DoiMa_DanhMuc(ByVal sBiDanh As String, ByVal bGop As Boolean)
         Try
             If Not ss.CoQuyen(True) Then Exit Sub
-            Dim sBang As String = vt.NullToString(vt.GetValue(vt.ConnectionString, "HT_DanhMuc", "TenBang", "BiDanh=" & vt.InsSQL(sBiDanh, True), True))
-            Dim sKhoa As String = vt.NullToString(vt.GetValue(vt.ConnectionString, "HT_DanhMuc", "TruongKhoa", "BiDanh=" & vt.InsSQL(sBiDanh, True), True))
-            If vt.Rong(sBang) Then vt.Msg("Không có danh mục " & sBiDanh, 1) : Exit Sub
+            Dim dtDM As DataTable = GetTable_ThamSo("SELECT TenBang,TruongKhoa FROM HT_DanhMuc WHERE BiDanh=@p0", sBiDanh)
+            If dtDM.Rows.Count = 0 OrElse vt.Rong(dtDM.Rows(0)("TenBang")) Then vt.Msg("Không có danh mục " & sBiDanh, 1) : Exit Sub
+            Dim sBang As String = dtDM.Rows(0)("TenBang").ToString
+            Dim sKhoa As String = dtDM.Rows(0)("TruongKhoa").ToString
             If vt.Rong(sKhoa) Then sKhoa = "Ma"
             Dim sTruong As String = IIf(UCase(Strings.Left(sBang, 3)) = "DM_", Mid(sBang, 4), sBang)
             Dim sCu As String = vt.XemDanhMuc(vt.ConnectionString, sBiDanh, "", sKhoa, clsUs.iUsers)
@@ -270,18 +269,13 @@ Partial Public Class frmMain
                 sMoi = vt.ESP_Input("Mã mới của " & vt.Squarebracket(sCu), "Đổi mã", sCu, "")
             End If
             If vt.Rong(sMoi) OrElse sMoi = sCu Then Exit Sub
-            Dim bCo As Boolean = vt.CountRecord(vt.ConnectionString, sBang, sKhoa & "=" & vt.InsSQL(sMoi, True)) > 0
-            If bCo AndAlso Not bGop Then vt.Msg("Mã " & vt.Squarebracket(sMoi) & " đã tồn tại !", 1) : Exit Sub
-            If bGop AndAlso vt.Msg("Gộp " & vt.Squarebracket(sCu) & " vào " & vt.Squarebracket(sMoi) & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
-            Using cn As New SqlConnection(vt.ConnectionString)
-                cn.Open()
-                Dim sSQL As String = IIf(bGop, "DELETE FROM [" & sBang & "] WHERE [" & sKhoa & "]=@Cu", "UPDATE [" & sBang & "] SET [" & sKhoa & "]=@Moi WHERE [" & sKhoa & "]=@Cu")
-                Using c As New SqlCommand(sSQL, cn)
-                    c.Parameters.AddWithValue("@Moi", sMoi)
-                    c.Parameters.AddWithValue("@Cu", sCu)
-                    c.ExecuteNonQuery()
-                End Using
-            End Using
+            If bGop Then
+                If vt.Msg("Gộp " & vt.Squarebracket(sCu) & " vào " & vt.Squarebracket(sMoi) & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
+                ExcuteSQL_ThamSo("DELETE FROM [" & sBang & "] WHERE [" & sKhoa & "]=@p0", sCu)
+            Else
+                If GetTable_ThamSo("SELECT [" & sKhoa & "] FROM [" & sBang & "] WHERE [" & sKhoa & "]=@p0", sMoi).Rows.Count > 0 Then vt.Msg("Mã " & vt.Squarebracket(sMoi) & " đã tồn tại !", 1) : Exit Sub
+                ExcuteSQL_ThamSo("UPDATE [" & sBang & "] SET [" & sKhoa & "]=@p1 WHERE [" & sKhoa & "]=@p0", sCu, sMoi)
+            End If
             M_VtSoft.Update_MaChungTuMoi(sMoi, sCu, sTruong)
             vt.Save_TranLog("HT_TranLog", IIf(bGop, "GopMa", "DoiMa"), IIf(bGop, "Gộp mã ", "Đổi mã ") & sBiDanh, sCu & " -> " & sMoi)
             vt.Msg("Đã " & IIf(bGop, "gộp ", "đổi ") & vt.Squarebracket(sCu) & " sang " & vt.Squarebracket(sMoi), MsgBoxStyle.Information)

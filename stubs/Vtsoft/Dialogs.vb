@@ -90,10 +90,10 @@ Namespace Vtsoft
         ''' the first); Nothing or "" cancels.</summary>
         Public Shadows Function ShowDialog() As DialogResult
             If Not CtlData.TestMode() Then Return MyBase.ShowDialog()
-            Dim a As Object = Nothing
             bChoice = False
-            If Not CtlData.NextAnswer(Text, a) OrElse String.IsNullOrEmpty(CtlData.NullStr(a)) Then Return DialogResult.Cancel
-            Dim arr() As String = CStr(a).Split("|"c)
+            Dim sAnswer As String = CtlData.TestText(Text, "")
+            If sAnswer = "" Then Return DialogResult.Cancel
+            Dim arr() As String = sAnswer.Split("|"c)
             txtFile.Text = arr(0)
             If Not OpenFile() Then Return DialogResult.Cancel
             If arr.Length > 1 Then cboSheet.SelectedIndex = cboSheet.Items.IndexOf(arr(1))

@@ -132,6 +132,13 @@ Namespace Vtsoft
             Return True
         End Function
 
+        ''' <summary>Under test: the next queued answer as text, else sDefault.</summary>
+        Public Function TestText(ByVal sPrompt As String, ByVal sDefault As String) As String
+            Dim a As Object = Nothing
+            If NextAnswer(sPrompt, a) Then Return NullStr(a)
+            Return sDefault
+        End Function
+
         ''' <summary>A message through vt.Msg (so tests see it and answer it).</summary>
         Public Function Msg(ByVal sPrompt As String, Optional ByVal style As MsgBoxStyle = MsgBoxStyle.Exclamation) As MsgBoxResult
             Return New VtS().Msg(sPrompt, style)
@@ -780,11 +787,7 @@ Namespace Vtsoft
 
         ''' <summary>A modal input box; the typed text, "" when cancelled.</summary>
         Public Function ESP_Input(ByVal prompt As String, ByVal title As String, ByVal defaultValue As Object, ByVal passwordChar As String, Optional ByVal kind As TypeControl = TypeControl.TextBox, Optional ByVal x As Integer = 0) As String
-            If TestMode() Then
-                Dim a As Object = Nothing
-                If NextAnswer(prompt, a) Then Return NullToString(a)
-                Return NullToString(defaultValue)
-            End If
+            If TestMode() Then Return TestText(prompt, NullToString(defaultValue))
             Using frm As New Form()
                 frm.Text = title
                 frm.FormBorderStyle = FormBorderStyle.FixedDialog
@@ -811,11 +814,7 @@ Namespace Vtsoft
 
         ''' <summary>Shows the SQL text for editing; the edited text when accepted, "" otherwise.</summary>
         Public Function ViewSourceSQL(ByVal sql As String, ByVal title As String, ByVal flag As Boolean, ByVal s As String, ByVal kind As SourceType, ByVal okText As String) As Object
-            If TestMode() Then
-                Dim a As Object = Nothing
-                If NextAnswer(title, a) Then Return NullToString(a)
-                Return NullToString(sql)
-            End If
+            If TestMode() Then Return TestText(title, NullToString(sql))
             Using frm As New Form()
                 frm.Text = title
                 frm.StartPosition = FormStartPosition.CenterScreen
@@ -1114,11 +1113,7 @@ Namespace Vtsoft
             Dim sName As String = If(Rong(fileName), "DanhSach", fileName)
             If Not sName.EndsWith(".xlsx", StringComparison.OrdinalIgnoreCase) Then sName &= ".xlsx"
             If Path.IsPathRooted(sName) Then Return sName
-            If TestMode() Then
-                Dim a As Object = Nothing
-                If NextAnswer(sName, a) Then Return NullToString(a)
-                Return Path.Combine(Path.GetTempPath(), sName)
-            End If
+            If TestMode() Then Return TestText(sName, Path.Combine(Path.GetTempPath(), sName))
             Using dlg As New SaveFileDialog()
                 dlg.Filter = "Excel (*.xlsx)|*.xlsx"
                 dlg.FileName = sName

@@ -361,9 +361,9 @@ Namespace Vtsoft
                 f.sConn = sConn : f.sTable = sTable : f.sKey = sKey : f.sKeyValue = sKeyValue : f.dtCols = dtCols
                 If CtlData.TestMode() Then
                     ' Under test the answer is "Field=value;Field=value" (Nothing cancels); a looked-up field takes the code.
-                    Dim a As Object = Nothing
-                    If Not CtlData.NextAnswer(f.Text, a) OrElse CtlData.NullStr(a) = "" Then Return False
-                    For Each sPair As String In CStr(a).Split(";"c)
+                    Dim sAnswer As String = CtlData.TestText(f.Text, "")
+                    If sAnswer = "" Then Return False
+                    For Each sPair As String In sAnswer.Split(";"c)
                         Dim i As Integer = sPair.IndexOf("="c)
                         If i <= 0 OrElse Not f.dicO.ContainsKey(sPair.Substring(0, i).Trim()) Then Continue For
                         Dim ctl As Control = f.dicO(sPair.Substring(0, i).Trim())

@@ -1,5 +1,6 @@
 ' Cash, bank and debt balances: the TonQuyDauKy template through MdlGeneral.TonQuyDauKy, the financial overview
-' TI_TinhHinhTaiChinh (cash, bank, the BC_CongNoChungTu customer and supplier debt templates), and renaming a
+' TI_TinhHinhTaiChinh (cash, bank, the BC_CongNoChungTu customer and supplier debt templates) and its detail
+' dialogs, and renaming a
 ' document number through MdlGeneral.DoiMaChungTu and M_VtSoft.Update_MaChungTuMoi.
 Public Class LedgerTests
     Implements IClassFixture(Of TestDb)
@@ -44,7 +45,36 @@ Public Class LedgerTests
         Assert.Equal("700", frm.enuKhachPhaiTra.Value)
         Assert.Equal("600", frm.enuPhaiTraNhaCungCap.Value)
         Assert.Equal("800", frm.enuDuKien.Value)
+
+        ' The detail buttons: bank balances, documents customers owe, documents owed to suppliers, at the same date.
+        Dim dtNganHang As DataTable = ChiTiet(Of TI_TienTon_NganHang)(frm.cmdChiTiet_NganHang)
+        Assert.Equal(400.0, CDbl(dtNganHang.Select("NganHang='VCB'")(0)("SoTien")))
+        Dim dtThu As DataTable = ChiTiet(Of TI_ChungTu_PhaiThu)(frm.cmdKhachHang_ThanhToan)
+        Assert.Equal(700.0, CDbl(dtThu.Select("Chung_Tu='F-BL1'")(0)("ConLai")))
+        Assert.Empty(dtThu.Select("Chung_Tu='F-BL2'"))
+        Dim dtTra As DataTable = ChiTiet(Of TI_ChungTu_PhaiTra)(frm.cmdChiTiet_PhaiTra)
+        Assert.Equal(600.0, CDbl(dtTra.Select("Chung_Tu='F-MH1'")(0)("ConLai")))
+        Assert.Empty(dtTra.Select("Chung_Tu='F-BL1'"))
     End Sub
+
+    ''' <summary>Clicks a button that shows detail dialog T; the rows of its grid, read while it is shown.</summary>
+    Private Shared Function ChiTiet(Of T As TI_ChiTietNgay)(ByVal cmd As Button) As DataTable
+        Dim dt As DataTable = Nothing
+        Dim tmr As New Timer With {.Interval = 100}
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms
+                                     If TypeOf f Is T AndAlso f.Visible Then dt = CType(CType(f, T).grd.DataSource, DataTable) : f.Close() : Exit For
+                                 Next
+                             End Sub
+        tmr.Start()
+        Try
+            cmd.PerformClick()
+        Finally
+            tmr.Dispose()
+        End Try
+        Assert.NotNull(dt)
+        Return dt
+    End Function
 
     <Fact>
     Public Sub DoiMaChungTuRenamesTheDocumentEverywhereAndRefusesBadNumbers()

@@ -136,9 +136,8 @@ Public Class StartTests
     End Sub
 End Class
 
-' The program's own parts that the first commit calls but did not hold (MdlSaleSoft's prices and the report bank's
-' work tables, the financial drill-downs, frmMain's menu rights, catalogue menu and document-type settings), on a
-' database of their own.
+' The program's own parts that the first commit calls but did not hold (the report bank's work tables, frmMain's
+' menu rights, catalogue menu and document-type settings), on a database of their own.
 Public Class ProgramPartsTests
     Implements IClassFixture(Of TestDb)
     Private ReadOnly db As TestDb
@@ -146,23 +145,6 @@ Public Class ProgramPartsTests
     Public Sub New(ByVal fixture As TestDb)
         db = fixture
         db.Activate()
-    End Sub
-
-    <Fact>
-    Public Sub CustomerPriceIsTheLatestApprovedQuotationElseTheWholesalePrice()
-        db.Exec("INSERT INTO DM_HangHoa (Ma,Ten,GiaLe,GiaSi) VALUES ('G1',N'Giấy',12000,11000)")
-        db.Exec("INSERT INTO DM_KhachHang (Ma,Ten) VALUES ('KG1',N'Khách giá')")
-        Assert.Equal(11000.0, MdlSaleSoft.Get_DonGia_HangHoa("G1", "KG1"))
-        db.ChungTu("BG-G1", "BaoGia", #3/1/2024#, sKhachHang:="KG1", sHangHoa:="G1", dSoLuong:=1)
-        db.Exec("UPDATE SoCai_Detail SET DonGia=10500 WHERE Chung_Tu='BG-G1'")
-        Assert.Equal(11000.0, MdlSaleSoft.Get_DonGia_HangHoa("G1", "KG1"))
-        db.Exec("UPDATE SoCai SET TinhTrang=1 WHERE Chung_Tu='BG-G1'")
-        Assert.Equal(10500.0, MdlSaleSoft.Get_DonGia_HangHoa("G1", "KG1"))
-        db.ChungTu("BG-G2", "BaoGia", #3/5/2024#, sKhachHang:="KG1", sHangHoa:="G1", dSoLuong:=1)
-        db.Exec("UPDATE SoCai_Detail SET DonGia=10200 WHERE Chung_Tu='BG-G2'")
-        db.Exec("UPDATE SoCai SET TinhTrang=1 WHERE Chung_Tu='BG-G2'")
-        Assert.Equal(10200.0, MdlSaleSoft.Get_DonGia_HangHoa("G1", "KG1"))
-        Assert.Equal(11000.0, MdlSaleSoft.Get_DonGia_HangHoa("G1", "KHAC"))
     End Sub
 
     ''' <summary>What the report bank does before it opens report sReport: builds its work table and records it in RB_Main.</summary>
@@ -205,36 +187,6 @@ Public Class ProgramPartsTests
         Assert.Equal(300000.0, CDbl(dt.Rows(0)("Thu")))
         Assert.Equal(100000.0, CDbl(dt.Rows(1)("Thu")))
         Assert.Equal(40000.0, CDbl(dt.Rows(2)("Chi")))
-    End Sub
-
-    <Fact>
-    Public Sub FinancialDrillDownsListBankBalancesAndOpenDebts()
-        db.Exec("INSERT INTO DM_NganHang (Ma,Ten) VALUES ('VCB',N'Ngân hàng A')")
-        db.ChungTu("NH-1", "BaoCo", #7/1/2024#, dPsNo:=900000, sNganHang:="VCB")
-        db.ChungTu("NH-2", "BaoNo", #7/2/2024#, dPsCo:=150000, sNganHang:="VCB")
-        db.ChungTu("NH-3", "BaoCo", #7/20/2024#, dPsNo:=50000, sNganHang:="VCB")
-        Dim frm As New TI_TienTon_NganHang
-        frm.dtpNgay.Value = #7/10/2024#
-        db.Show(frm)
-        Dim dt As DataTable = CType(frm.grd.DataSource, DataTable)
-        Assert.Equal(1, dt.Rows.Count)
-        Assert.Equal(750000.0, CDbl(dt.Rows(0)("SoTien")))
-        Assert.Contains(Start.vt.FormatNumber1(750000.0, 0), frm.lblTong.Text)
-
-        db.Exec("INSERT INTO DM_KhachHang (Ma,Ten) VALUES ('KT1',N'Khách thu')")
-        db.ChungTu("KT1-BL", "HDBL", #7/3/2024#, dPsCo:=80000, sKhachHang:="KT1")
-        db.ChungTu("KT1-MH", "HDMH", #7/3/2024#, dPsNo:=60000, sKhachHang:="KT1")
-        Dim frmThu As New TI_ChungTu_PhaiThu
-        frmThu.dtpNgay.Value = #7/10/2024#
-        db.Show(frmThu)
-        Dim dtThu As DataTable = CType(frmThu.grd.DataSource, DataTable)
-        Assert.Contains(dtThu.Rows.Cast(Of DataRow), Function(r) CStr(r("Chung_Tu")) = "KT1-BL" AndAlso CDbl(r("ConLai")) = 80000)
-        Dim frmTra As New TI_ChungTu_PhaiTra
-        frmTra.dtpNgay.Value = #7/10/2024#
-        db.Show(frmTra)
-        Dim dtTra As DataTable = CType(frmTra.grd.DataSource, DataTable)
-        Assert.Contains(dtTra.Rows.Cast(Of DataRow), Function(r) CStr(r("Chung_Tu")) = "KT1-MH" AndAlso CDbl(r("ConLai")) = 60000)
-        Assert.DoesNotContain(dtTra.Rows.Cast(Of DataRow), Function(r) CStr(r("Chung_Tu")) = "KT1-BL")
     End Sub
 
     <Fact>

@@ -69,9 +69,14 @@ Public Class StockTests
     <Fact>
     Public Sub HT_HangHoaPricesAWholesaleLineAtTheCustomersQuote()
         db.Exec("INSERT INTO DM_HangHoa (Ma,Ten,DVT,GiaLe,GiaSi) VALUES ('Q1',N'Quạt',N'Cái',300,250)")
+        ' The customer's latest approved quotation wins over an older one and over a later one not approved.
+        db.ChungTu("Q1-BG0", "BaoGia", #2/1/2024#, sKhachHang:="KQ", sHangHoa:="Q1", dSoLuong:=1)
         db.ChungTu("Q1-BG1", "BaoGia", #3/1/2024#, sKhachHang:="KQ", sHangHoa:="Q1", dSoLuong:=1)
-        db.Exec("UPDATE SoCai SET TinhTrang=1 WHERE Chung_Tu='Q1-BG1'")
+        db.ChungTu("Q1-BG2", "BaoGia", #4/1/2024#, sKhachHang:="KQ", sHangHoa:="Q1", dSoLuong:=1)
+        db.Exec("UPDATE SoCai SET TinhTrang=1 WHERE Chung_Tu IN ('Q1-BG0','Q1-BG1')")
+        db.Exec("UPDATE SoCai_Detail SET DonGia=230 WHERE Chung_Tu='Q1-BG0'")
         db.Exec("UPDATE SoCai_Detail SET DonGia=220 WHERE Chung_Tu='Q1-BG1'")
+        db.Exec("UPDATE SoCai_Detail SET DonGia=200 WHERE Chung_Tu='Q1-BG2'")
         Dim doc As New Salesoft.usHangChungTu
         For Each sKhach As String In {"KQ", "KX"}
             Dim frm As New HT_HangHoa With {.sLoaiCT = "HDBB", .sKhachHang = sKhach, .ctrHangHoa = doc}

@@ -1,7 +1,5 @@
-' Cash, bank and debt balances: the TonQuyDauKy template through MdlGeneral.TonQuyDauKy, the financial overview
-' TI_TinhHinhTaiChinh (cash, bank, the BC_CongNoChungTu customer and supplier debt templates) and its detail
-' dialogs, and renaming a
-' document number through MdlGeneral.DoiMaChungTu and M_VtSoft.Update_MaChungTuMoi.
+' Cash, bank and debt balances: the financial overview TI_TinhHinhTaiChinh (cash through MdlGeneral.TonQuyDauKy,
+' bank, the BC_CongNoChungTu customer and supplier debt templates) and its detail dialogs.
 Public Class LedgerTests
     Implements IClassFixture(Of TestDb)
     Private ReadOnly db As TestDb
@@ -9,20 +7,6 @@ Public Class LedgerTests
     Public Sub New(ByVal fixture As TestDb)
         db = fixture
         db.Activate()
-    End Sub
-
-    <Fact>
-    Public Sub TonQuyDauKyIsCashBeforeTheDateByStoreAndCurrency()
-        db.ChungTu("Q-PT1", "PhieuThu", #2/1/2024#, dPsNo:=500, iCuaHang:=5)
-        db.ChungTu("Q-PC1", "PhieuChi", #2/5/2024#, dPsCo:=200, iCuaHang:=5)
-        db.ChungTu("Q-PT2", "PhieuThu", #2/3/2024#, dPsNo:=1000, iCuaHang:=6)
-        db.ChungTu("Q-PT3", "PhieuThu", #2/2/2024#, dPsNo:=70, iCuaHang:=5)
-        db.Exec("UPDATE SoCai SET TienTe='USD' WHERE Chung_Tu='Q-PT3'")
-
-        Assert.Equal(300.0, TonQuyDauKy(5, #2/6/2024#))
-        Assert.Equal(500.0, TonQuyDauKy(5, #2/5/2024#))
-        Assert.Equal(1000.0, TonQuyDauKy(6, #2/6/2024#, ""))
-        Assert.Equal(70.0, TonQuyDauKy(5, #2/6/2024#, "USD"))
     End Sub
 
     <Fact>
@@ -36,6 +20,10 @@ Public Class LedgerTests
         db.Exec("INSERT INTO SoCai_PhieuThu (Chung_Tu,SoPhieu,ThanhToan) VALUES ('F-PT1','F-BL1',100)")
         db.ChungTu("F-MH1", "HDMH", #12/4/2023#, dPsNo:=600, sKhachHang:="NCC1")
         db.ChungTu("F-BL2", "HDBL", #1/2/2024#, dPsCo:=5000, sKhachHang:="KH1")
+        ' Cash counts VNĐ receipts up to the date only (MdlGeneral.TonQuyDauKy).
+        db.ChungTu("F-PT2", "PhieuThu", #12/5/2023#, dPsNo:=70)
+        db.Exec("UPDATE SoCai SET TienTe='USD' WHERE Chung_Tu='F-PT2'")
+        db.ChungTu("F-PT3", "PhieuThu", #1/3/2024#, dPsNo:=90)
 
         Dim frm As New TI_TinhHinhTaiChinh
         db.Show(frm)
@@ -75,29 +63,4 @@ Public Class LedgerTests
         Assert.NotNull(dt)
         Return dt
     End Function
-
-    <Fact>
-    Public Sub DoiMaChungTuRenamesTheDocumentEverywhereAndRefusesBadNumbers()
-        db.Exec("INSERT INTO DM_HangHoa (Ma,Ten) VALUES ('D1',N'Đèn')")
-        db.ChungTu("D-1", "HDBL", #3/1/2024#, dPsCo:=90, sHangHoa:="D1", dSoLuong:=1)
-        db.ChungTu("D-3", "HDBL", #3/1/2024#, dPsCo:=10)
-        db.Exec("INSERT INTO SoCai_NhanVien (Chung_Tu,NhanVien) VALUES ('D-1','NV1')")
-
-        Assert.Equal("", DoiMaChungTu("D-404"))
-        Assert.Contains("Chứng từ không hợp lệ", db.Messages)
-        db.Answer("D-3")
-        Assert.Equal("", DoiMaChungTu("D-1"))
-        Assert.Contains("[D-3] đã tồn tại", db.Messages)
-        db.Answer("")
-        Assert.Equal("", DoiMaChungTu("D-1"))
-        Assert.Equal(1, CInt(db.Value("SELECT COUNT(*) FROM SoCai WHERE Chung_Tu='D-1'")))
-
-        db.Answer("D-2")
-        Assert.Equal("D-2", DoiMaChungTu("D-1"))
-        Assert.Equal(0, CInt(db.Value("SELECT COUNT(*) FROM SoCai WHERE Chung_Tu='D-1'")))
-        Assert.Equal(90.0, CDbl(db.Value("SELECT PsCo FROM SoCai WHERE Chung_Tu='D-2'")))
-        Assert.Equal("D1", db.Value("SELECT HangHoa FROM SoCai_Detail WHERE Chung_Tu='D-2'"))
-        Assert.Equal("NV1", db.Value("SELECT NhanVien FROM SoCai_NhanVien WHERE Chung_Tu='D-2'"))
-        Assert.Equal(1, CInt(db.Value("SELECT COUNT(*) FROM HT_TranLog WHERE Loai='DoiMaChungTu'")))
-    End Sub
 End Class

@@ -49,17 +49,14 @@ Namespace Salesoft
             Return cmd
         End Function
 
-        ''' <summary>Writes one HT_Registry row (Khoa, GiaTri).</summary>
+        ''' <summary>Writes one HT_Registry row (Khoa, GiaTri), through Vtsoft's settings writer.</summary>
         Friend Sub SaveReg(ByVal conn As String, ByVal sKhoa As String, ByVal sGiaTri As String)
-            If Exec(conn, "UPDATE HT_Registry SET GiaTri=@p1 WHERE Khoa=@p0", sKhoa, sGiaTri) = 0 Then
-                Exec(conn, "INSERT INTO HT_Registry(Khoa,GiaTri) VALUES(@p0,@p1)", sKhoa, sGiaTri)
-            End If
+            vt.Save_Reg_System(conn, sKhoa, sGiaTri, "")
         End Sub
 
+        ''' <summary>One HT_Registry value, "" when there is no row.</summary>
         Friend Function GetReg(ByVal conn As String, ByVal sKhoa As String) As String
-            Dim dt As DataTable = GetTable(conn, "SELECT GiaTri FROM HT_Registry WHERE Khoa=@p0", sKhoa)
-            If dt.Rows.Count = 0 Then Return ""
-            Return NzS(dt.Rows(0)(0))
+            Return NzS(vt.Get_Reg_System(conn, sKhoa, ""))
         End Function
 
         Friend Function NzS(ByVal v As Object) As String
@@ -87,8 +84,7 @@ Namespace Salesoft
                 If Date.TryParse(v.ToString, d) Then Return d
                 Return Date.MinValue
             End If
-            If t.IsEnum Then Return [Enum].ToObject(t, CInt(Val(v.ToString)))
-            If t.IsPrimitive OrElse t Is GetType(Decimal) Then
+            If t.IsPrimitive Then
                 Dim s As String = v.ToString.Trim
                 If String.Equals(s, "True", StringComparison.OrdinalIgnoreCase) Then s = "1"
                 If String.Equals(s, "False", StringComparison.OrdinalIgnoreCase) Then s = "0"
@@ -97,18 +93,13 @@ Namespace Salesoft
             Return v
         End Function
 
-        ''' <summary>Sets each public field of obj whose name is a column of row.</summary>
+        ''' <summary>Sets each public field of obj named in map (field → column) from that column of row, when row has it.</summary>
         Friend Sub FillFields(ByVal obj As Object, ByVal row As DataRow, ByVal map As Dictionary(Of String, String))
             For Each kv As KeyValuePair(Of String, String) In map
-                If row.Table.Columns.Contains(kv.Value) Then SetMember(obj, kv.Key, row(kv.Value))
+                If Not row.Table.Columns.Contains(kv.Value) Then Continue For
+                Dim f As FieldInfo = obj.GetType.GetField(kv.Key)
+                f.SetValue(obj, ToType(row(kv.Value), f.FieldType))
             Next
-        End Sub
-
-        Friend Sub SetMember(ByVal obj As Object, ByVal sName As String, ByVal v As Object)
-            Dim f As FieldInfo = obj.GetType.GetField(sName, BindingFlags.Public Or BindingFlags.Instance)
-            If f IsNot Nothing Then f.SetValue(obj, ToType(v, f.FieldType)) : Return
-            Dim p As PropertyInfo = obj.GetType.GetProperty(sName, BindingFlags.Public Or BindingFlags.Instance)
-            If p IsNot Nothing AndAlso p.CanWrite Then p.SetValue(obj, ToType(v, p.PropertyType), Nothing)
         End Sub
 
         ''' <summary>Vtsoft's test switch (VtS.TestAnswers set): dialogs are answered through vt.Msg / vt.ESP_Input, not shown.</summary>
@@ -120,8 +111,8 @@ Namespace Salesoft
         Friend Function HienForm(ByVal f As Form) As DialogResult
             If TestMode() Then
                 Dim s As String = f.Text
-                For Each c As Control In f.Controls
-                    If TypeOf c Is ScreenStandIn Then s &= vbCrLf & CType(c, ScreenStandIn).StandInText
+                For Each c As Control In f.Controls.Find("lblStandIn", True)
+                    s &= vbCrLf & c.Text
                 Next
                 Vtsoft.VtS.TestMessages.Add(s)
                 Return DialogResult.Cancel

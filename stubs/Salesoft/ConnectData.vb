@@ -1,54 +1,79 @@
 ' Replaces: the database-connection dialog of the maker's Salesoft library (asked by
-' DDGSaleSoft.ConnectData2014 / ConnectData / ConnectHRM). Its boxes and buttons are public so a test
-' can fill them and press OK without a person.
+' DDGSaleSoft.ConnectData2014 / ConnectData / ConnectHRM), and the small dialog base it shares with
+' the change-password dialog (clsUser.vb).
 Imports System.Data.SqlClient
 Imports System.IO
 Imports System.Runtime.Serialization.Formatters.Binary
 
 Namespace Salesoft
-    Public Class frmConnectData
+    ''' <summary>Dialog of labelled text boxes with OK and Cancel; OK closes it when XacNhan accepts the boxes.</summary>
+    Friend MustInherit Class frmHoi
         Inherits Form
-        Public Const FileName As String = "ConnectSalesoft.bin"
-        Public txtServer As New TextBox With {.Name = "txtServer"}
-        Public txtDatabase As New TextBox With {.Name = "txtDatabase"}
-        Public txtUser As New TextBox With {.Name = "txtUser"}
-        Public txtPassword As New TextBox With {.Name = "txtPassword", .UseSystemPasswordChar = True}
-        Public WithEvents cmdOK As New Button With {.Name = "cmdOK", .Text = "Kết nối"}
-        Public WithEvents cmdCancel As New Button With {.Name = "cmdCancel", .Text = "Thoát", .DialogResult = DialogResult.Cancel}
-        ''' <summary>The tested connection string, set when OK succeeds.</summary>
-        Public sConnection As String = ""
         Private ReadOnly lstO As New List(Of KeyValuePair(Of String, TextBox))
+        Private WithEvents cmdOK As New Button With {.Name = "cmdOK"}
+        Private ReadOnly cmdCancel As New Button With {.Name = "cmdCancel", .Text = "Thoát", .DialogResult = DialogResult.Cancel}
 
-        Public Sub New()
-            Text = "Kết nối dữ liệu" : Name = "frmConnectData"
+        Protected Sub New(ByVal sName As String, ByVal sText As String, ByVal sOK As String)
+            Name = sName : Text = sText : cmdOK.Text = sOK
             FormBorderStyle = FormBorderStyle.FixedDialog : StartPosition = FormStartPosition.CenterScreen
-            ClientSize = New Size(340, 180) : MaximizeBox = False : MinimizeBox = False
-            Dim y As Integer = 12
-            For Each p As KeyValuePair(Of String, TextBox) In {New KeyValuePair(Of String, TextBox)("Máy chủ", txtServer),
-                    New KeyValuePair(Of String, TextBox)("Cơ sở dữ liệu", txtDatabase), New KeyValuePair(Of String, TextBox)("Người dùng", txtUser),
-                    New KeyValuePair(Of String, TextBox)("Mật khẩu", txtPassword)}
-                Controls.Add(New Label With {.Text = p.Key, .Location = New Point(12, y + 3), .AutoSize = True})
-                p.Value.SetBounds(120, y, 205, 22) : Controls.Add(p.Value) : y += 30 : lstO.Add(p)
-            Next
-            cmdOK.SetBounds(120, y + 4, 95, 26) : cmdCancel.SetBounds(230, y + 4, 95, 26)
+            MaximizeBox = False : MinimizeBox = False
             Controls.Add(cmdOK) : Controls.Add(cmdCancel)
             AcceptButton = cmdOK : CancelButton = cmdCancel
+            DatCho()
         End Sub
 
-        ''' <summary>Asks (modal); under Vtsoft's test switch each box is answered through vt.ESP_Input
-        ''' (server, database, user, password, in that order) and OK is pressed.</summary>
+        ''' <summary>A new labelled box below the others.</summary>
+        Protected Function O(ByVal sNhan As String, Optional ByVal bMatKhau As Boolean = False) As TextBox
+            Dim t As New TextBox With {.UseSystemPasswordChar = bMatKhau}
+            Controls.Add(New Label With {.Text = sNhan, .Location = New Point(12, 15 + 30 * lstO.Count), .AutoSize = True})
+            t.SetBounds(120, 12 + 30 * lstO.Count, 205, 22) : Controls.Add(t)
+            lstO.Add(New KeyValuePair(Of String, TextBox)(sNhan, t))
+            DatCho()
+            Return t
+        End Function
+
+        Private Sub DatCho()
+            Dim y As Integer = 16 + 30 * lstO.Count
+            cmdOK.SetBounds(120, y, 95, 26) : cmdCancel.SetBounds(230, y, 95, 26)
+            ClientSize = New Size(340, y + 44)
+        End Sub
+
+        ''' <summary>Checks (and carries out) what the boxes say; False keeps the dialog open.</summary>
+        Protected MustOverride Function XacNhan() As Boolean
+
+        ''' <summary>Asks (modal); under Vtsoft's test switch each box is answered through vt.ESP_Input (its label as
+        ''' the prompt, in order) and OK is pressed.</summary>
         Public Function Hoi() As DialogResult
             If TestMode() Then
                 For Each p As KeyValuePair(Of String, TextBox) In lstO
                     p.Value.Text = NzS(vt.ESP_Input(p.Key, Text, p.Value.Text, If(p.Value.UseSystemPasswordChar, "*", "")))
                 Next
-                Return If(KetNoi(), DialogResult.OK, DialogResult.Cancel)
+                Return If(XacNhan(), DialogResult.OK, DialogResult.Cancel)
             End If
             Return ShowDialog()
         End Function
 
+        Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdOK.Click
+            If XacNhan() Then DialogResult = DialogResult.OK
+        End Sub
+    End Class
+
+    Friend Class frmConnectData
+        Inherits frmHoi
+        Public Const FileName As String = "ConnectSalesoft.bin"
+        Public ReadOnly txtServer As TextBox = O("Máy chủ")
+        Public ReadOnly txtDatabase As TextBox = O("Cơ sở dữ liệu")
+        Public ReadOnly txtUser As TextBox = O("Người dùng")
+        Public ReadOnly txtPassword As TextBox = O("Mật khẩu", True)
+        ''' <summary>The tested connection string, set when OK succeeds.</summary>
+        Public sConnection As String = ""
+
+        Public Sub New()
+            MyBase.New("frmConnectData", "Kết nối dữ liệu", "Kết nối")
+        End Sub
+
         ''' <summary>Tests the typed connection; sets sConnection when it opens, else tells the error.</summary>
-        Public Function KetNoi() As Boolean
+        Protected Overrides Function XacNhan() As Boolean
             Dim s As String = "Data Source=" & txtServer.Text.Trim & ";Initial Catalog=" & txtDatabase.Text.Trim &
                               ";User ID=" & txtUser.Text.Trim & ";Password=" & txtPassword.Text & ";"
             Dim sLoi As String = ThuKetNoi(s)
@@ -56,10 +81,6 @@ Namespace Salesoft
             sConnection = s
             Return True
         End Function
-
-        Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdOK.Click
-            If KetNoi() Then DialogResult = DialogResult.OK
-        End Sub
 
         ''' <summary>Opens the connection once; "" when it works, else the error text.</summary>
         Public Shared Function ThuKetNoi(ByVal s As String) As String

@@ -4,9 +4,6 @@ Namespace Salesoft
     Public Class DDGSaleSoft
         Public Enum LoaiQuyen
             Xem = 0
-            ThemMoi = 1
-            Sua = 2
-            Xoa = 3
         End Enum
 
         ''' <summary>OLE DB form of the connection, for ADODB recordsets (set by Main.Load_Main).</summary>
@@ -33,17 +30,13 @@ Namespace Salesoft
             Return b
         End Function
 
-        ''' <summary>Right of user iUser: managers have every right; other users that exist and are not locked may view (Xem).</summary>
+        ''' <summary>Right Loai of user iUser. The one right callers ask, Xem (view), belongs to every user of HT_Users
+        ''' that is not locked (DaXoa).</summary>
         Public Function KiemTraQuyen(ByVal conn As String, ByVal Loai As LoaiQuyen, ByVal iUser As Integer, Optional ByVal bThongBao As Boolean = False) As Boolean
             Try
                 SetConn(conn)
-                Dim dt As DataTable = GetTable(conn, "SELECT * FROM HT_Users WHERE Key1=@p0", iUser)
-                Dim b As Boolean = False
-                If dt.Rows.Count > 0 Then
-                    Dim u As New clsUser
-                    FillFields(u, dt.Rows(0), New Dictionary(Of String, String) From {{"bDaXoa", "DaXoa"}, {"iNhomQuyen", "NhomQuyen"}, {"bQuanTriHeThong", "QuanTriHeThong"}})
-                    b = Not u.bDaXoa AndAlso (u.iNhomQuyen = 1 OrElse u.bQuanTriHeThong OrElse Loai = LoaiQuyen.Xem)
-                End If
+                Dim dt As DataTable = GetTable(conn, "SELECT DaXoa FROM HT_Users WHERE Key1=@p0", iUser)
+                Dim b As Boolean = dt.Rows.Count > 0 AndAlso Not CBool(ToType(dt.Rows(0)(0), GetType(Boolean)))
                 If Not b AndAlso bThongBao Then vt.Msg("Bạn không có quyền thực hiện chức năng này !", MsgBoxStyle.Exclamation)
                 Return b
             Catch ex As Exception : vt.Msg1(ex.Message)

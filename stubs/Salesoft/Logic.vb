@@ -5,7 +5,6 @@ Namespace Salesoft
     Public Class clsKhachHang
         Public Enum LoaiKhachHang
             KhachHang = 0
-            NhaCungCap = 1
         End Enum
 
         ''' <summary>Customer profile: the DM_KhachHang row matching sCond and the customer's documents.</summary>
@@ -84,12 +83,16 @@ Namespace Salesoft
     End Class
 
     Public Class clsDatabase
-        ''' <summary>Start-up schema upgrade. The database is created whole from src/Database, so there is no step to run.</summary>
+        ''' <summary>Start-up schema upgrade (Main.Load_Main, before login): it would add the columns and tables an older
+        ''' database lacks. A database is created whole from src/Database, already at the schema the program uses, so
+        ''' there is nothing to alter; only the connection is remembered.</summary>
         Public Sub Update_HeThong_Alter(ByVal conn As String)
             SetConn(conn)
         End Sub
 
-        ''' <summary>Daily data sync. No second database is configured for it, so there is nothing to copy.</summary>
+        ''' <summary>Data sync of the first login of the day (Us_Login, Us_DangNhap, Us_Login2) and of the menu item
+        ''' mnuHT_DongBoDuLieu. No caller names what it copies or where to: the website sync has its own member
+        ''' (clsHangHoa.DongBo_Website_TonKho), so there is nothing left for it to do; only the connection is remembered.</summary>
         Public Sub DongBo_DuLieu(ByVal conn As String)
             SetConn(conn)
         End Sub

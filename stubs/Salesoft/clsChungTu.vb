@@ -13,8 +13,6 @@ Namespace Salesoft
         End Enum
 
 #Region "Fields of the type loaded by Load_ChungTu (DM_ChungTu row)"
-        Public sLoaiCT As String = ""
-        Public sTen As String = ""
         ''' <summary>DM_HangHoa price column for this type (DM_ChungTu.DonGia); "" = the caller's default.</summary>
         Public sDonGia As String = ""
         ''' <summary>Opening-balance type (DM_ChungTu.DauKy).</summary>
@@ -25,12 +23,11 @@ Namespace Salesoft
         Public Sub Load_ChungTu(ByVal conn As String, ByVal sLoai As String, Optional ByVal b As Boolean = True)
             Try
                 SetConn(conn)
-                sLoaiCT = "" : sTen = "" : sDonGia = "" : bDauKy = False
+                sDonGia = "" : bDauKy = False
                 If String.IsNullOrEmpty(sLoai) Then Exit Sub
                 Dim dt As DataTable = GetTable(conn, "SELECT * FROM DM_ChungTu WHERE LoaiCT=@p0", sLoai)
                 If dt.Rows.Count = 0 Then Exit Sub
-                sLoaiCT = sLoai
-                FillFields(Me, dt.Rows(0), New Dictionary(Of String, String) From {{"sTen", "Ten"}, {"sDonGia", "DonGia"}, {"bDauKy", "DauKy"}})
+                FillFields(Me, dt.Rows(0), New Dictionary(Of String, String) From {{"sDonGia", "DonGia"}, {"bDauKy", "DauKy"}})
             Catch ex As Exception : vt.Msg1(ex.Message)
             End Try
         End Sub
@@ -75,13 +72,13 @@ Namespace Salesoft
         End Sub
     End Class
 
-    ''' <summary>Viewer of one record: its fields (name, value) above and its lines below. Public parts so a test can drive it.</summary>
-    Public Class frmXem
+    ''' <summary>Viewer of one record: its fields (name, value) above and its lines below.</summary>
+    Friend Class frmXem
         Inherits Form
-        Public grdThongTin As New DataGridView With {.Name = "grdThongTin", .Dock = DockStyle.Top, .Height = 220, .ReadOnly = True, .AllowUserToAddRows = False}
-        Public grdChiTiet As New DataGridView With {.Name = "grdChiTiet", .Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False}
+        Private ReadOnly grdThongTin As New DataGridView With {.Name = "grdThongTin", .Dock = DockStyle.Top, .Height = 220, .ReadOnly = True, .AllowUserToAddRows = False}
+        Private ReadOnly grdChiTiet As New DataGridView With {.Name = "grdChiTiet", .Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False}
         Public cmdDuyet As New Button With {.Name = "cmdDuyet", .Text = "Duyệt", .Visible = False, .Dock = DockStyle.Right, .Width = 90}
-        Public cmdClose As New Button With {.Name = "cmdClose", .Text = "Đóng", .DialogResult = DialogResult.Cancel, .Dock = DockStyle.Right, .Width = 90}
+        Private ReadOnly cmdClose As New Button With {.Name = "cmdClose", .Text = "Đóng", .DialogResult = DialogResult.Cancel, .Dock = DockStyle.Right, .Width = 90}
 
         Public Sub New(ByVal sTitle As String, ByVal dtMaster As DataTable, ByVal dtChiTiet As DataTable)
             Text = sTitle : Name = "frmXem" : StartPosition = FormStartPosition.CenterScreen : Size = New Size(760, 560)

@@ -112,13 +112,19 @@ Namespace Salesoft
         End Sub
 
 #Region "FTP"
+        ' The program's FTP server is one setting: the one Vtsoft.clsSystem.Get_FTP_Salesoft reads for the program's
+        ' downloads (mnuTeamviewer, mnuNangCap_Salesoft). FTP_Config writes its keys; the members below read it through
+        ' that class.
+
         ''' <summary>FTP settings dialog: server address, user, password, saved in HT_Registry (password coded).</summary>
         Public Sub FTP_Config(ByVal conn As String)
             Try
                 SetConn(conn)
-                Dim sServer As String = vt.ESP_Input("Địa chỉ FTP (ftp://...)", "Cấu hình FTP", GetReg(conn, "Sys.FTP_Server"), "")
+                Dim ftp As New Vtsoft.clsSystem
+                ftp.Get_FTP_Salesoft()
+                Dim sServer As String = vt.ESP_Input("Địa chỉ FTP (ftp://...)", "Cấu hình FTP", ftp.RemoteURL, "")
                 If sServer Is Nothing OrElse sServer.Trim = "" Then Exit Sub
-                Dim sUser As String = vt.ESP_Input("Tên đăng nhập FTP", "Cấu hình FTP", GetReg(conn, "Sys.FTP_User"), "")
+                Dim sUser As String = vt.ESP_Input("Tên đăng nhập FTP", "Cấu hình FTP", ftp.sFTPUser, "")
                 Dim sPass As String = vt.ESP_Input("Mật khẩu FTP", "Cấu hình FTP", "", "*")
                 SaveReg(conn, "Sys.FTP_Server", sServer.Trim.TrimEnd("/"c))
                 SaveReg(conn, "Sys.FTP_User", If(sUser, ""))
@@ -132,10 +138,11 @@ Namespace Salesoft
             Try
                 Dim sDir As String = IO.Path.Combine(Application.StartupPath, "Reports")
                 If Not IO.Directory.Exists(sDir) Then vt.Msg("Không có thư mục " & sDir, MsgBoxStyle.Exclamation) : Exit Sub
+                Dim ftp As Net.WebClient = FtpClient()
+                If ftp Is Nothing Then Exit Sub
                 Dim n As Integer = 0
                 For Each sFile As String In IO.Directory.GetFiles(sDir)
-                    If Not FtpUpload(sFile, "Reports/" & IO.Path.GetFileName(sFile)) Then Exit Sub
-                    n += 1
+                    ftp.UploadFile(ftp.BaseAddress & "Reports/" & IO.Path.GetFileName(sFile), sFile) : n += 1
                 Next
                 vt.Msg("Đã tải lên " & n & " file báo cáo", MsgBoxStyle.Information)
             Catch ex As Exception : vt.Msg1(ex.Message)
@@ -145,7 +152,10 @@ Namespace Salesoft
         ''' <summary>Uploads the running program file to the FTP root.</summary>
         Public Sub FTP_Salesoft_Upload()
             Try
-                If FtpUpload(Application.ExecutablePath, IO.Path.GetFileName(Application.ExecutablePath)) Then vt.Msg("Đã tải chương trình lên FTP", MsgBoxStyle.Information)
+                Dim ftp As Net.WebClient = FtpClient()
+                If ftp Is Nothing Then Exit Sub
+                ftp.UploadFile(ftp.BaseAddress & IO.Path.GetFileName(Application.ExecutablePath), Application.ExecutablePath)
+                vt.Msg("Đã tải chương trình lên FTP", MsgBoxStyle.Information)
             Catch ex As Exception : vt.Msg1(ex.Message)
             End Try
         End Sub
@@ -155,7 +165,7 @@ Namespace Salesoft
             Try
                 Dim ftp As Net.WebClient = FtpClient()
                 If ftp Is Nothing Then Exit Sub
-                Dim sUrl As String = GetReg(sConn, "Sys.FTP_Server") & "/Reports/"
+                Dim sUrl As String = ftp.BaseAddress & "Reports/"
                 Dim req As Net.FtpWebRequest = CType(Net.WebRequest.Create(sUrl), Net.FtpWebRequest)
                 req.Method = Net.WebRequestMethods.Ftp.ListDirectory
                 req.Credentials = ftp.Credentials
@@ -175,18 +185,15 @@ Namespace Salesoft
             End Try
         End Sub
 
+        ''' <summary>A client for the configured server: BaseAddress "ftp://server/" ("ftp://" added when the setting
+        ''' lacks it, as Vtsoft's download does) and the account; Nothing, with a message, when no server is set.</summary>
         Private Function FtpClient() As Net.WebClient
-            If GetReg(sConn, "Sys.FTP_Server") = "" Then vt.Msg("Chưa cấu hình FTP", MsgBoxStyle.Exclamation) : Return Nothing
-            Dim c As New Net.WebClient
-            c.Credentials = New Net.NetworkCredential(GetReg(sConn, "Sys.FTP_User"), vt.PasswordDeCode(GetReg(sConn, "Sys.FTP_Pass")))
-            Return c
-        End Function
-
-        Private Function FtpUpload(ByVal sFile As String, ByVal sRemote As String) As Boolean
-            Dim c As Net.WebClient = FtpClient()
-            If c Is Nothing Then Return False
-            c.UploadFile(GetReg(sConn, "Sys.FTP_Server") & "/" & sRemote, sFile)
-            Return True
+            Dim ftp As New Vtsoft.clsSystem
+            ftp.Get_FTP_Salesoft()
+            Dim sServer As String = ftp.RemoteURL.Trim.TrimEnd("/"c)
+            If sServer = "" Then vt.Msg("Chưa cấu hình FTP", MsgBoxStyle.Exclamation) : Return Nothing
+            If Not sServer.StartsWith("ftp://", StringComparison.OrdinalIgnoreCase) Then sServer = "ftp://" & sServer
+            Return New Net.WebClient With {.BaseAddress = sServer & "/", .Credentials = New Net.NetworkCredential(ftp.sFTPUser, ftp.sFTPPass)}
         End Function
 #End Region
     End Class

@@ -79,49 +79,21 @@ Namespace Salesoft
         End Sub
     End Class
 
-    ''' <summary>The change-password dialog opened by clsUser.DoiMatKhau. Its boxes and buttons are public so a test can drive it.</summary>
-    Public Class frmDoiMatKhau
-        Inherits Form
+    ''' <summary>The change-password dialog opened by clsUser.DoiMatKhau (dialog base in ConnectData.vb).</summary>
+    Friend Class frmDoiMatKhau
+        Inherits frmHoi
         Public sConnection As String
         Public iUser As Integer
-        Public txtMatKhauCu As New TextBox With {.Name = "txtMatKhauCu", .UseSystemPasswordChar = True}
-        Public txtMatKhauMoi As New TextBox With {.Name = "txtMatKhauMoi", .UseSystemPasswordChar = True}
-        Public txtXacNhan As New TextBox With {.Name = "txtXacNhan", .UseSystemPasswordChar = True}
-        Public WithEvents cmdOK As New Button With {.Name = "cmdOK", .Text = "Đồng ý"}
-        Public WithEvents cmdCancel As New Button With {.Name = "cmdCancel", .Text = "Thoát", .DialogResult = DialogResult.Cancel}
+        Private ReadOnly txtMatKhauCu As TextBox = O("Mật khẩu cũ", True)
+        Private ReadOnly txtMatKhauMoi As TextBox = O("Mật khẩu mới", True)
+        Private ReadOnly txtXacNhan As TextBox = O("Nhập lại", True)
 
         Public Sub New()
-            Text = "Đổi mật khẩu" : Name = "frmDoiMatKhau"
-            FormBorderStyle = FormBorderStyle.FixedDialog : StartPosition = FormStartPosition.CenterScreen
-            ClientSize = New Size(330, 150) : MaximizeBox = False : MinimizeBox = False
-            Dim y As Integer = 12
-            For Each p As KeyValuePair(Of String, TextBox) In {New KeyValuePair(Of String, TextBox)("Mật khẩu cũ", txtMatKhauCu),
-                    New KeyValuePair(Of String, TextBox)("Mật khẩu mới", txtMatKhauMoi), New KeyValuePair(Of String, TextBox)("Nhập lại", txtXacNhan)}
-                Controls.Add(New Label With {.Text = p.Key, .Location = New Point(12, y + 3), .AutoSize = True})
-                p.Value.SetBounds(120, y, 195, 22) : Controls.Add(p.Value) : y += 30
-            Next
-            cmdOK.SetBounds(120, y + 4, 90, 26) : cmdCancel.SetBounds(225, y + 4, 90, 26)
-            Controls.Add(cmdOK) : Controls.Add(cmdCancel)
-            AcceptButton = cmdOK : CancelButton = cmdCancel
-        End Sub
-
-        ''' <summary>Asks (modal); under Vtsoft's test switch the three boxes are answered through vt.ESP_Input and OK is pressed.</summary>
-        Public Function Hoi() As DialogResult
-            If TestMode() Then
-                For Each t As TextBox In {txtMatKhauCu, txtMatKhauMoi, txtXacNhan}
-                    t.Text = NzS(vt.ESP_Input(t.Name, Text, "", "*"))
-                Next
-                Return If(DoiMatKhau(), DialogResult.OK, DialogResult.Cancel)
-            End If
-            Return ShowDialog()
-        End Function
-
-        Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdOK.Click
-            If DoiMatKhau() Then DialogResult = DialogResult.OK
+            MyBase.New("frmDoiMatKhau", "Đổi mật khẩu", "Đồng ý")
         End Sub
 
         ''' <summary>Checks the old password and the repeated new one, then saves MatKhau (coded).</summary>
-        Public Function DoiMatKhau() As Boolean
+        Protected Overrides Function XacNhan() As Boolean
             Try
                 Dim dt As DataTable = GetTable(sConnection, "SELECT MatKhau FROM HT_Users WHERE Key1=@p0", iUser)
                 If dt.Rows.Count = 0 OrElse NzS(dt.Rows(0)(0)) <> vt.PasswordCode(txtMatKhauCu.Text) Then

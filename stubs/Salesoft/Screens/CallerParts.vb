@@ -5,20 +5,42 @@
 ' hands itself over, and the rows the form sends back through ThemHangVaoLuoi are listed in a grid.
 Namespace Salesoft
 
-    ''' <summary>Grid of the rows a picking form sent back through ThemHangVaoLuoi.</summary>
-    Friend Class LuoiHangNhan
-        Inherits DataGridView
-        Public Sub New()
-            Me.Name = "grdHang"
-            Me.Dock = DockStyle.Fill
-            Me.AllowUserToAddRows = False
-            Me.ReadOnly = True
+    ''' <summary>The part the three screens share: the button that opens the program's form and, below it, the
+    ''' grid ("grdHang") of the rows that form sent back.</summary>
+    Friend Class KhungChonHang
+        Inherits Panel
+        Private ReadOnly grdHang As New DataGridView With {.Name = "grdHang", .Dock = DockStyle.Fill, .AllowUserToAddRows = False, .ReadOnly = True}
+        Private WithEvents cmdChon As New Button With {.Dock = DockStyle.Top}
+        Private ReadOnly sForm As String
+        Private ReadOnly Giao As Action(Of Object)
+
+        ''' <summary>Fills host below its label. Giao hands the host (and what else the form needs) to the new form.</summary>
+        Public Sub New(ByVal host As Control, ByVal sNut As String, ByVal sNutText As String, ByVal sForm As String, ByVal Giao As Action(Of Object))
+            Me.sForm = sForm : Me.Giao = Giao
+            Dock = DockStyle.Fill
+            cmdChon.Name = sNut : cmdChon.Text = sNutText
             For Each s As String In New String() {"Ma", "Ten", "NhomHang", "DVT", "SoLuong", "DonGia", "ThanhTien"}
-                Me.Columns.Add(s, s)
+                grdHang.Columns.Add(s, s)
             Next
+            Controls.Add(grdHang) : Controls.Add(cmdChon)
+            host.Controls.Add(Me) : BringToFront()
         End Sub
+
         Public Sub Them(ByVal sMa As String, ByVal sTen As String, ByVal sNhomHang As String, ByVal sDVT As String, ByVal dSoLuong As Double, ByVal dDonGia As Double, ByVal dThanhTien As Double)
-            Me.Rows.Add(sMa, sTen, sNhomHang, sDVT, dSoLuong, dDonGia, dThanhTien)
+            grdHang.Rows.Add(sMa, sTen, sNhomHang, sDVT, dSoLuong, dDonGia, dThanhTien)
+        End Sub
+
+        ''' <summary>Opens the program's form for the host, as the real screen would.</summary>
+        Private Sub cmdChon_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdChon.Click
+            Try
+                Using frm As Form = MoFormChuongTrinh(sForm)
+                    If frm Is Nothing Then Exit Sub
+                    Giao(frm)
+                    frm.ShowDialog()
+                End Using
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
         End Sub
     End Class
 
@@ -28,41 +50,15 @@ Namespace Salesoft
     ''' </summary>
     Public Class usHangChungTu
         Inherits ScreenStandIn
-        Friend grdHang As New LuoiHangNhan
-        Private WithEvents cmdChonHang As New Button
+        Private ReadOnly khung As KhungChonHang
 
         Public Sub New()
-            cmdChonHang.Name = "cmdChonHang"
-            cmdChonHang.Text = "Chọn hàng"
-            cmdChonHang.Dock = DockStyle.Top
-            Me.Controls.Add(cmdChonHang)
-            Me.Controls.Add(grdHang)
-            cmdChonHang.BringToFront()
-            grdHang.BringToFront()
+            khung = New KhungChonHang(Me, "cmdChonHang", "Chọn hàng", "VeltaVo.HT_HangHoa", Sub(f) f.ctrHangHoa = Me)
         End Sub
 
         ''' <summary>Row from HT_HangHoa: (False, ma, ten, sSoLuong, "", dvt, donGia, 0, 0, thanhTien, "", "", 0).</summary>
         Public Sub ThemHangVaoLuoi(ByVal bKhuyenMai As Boolean, ByVal sMa As String, ByVal sTen As String, ByVal sSoLuong As String, ByVal s5 As String, ByVal sDVT As String, ByVal dDonGia As Double, ByVal d8 As Double, ByVal d9 As Double, ByVal dThanhTien As Double, ByVal s11 As String, ByVal s12 As String, ByVal i13 As Integer)
-            grdHang.Them(sMa, sTen, "", sDVT, Val(sSoLuong), dDonGia, dThanhTien)
-            Ghi("ThemHangVaoLuoi", bKhuyenMai, sMa, sTen, sSoLuong, s5, sDVT, dDonGia, d8, d9, dThanhTien, s11, s12, i13)
-        End Sub
-
-        ''' <summary>Opens HT_HangHoa for this screen, as the real document screen would.</summary>
-        Public Sub ChonHang()
-            Try
-                Dim frm As Form = MoFormChuongTrinh("VeltaVo.HT_HangHoa")
-                If frm Is Nothing Then Exit Sub
-                Dim f As Object = frm
-                f.ctrHangHoa = Me
-                frm.ShowDialog()
-                frm.Dispose()
-            Catch ex As Exception
-                MsgBox(ex.Message)
-            End Try
-        End Sub
-
-        Private Sub cmdChonHang_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdChonHang.Click
-            ChonHang()
+            khung.Them(sMa, sTen, "", sDVT, Val(sSoLuong), dDonGia, dThanhTien)
         End Sub
     End Class
 
@@ -73,41 +69,15 @@ Namespace Salesoft
     Public Class usKho_PhieuKiemKho
         Inherits StandardScreen
         Public sCondition As String
-        Friend grdHang As New LuoiHangNhan
-        Private WithEvents cmdChonHang As New Button
+        Private ReadOnly khung As KhungChonHang
 
         Public Sub New()
-            cmdChonHang.Name = "cmdChonHang"
-            cmdChonHang.Text = "Chọn hàng"
-            cmdChonHang.Dock = DockStyle.Top
-            Me.Controls.Add(cmdChonHang)
-            Me.Controls.Add(grdHang)
-            cmdChonHang.BringToFront()
-            grdHang.BringToFront()
+            khung = New KhungChonHang(Me, "cmdChonHang", "Chọn hàng", "VeltaVo.HT_HangHoa", Sub(f) f.ctrKiemKho = Me)
         End Sub
 
         ''' <summary>Row from HT_HangHoa: (ma, ten, dvt, soLuong, donGia, 0, 0, 0, 0, 0, 0, 0, True).</summary>
         Public Sub ThemHangVaoLuoi(ByVal sMa As String, ByVal sTen As String, ByVal sDVT As String, ByVal dSoLuong As Double, ByVal dDonGia As Double, ByVal d6 As Double, ByVal d7 As Double, ByVal d8 As Double, ByVal d9 As Double, ByVal d10 As Double, ByVal d11 As Double, ByVal d12 As Double, ByVal b13 As Boolean)
-            grdHang.Them(sMa, sTen, "", sDVT, dSoLuong, dDonGia, dSoLuong * dDonGia)
-            Ghi("ThemHangVaoLuoi", sMa, sTen, sDVT, dSoLuong, dDonGia, d6, d7, d8, d9, d10, d11, d12, b13)
-        End Sub
-
-        ''' <summary>Opens HT_HangHoa for this slip, as the real stock-count screen would.</summary>
-        Public Sub ChonHang()
-            Try
-                Dim frm As Form = MoFormChuongTrinh("VeltaVo.HT_HangHoa")
-                If frm Is Nothing Then Exit Sub
-                Dim f As Object = frm
-                f.ctrKiemKho = Me
-                frm.ShowDialog()
-                frm.Dispose()
-            Catch ex As Exception
-                MsgBox(ex.Message)
-            End Try
-        End Sub
-
-        Private Sub cmdChonHang_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdChonHang.Click
-            ChonHang()
+            khung.Them(sMa, sTen, "", sDVT, dSoLuong, dDonGia, dSoLuong * dDonGia)
         End Sub
     End Class
 
@@ -120,43 +90,20 @@ Namespace Salesoft
         Inherits FormStandIn
         Public stmp_KhuyenMai As String
         Public sLoaiGia As String
-        Friend grdHang As New LuoiHangNhan
-        Private WithEvents cmdKhuyenMai As New Button
+        Private ReadOnly khung As KhungChonHang
 
         Public Sub New()
-            cmdKhuyenMai.Name = "cmdKhuyenMai"
-            cmdKhuyenMai.Text = "Hàng khuyến mãi"
-            cmdKhuyenMai.Dock = DockStyle.Top
-            Me.Controls.Add(cmdKhuyenMai)
-            Me.Controls.Add(grdHang)
-            cmdKhuyenMai.BringToFront()
-            grdHang.BringToFront()
+            khung = New KhungChonHang(Me, "cmdKhuyenMai", "Hàng khuyến mãi", "VeltaVo.HangKhuyenMai",
+                                      Sub(f)
+                                          f.frm = Me
+                                          f.stmp_KhuyenMai = stmp_KhuyenMai
+                                          f.sLoaiGia = sLoaiGia
+                                      End Sub)
         End Sub
 
         ''' <summary>Row from HangKhuyenMai: (ma, ten, nhomHang, soLuong, dvt, donGia, donGia2, 0, "").</summary>
         Public Sub ThemHangVaoLuoi(ByVal sMa As String, ByVal sTen As String, ByVal sNhomHang As String, ByVal dSoLuong As Double, ByVal sDVT As String, ByVal dDonGia As Double, ByVal dDonGia2 As Double, ByVal d8 As Double, ByVal s9 As String)
-            grdHang.Them(sMa, sTen, sNhomHang, sDVT, dSoLuong, dDonGia, dSoLuong * dDonGia)
-            Ghi("ThemHangVaoLuoi", sMa, sTen, sNhomHang, dSoLuong, sDVT, dDonGia, dDonGia2, d8, s9)
-        End Sub
-
-        ''' <summary>Opens HangKhuyenMai for the sold rows, as the real retail window would.</summary>
-        Public Sub ChonHangKhuyenMai()
-            Try
-                Dim frm As Form = MoFormChuongTrinh("VeltaVo.HangKhuyenMai")
-                If frm Is Nothing Then Exit Sub
-                Dim f As Object = frm
-                f.frm = Me
-                f.stmp_KhuyenMai = stmp_KhuyenMai
-                f.sLoaiGia = sLoaiGia
-                frm.ShowDialog()
-                frm.Dispose()
-            Catch ex As Exception
-                MsgBox(ex.Message)
-            End Try
-        End Sub
-
-        Private Sub cmdKhuyenMai_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdKhuyenMai.Click
-            ChonHangKhuyenMai()
+            khung.Them(sMa, sTen, sNhomHang, sDVT, dSoLuong, dDonGia, dSoLuong * dDonGia)
         End Sub
     End Class
 

@@ -56,21 +56,18 @@ Namespace Website
 
     ''' <summary>Tasks: Condition and Default_Status, then Init_Control(ConnectWebsite, sEmail).</summary>
     Public Class usCongViec
-        Inherits ScreenStandIn
+        Inherits EmailScreen
         Public Enum TinhTrang
             Mới
             Đã_nhận
         End Enum
         Public Condition As String
         Public Default_Status As TinhTrang
-        Public Sub Init_Control(ByVal sConnectWebsite As String, ByVal sEmail As String)
-            Ghi("Init_Control", sConnectWebsite, sEmail, Condition, Default_Status)
-        End Sub
     End Class
 
     ''' <summary>Documents: PhanQuyen and sConnectSalesoft, then Init_Control(ConnectWebsite, sEmail).</summary>
     Public Class usTaiLieu
-        Inherits ScreenStandIn
+        Inherits EmailScreen
         Public Enum Quyen
             QuanTri
             QuanLy
@@ -78,18 +75,15 @@ Namespace Website
         End Enum
         Public PhanQuyen As Quyen
         Public sConnectSalesoft As String
-        Public Sub Init_Control(ByVal sConnectWebsite As String, ByVal sEmail As String)
-            Ghi("Init_Control", sConnectWebsite, sEmail, PhanQuyen)
-        End Sub
     End Class
 
     ''' <summary>
-    ''' Website orders, hosted by the program's usDonHang_Website. The buttons raise the events that
-    ''' host handles, with the order code typed in txtMa: HoaDonBanLe(sID), PhieuDatHang(sChung_Tu),
-    ''' PhieuKyGui(sID) and XuLy(sChung_Tu).
+    ''' Website orders, hosted by the program's usDonHang_Website (Condition, sTable_DatHang, SearchData, then
+    ''' Init_Control(conn, iUser)). The buttons raise the events that host handles, with the order code typed
+    ''' in the box: HoaDonBanLe(sID), PhieuDatHang(sChung_Tu), PhieuKyGui(sID) and XuLy(sChung_Tu).
     ''' </summary>
     Public Class usDonHang
-        Inherits ScreenStandIn
+        Inherits StandardScreen
         Public Event HoaDonBanLe(ByVal sID As String)
         Public Event PhieuDatHang(ByVal sChung_Tu As String)
         Public Event PhieuKyGui(ByVal sID As String)
@@ -97,53 +91,30 @@ Namespace Website
         Public Property Condition As String
         Public Property sTable_DatHang As String
         Public Property SearchData As Boolean
-        Friend txtMa As New TextBox
-        Private WithEvents cmdHoaDonBanLe As New Button
-        Private WithEvents cmdPhieuDatHang As New Button
-        Private WithEvents cmdPhieuKyGui As New Button
-        Private WithEvents cmdXuLy As New Button
+        Private ReadOnly txtMa As New TextBox With {.Name = "txtMa", .Width = 160}
 
         Public Sub New()
-            Dim pnl As New FlowLayoutPanel
-            pnl.Dock = DockStyle.Top
-            pnl.Height = 32
-            txtMa.Name = "txtMa"
-            txtMa.Width = 160
+            Dim pnl As New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 32}
             pnl.Controls.Add(txtMa)
-            For Each c As Button In New Button() {cmdHoaDonBanLe, cmdPhieuDatHang, cmdPhieuKyGui, cmdXuLy}
-                pnl.Controls.Add(c)
-            Next
-            cmdHoaDonBanLe.Name = "cmdHoaDonBanLe"
-            cmdPhieuDatHang.Name = "cmdPhieuDatHang"
-            cmdPhieuKyGui.Name = "cmdPhieuKyGui"
-            cmdXuLy.Name = "cmdXuLy"
-            cmdHoaDonBanLe.Text = "Hóa đơn bán lẻ"
-            cmdPhieuDatHang.Text = "Phiếu đặt hàng"
-            cmdPhieuKyGui.Text = "Phiếu ký gửi"
-            cmdXuLy.Text = "Xử lý"
-            For Each c As Button In New Button() {cmdHoaDonBanLe, cmdPhieuDatHang, cmdPhieuKyGui, cmdXuLy}
-                c.AutoSize = True
+            For Each p As String() In {({"HoaDonBanLe", "Hóa đơn bán lẻ"}), ({"PhieuDatHang", "Phiếu đặt hàng"}),
+                                       ({"PhieuKyGui", "Phiếu ký gửi"}), ({"XuLy", "Xử lý"})}
+                Dim cmd As New Button With {.Name = "cmd" & p(0), .Text = p(1), .AutoSize = True}
+                AddHandler cmd.Click, AddressOf cmd_Click
+                pnl.Controls.Add(cmd)
             Next
             Me.Controls.Add(pnl)
             pnl.BringToFront()
         End Sub
 
-        Public Sub Init_Control(ByVal sConnect As String, ByVal iUser As Integer)
-            Ghi("Init_Control", sConnect, iUser, Condition, sTable_DatHang, SearchData)
-        End Sub
-
-        ''' <summary>Raises the event for the order code, as a choice on the real list would.</summary>
-        Public Sub ChonDonHang(ByVal sLoai As String, ByVal sMa As String)
-            Select Case sLoai
-                Case "HoaDonBanLe" : RaiseEvent HoaDonBanLe(sMa)
-                Case "PhieuDatHang" : RaiseEvent PhieuDatHang(sMa)
-                Case "PhieuKyGui" : RaiseEvent PhieuKyGui(sMa)
-                Case "XuLy" : RaiseEvent XuLy(sMa)
+        ''' <summary>Raises the event of the button for the order code, as a choice on the real list would.</summary>
+        Private Sub cmd_Click(ByVal sender As Object, ByVal e As EventArgs)
+            Dim sMa As String = txtMa.Text
+            Select Case CType(sender, Button).Name
+                Case "cmdHoaDonBanLe" : RaiseEvent HoaDonBanLe(sMa)
+                Case "cmdPhieuDatHang" : RaiseEvent PhieuDatHang(sMa)
+                Case "cmdPhieuKyGui" : RaiseEvent PhieuKyGui(sMa)
+                Case "cmdXuLy" : RaiseEvent XuLy(sMa)
             End Select
-        End Sub
-
-        Private Sub cmd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdHoaDonBanLe.Click, cmdPhieuDatHang.Click, cmdPhieuKyGui.Click, cmdXuLy.Click
-            ChonDonHang(CType(sender, Button).Name.Substring(3), txtMa.Text)
         End Sub
     End Class
 

@@ -65,7 +65,6 @@ Namespace Salesoft
     Public Class usDoiMaChungTu : Inherits StandardScreen : End Class
     Public Class usDonDatHang_NhaCungCap : Inherits StandardScreen : End Class
     Public Class usGiaVon_BinhQuan : Inherits StandardScreen : End Class
-    Public Class usGiaVonTheoThang : Inherits StandardScreen : End Class
     Public Class usGiayNopTien : Inherits StandardScreen : End Class
     Public Class usGiayRutTien : Inherits StandardScreen : End Class
     Public Class usGopPhieu : Inherits StandardScreen : End Class
@@ -155,9 +154,7 @@ Namespace Salesoft
     Public Class usTinhGiaTriXuat : Inherits StandardScreen : End Class
     Public Class usTongHop_BanHang_TungThang : Inherits StandardScreen : End Class
     Public Class usTongHop_ChungTu_ChuyenKho : Inherits StandardScreen : End Class
-    Public Class usTongHop_CuaHang : Inherits StandardScreen : End Class
     Public Class usTongHop_PhieuDatHang : Inherits StandardScreen : End Class
-    Public Class usTraCuu_PO_NCC : Inherits StandardScreen : End Class
     Public Class usTraCuuHang : Inherits StandardScreen : End Class
     Public Class usTraKyGui : Inherits StandardScreen : End Class
     Public Class usTraLaiNCC : Inherits StandardScreen : End Class

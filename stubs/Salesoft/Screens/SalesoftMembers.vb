@@ -14,12 +14,9 @@ Namespace Salesoft
 #Region " Sales screens (keys forwarded by frmMain, website orders) "
     ''' <summary>Retail sale. Init_Control takes nothing; frmMain forwards keys by Name "usBanLe".</summary>
     Public Class usBanLe
-        Inherits ScreenStandIn
+        Inherits NoArgScreen
         Public sID_WebSite As String
         Public bSaved As Boolean
-        Public Sub Init_Control()
-            Ghi("Init_Control", sID_WebSite)
-        End Sub
         Public Shadows Sub KeyDown(ByVal e As KeyEventArgs)
             Ghi("KeyDown", e.KeyData)
         End Sub
@@ -59,21 +56,12 @@ Namespace Salesoft
 
     ''' <summary>
     ''' Retail sale placed by the designer of BC_NganHangBaoCao, which calls its command handlers
-    ''' from its own key handling and hides it on CloseForm. The "Đóng" button raises CloseForm.
+    ''' from its own key handling (F12: cmdClose_Click) and hides it on CloseForm.
     ''' </summary>
     Public Class usBanLe1
         Inherits ScreenStandIn
         Public Event CloseForm(ByVal sender As Object, ByVal e As EventArgs)
         Public Property Condition As String
-        Private WithEvents cmdDong As New Button
-
-        Public Sub New()
-            cmdDong.Name = "cmdDong"
-            cmdDong.Text = "Đóng"
-            cmdDong.Dock = DockStyle.Top
-            Me.Controls.Add(cmdDong)
-            cmdDong.BringToFront()
-        End Sub
         Public Sub cmdSave_Click(ByVal sender As Object, ByVal e As EventArgs)
             Ghi("cmdSave_Click")
         End Sub
@@ -94,103 +82,56 @@ Namespace Salesoft
             Ghi("cmdClose_Click")
             RaiseEvent CloseForm(Me, EventArgs.Empty)
         End Sub
-        Private Sub cmdDong_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdDong.Click
-            cmdClose_Click(sender, e)
-        End Sub
     End Class
 #End Region
 
 #Region " Other Init_Control forms "
     ''' <summary>Promotion package on the website (Init_control(ConnectWebsite)).</summary>
-    Public Class usAddSanPhamKhuyenMai
-        Inherits ScreenStandIn
-        Public Sub Init_Control(ByVal sConnectWebsite As String)
-            Ghi("Init_Control", sConnectWebsite)
-        End Sub
-    End Class
-
+    Public Class usAddSanPhamKhuyenMai : Inherits ConnScreen : End Class
     ''' <summary>Promotion items on the website (Init_control(ConnectWebsite)).</summary>
-    Public Class usHangHoa_Combo
-        Inherits ScreenStandIn
-        Public Sub Init_Control(ByVal sConnectWebsite As String)
-            Ghi("Init_Control", sConnectWebsite)
-        End Sub
-    End Class
-
+    Public Class usHangHoa_Combo : Inherits ConnScreen : End Class
     ''' <summary>Excel import (Init_Control(conn)).</summary>
-    Public Class usInportExcel
-        Inherits ScreenStandIn
-        Public Sub Init_Control(ByVal sConnect As String)
-            Ghi("Init_Control", sConnect)
-        End Sub
-    End Class
-
+    Public Class usInportExcel : Inherits ConnScreen : End Class
     ''' <summary>Stock-count look-up (Init_Control(conn)).</summary>
-    Public Class usKho_TraCuu_KiemKho
-        Inherits ScreenStandIn
-        Public Sub Init_Control(ByVal sConnect As String)
-            Ghi("Init_Control", sConnect)
-        End Sub
-    End Class
+    Public Class usKho_TraCuu_KiemKho : Inherits ConnScreen : End Class
 
     ''' <summary>Log-in diary (Init_Control()).</summary>
-    Public Class usTI_NhatKy_DangNhap
-        Inherits ScreenStandIn
-        Public Sub Init_Control()
-            Ghi("Init_Control")
-        End Sub
-    End Class
-
+    Public Class usTI_NhatKy_DangNhap : Inherits NoArgScreen : End Class
     ''' <summary>Contract entry (Init_Control()).</summary>
-    Public Class usHopDong1
-        Inherits ScreenStandIn
-        Public Sub Init_Control()
-            Ghi("Init_Control")
-        End Sub
-    End Class
-
+    Public Class usHopDong1 : Inherits NoArgScreen : End Class
     ''' <summary>Contract look-up (Init_Control()).</summary>
-    Public Class usTraCuuHopDong
-        Inherits ScreenStandIn
-        Public Sub Init_Control()
-            Ghi("Init_Control")
-        End Sub
+    Public Class usTraCuuHopDong : Inherits NoArgScreen : End Class
+
+    ''' <summary>Translation of a screen or of the menu (_ctr or _Menu, then Init_Control()).</summary>
+    Public Class usTranslateAForm
+        Inherits NoArgScreen
+        Public _ctr As Control
+        Public _Menu As MenuStrip
     End Class
 
     ''' <summary>Finance details: 1 capital raised, 2 investment (Init_Control(conn, iUser, 1|2)).</summary>
-    Public Class usChiTiet_TaiChinh
-        Inherits ScreenStandIn
-        Public Sub Init_Control(ByVal sConnect As String, ByVal iUser As Integer, ByVal iLoai As Integer)
-            Ghi("Init_Control", sConnect, iUser, iLoai)
-        End Sub
-    End Class
-
+    Public Class usChiTiet_TaiChinh : Inherits KindScreen : End Class
     ''' <summary>Finance summary: 1 capital raised, 2 investment (Init_Control(conn, iUser, 1|2)).</summary>
-    Public Class usCongNo_TaiChinh
-        Inherits ScreenStandIn
-        Public Sub Init_Control(ByVal sConnect As String, ByVal iUser As Integer, ByVal iLoai As Integer)
-            Ghi("Init_Control", sConnect, iUser, iLoai)
-        End Sub
-    End Class
+    Public Class usCongNo_TaiChinh : Inherits KindScreen : End Class
 
     ''' <summary>Groups of finance partners (Init_control(iUser, conn): user first).</summary>
-    Public Class usDM_NhomDoiTuong
-        Inherits ScreenStandIn
-        Public Sub Init_Control(ByVal iUser As Integer, ByVal sConnect As String)
-            Ghi("Init_Control", iUser, sConnect)
-        End Sub
-    End Class
+    Public Class usDM_NhomDoiTuong : Inherits UserConnScreen : End Class
 
     ''' <summary>Finance partners: investees or investors (Source, then Init_Control(iUser, conn)).</summary>
     Public Class usDoiTuongTaiChinh
-        Inherits ScreenStandIn
+        Inherits UserConnScreen
         Public Enum LoaiDoiTuong
             DonViNhanDauTu
             NhaDauTu
         End Enum
         Public Source As LoaiDoiTuong
-        Public Sub Init_Control(ByVal iUser As Integer, ByVal sConnect As String)
-            Ghi("Init_Control", iUser, sConnect, Source)
+    End Class
+
+    ''' <summary>New customer profile (frmMain.9 mnuHoSoKhachHang: Init_Control(iUser, conn), then KhoiTaoKhachhang).</summary>
+    Public Class usKhachHang
+        Inherits UserConnScreen
+        Public Sub KhoiTaoKhachhang()
+            Ghi("KhoiTaoKhachhang")
         End Sub
     End Class
 
@@ -206,46 +147,18 @@ Namespace Salesoft
         Public NhomKH As NhomKhachHang
         Public bLoaded As Boolean
         Public Sub Init_Control(ByVal iUser As Integer, ByVal sConnect As String, ByVal b As Boolean)
-            Ghi("Init_Control", iUser, sConnect, b)
+            GhiCaiDat("Init_Control", iUser, sConnect, b)
         End Sub
         Public Sub Load_Data()
-            Ghi("Load_Data", sCondition, NhomKH, Source)
-        End Sub
-    End Class
-
-    ''' <summary>
-    ''' New customer profile (frmMain.9 mnuHoSoKhachHang: Init_Control(iUser, conn), then
-    ''' KhoiTaoKhachhang). Reached only once that handler writes Salesoft.usKhachHang: unqualified,
-    ''' the name binds to the program's own usKhachHang, which has neither member.
-    ''' </summary>
-    Public Class usKhachHang
-        Inherits ScreenStandIn
-        Public Sub Init_Control(ByVal iUser As Integer, ByVal sConnect As String)
-            Ghi("Init_Control", iUser, sConnect)
-        End Sub
-        Public Sub KhoiTaoKhachhang()
-            Ghi("KhoiTaoKhachhang")
+            GhiCaiDat("Load_Data")
         End Sub
     End Class
 
     ''' <summary>Alert system (Set_PhienBan, Init_Control(conn, IDQuyen), then bCanhBaoThanhToan).</summary>
     Public Class usHeThongCanhBao
-        Inherits ScreenStandIn
+        Inherits StandardScreen
         Public Set_PhienBan As clsSystem.PhienBan
         Public bCanhBaoThanhToan As Boolean
-        Public Sub Init_Control(ByVal sConnect As String, ByVal IDQuyen As Integer)
-            Ghi("Init_Control", sConnect, IDQuyen, Set_PhienBan)
-        End Sub
-    End Class
-
-    ''' <summary>Translation of a screen or of the menu (_ctr or _Menu, then Init_Control()).</summary>
-    Public Class usTranslateAForm
-        Inherits ScreenStandIn
-        Public _ctr As Control
-        Public _Menu As MenuStrip
-        Public Sub Init_Control()
-            Ghi("Init_Control", _ctr, _Menu)
-        End Sub
     End Class
 
     ''' <summary>Quotation look-up (shown by vt.ShowForm without Init_Control).</summary>
@@ -270,7 +183,7 @@ Namespace Salesoft
         End Enum
         Public Set_DanhSach As DanhSach
         Public Sub Load_Data(ByVal sCond As String, ByVal dTuNgay As Date, ByVal dDenNgay As Date)
-            Ghi("Load_Data", sCond, dTuNgay, dDenNgay, Set_DanhSach)
+            GhiCaiDat("Load_Data", sCond, dTuNgay, dDenNgay)
         End Sub
     End Class
 

@@ -1,7 +1,8 @@
 ' Replaces: nothing of the maker's by itself. It is the small common base of the plain stand-ins
 ' for the maker's screens (Salesoft, QLBanLe, QLBaoHanh, QLHopDong, QLKMNhap, HRM, Website):
-' a UserControl (ScreenStandIn) and a Form (FormStandIn) that show which screen they stand for and
-' every call they were given, plus the lookup that opens a form of the program by its full name.
+' a UserControl (ScreenStandIn, with one base per Init_Control form the callers use) and a Form
+' (FormStandIn) that show which screen they stand for and every call they were given, plus the
+' lookup that opens a form of the program by its full name.
 Imports System.Reflection
 Imports System.Text.RegularExpressions
 
@@ -9,21 +10,32 @@ Namespace Salesoft
 
     ''' <summary>Shared text and lookup of the screen and form stand-ins.</summary>
     Friend Module StandInHelper
-        ''' <summary>"Name(arg1, arg2)". A password inside a connection string is not shown.</summary>
-        Friend Function MoTaLoiGoi(ByVal sMember As String, ByVal args() As Object) As String
+        ''' <summary>One value as the label shows it. A password inside a connection string is not shown.</summary>
+        Private Function MoTa(ByVal o As Object) As String
+            If o Is Nothing Then Return "Nothing"
+            If TypeOf o Is String Then Return """" & Regex.Replace(CStr(o), "(Password|Pwd)\s*=[^;]*", "$1=***", RegexOptions.IgnoreCase) & """"
+            If TypeOf o Is Control Then Return o.GetType().Name & " " & CType(o, Control).Name
+            Return o.ToString()
+        End Function
+
+        ''' <summary>"Name(arg1, arg2)", then "Field=value" for each public field and property declared by the
+        ''' stand-in's own class of oCaiDat (what the caller set on the screen), when oCaiDat is given.</summary>
+        Friend Function MoTaLoiGoi(ByVal sMember As String, ByVal args() As Object, Optional ByVal oCaiDat As Object = Nothing) As String
             Dim lst As New List(Of String)
             For Each o As Object In args
-                If o Is Nothing Then
-                    lst.Add("Nothing")
-                ElseIf TypeOf o Is String Then
-                    lst.Add("""" & Regex.Replace(CStr(o), "(Password|Pwd)\s*=[^;]*", "$1=***", RegexOptions.IgnoreCase) & """")
-                ElseIf TypeOf o Is Control Then
-                    lst.Add(o.GetType().Name & " " & CType(o, Control).Name)
-                Else
-                    lst.Add(o.ToString())
-                End If
+                lst.Add(MoTa(o))
             Next
-            Return sMember & "(" & String.Join(", ", lst.ToArray()) & ")"
+            Dim s As String = sMember & "(" & String.Join(", ", lst.ToArray()) & ")"
+            If oCaiDat Is Nothing Then Return s
+            lst.Clear()
+            Const bf As BindingFlags = BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly
+            For Each f As FieldInfo In oCaiDat.GetType().GetFields(bf)
+                lst.Add(f.Name & "=" & MoTa(f.GetValue(oCaiDat)))
+            Next
+            For Each p As PropertyInfo In oCaiDat.GetType().GetProperties(bf)
+                lst.Add(p.Name & "=" & MoTa(p.GetValue(oCaiDat, Nothing)))
+            Next
+            Return s & If(lst.Count > 0, " " & String.Join(", ", lst.ToArray()), "")
         End Function
 
         ''' <summary>
@@ -40,69 +52,103 @@ Namespace Salesoft
         End Function
     End Module
 
+    ''' <summary>The label of a stand-in ("lblStandIn"): the name of what it stands for, then the calls it got.</summary>
+    Friend Class NhanStandIn
+        Inherits Label
+        Public Sub New(ByVal sText As String)
+            Name = "lblStandIn"
+            AutoSize = False
+            Dock = DockStyle.Top
+            Height = 90
+            Text = sText
+        End Sub
+
+        Public Sub Ghi(ByVal sDong As String)
+            Text &= vbCrLf & sDong
+        End Sub
+    End Class
+
     ''' <summary>Plain stand-in screen: a label naming the screen and listing the calls it got.</summary>
     Public Class ScreenStandIn
         Inherits UserControl
-        Protected lblStandIn As New Label
+        Private ReadOnly lblStandIn As New NhanStandIn("Stand-in for " & Me.GetType().FullName)
 
         Public Sub New()
             Me.Name = Me.GetType().Name
             Me.Size = New Size(600, 400)
-            lblStandIn.Name = "lblStandIn"
-            lblStandIn.AutoSize = False
-            lblStandIn.Dock = DockStyle.Top
-            lblStandIn.Height = 90
-            lblStandIn.Text = "Stand-in for " & Me.GetType().FullName
             Me.Controls.Add(lblStandIn)
         End Sub
 
         ''' <summary>Shows a call and its arguments under the screen's name.</summary>
         Protected Sub Ghi(ByVal sMember As String, ByVal ParamArray args() As Object)
-            lblStandIn.Text &= vbCrLf & MoTaLoiGoi(sMember, args)
+            lblStandIn.Ghi(MoTaLoiGoi(sMember, args))
         End Sub
 
-        ''' <summary>All that the label shows: the screen's name and the calls it got.</summary>
-        Public ReadOnly Property StandInText As String
-            Get
-                Return lblStandIn.Text
-            End Get
-        End Property
+        ''' <summary>Shows a call, its arguments and what the caller set on the screen before it.</summary>
+        Protected Sub GhiCaiDat(ByVal sMember As String, ByVal ParamArray args() As Object)
+            lblStandIn.Ghi(MoTaLoiGoi(sMember, args, Me))
+        End Sub
     End Class
 
     ''' <summary>Stand-in screen with the common Init_Control(ConnectionString, iUser).</summary>
     Public Class StandardScreen
         Inherits ScreenStandIn
         Public Sub Init_Control(ByVal sConnect As String, ByVal iUser As Integer)
-            Ghi("Init_Control", sConnect, iUser)
+            GhiCaiDat("Init_Control", sConnect, iUser)
         End Sub
     End Class
 
-    ''' <summary>Plain stand-in form: same label as ScreenStandIn, in a window of its own.</summary>
+    ''' <summary>Stand-in screen with Init_Control().</summary>
+    Public Class NoArgScreen
+        Inherits ScreenStandIn
+        Public Sub Init_Control()
+            GhiCaiDat("Init_Control")
+        End Sub
+    End Class
+
+    ''' <summary>Stand-in screen with Init_Control(ConnectionString) (the program's or the website's).</summary>
+    Public Class ConnScreen
+        Inherits ScreenStandIn
+        Public Sub Init_Control(ByVal sConnect As String)
+            GhiCaiDat("Init_Control", sConnect)
+        End Sub
+    End Class
+
+    ''' <summary>Stand-in screen with Init_Control(iUser, ConnectionString): the user first.</summary>
+    Public Class UserConnScreen
+        Inherits ScreenStandIn
+        Public Sub Init_Control(ByVal iUser As Integer, ByVal sConnect As String)
+            GhiCaiDat("Init_Control", iUser, sConnect)
+        End Sub
+    End Class
+
+    ''' <summary>Stand-in screen with Init_Control(ConnectionString, iUser, iLoai).</summary>
+    Public Class KindScreen
+        Inherits ScreenStandIn
+        Public Sub Init_Control(ByVal sConnect As String, ByVal iUser As Integer, ByVal iLoai As Integer)
+            GhiCaiDat("Init_Control", sConnect, iUser, iLoai)
+        End Sub
+    End Class
+
+    ''' <summary>Stand-in screen with Init_Control(ConnectWebsite, sEmail): the website and the user's e-mail.</summary>
+    Public Class EmailScreen
+        Inherits ScreenStandIn
+        Public Sub Init_Control(ByVal sConnectWebsite As String, ByVal sEmail As String)
+            GhiCaiDat("Init_Control", sConnectWebsite, sEmail)
+        End Sub
+    End Class
+
+    ''' <summary>Plain stand-in form: the same label as ScreenStandIn, in a window of its own.</summary>
     Public Class FormStandIn
         Inherits Form
-        Protected lblStandIn As New Label
+        Private ReadOnly lblStandIn As New NhanStandIn("Stand-in for " & Me.GetType().FullName)
 
         Public Sub New()
             Me.Name = Me.GetType().Name
-            Me.Text = "Stand-in for " & Me.GetType().FullName
+            Me.Text = lblStandIn.Text
             Me.Size = New Size(640, 420)
-            lblStandIn.Name = "lblStandIn"
-            lblStandIn.AutoSize = False
-            lblStandIn.Dock = DockStyle.Top
-            lblStandIn.Height = 90
-            lblStandIn.Text = Me.Text
             Me.Controls.Add(lblStandIn)
         End Sub
-
-        Protected Sub Ghi(ByVal sMember As String, ByVal ParamArray args() As Object)
-            lblStandIn.Text &= vbCrLf & MoTaLoiGoi(sMember, args)
-        End Sub
-
-        Public ReadOnly Property StandInText As String
-            Get
-                Return lblStandIn.Text
-            End Get
-        End Property
     End Class
 
 End Namespace

@@ -44,11 +44,10 @@ Namespace Salesoft
             Return False
         End Function
 
-        ''' <summary>SQL template sCode from HT_MauSQL ("" when missing).</summary>
+        ''' <summary>SQL template sCode from HT_MauSQL, as vt.Get_SQL reads it ("" when missing).</summary>
         Public Function Get_SQL(ByVal conn As String, ByVal sCode As String, Optional ByVal s As String = "") As String
             Try
-                Dim dt As DataTable = GetTable(conn, "SELECT NoiDung FROM HT_MauSQL WHERE Ma=@p0", sCode)
-                If dt.Rows.Count > 0 Then Return NzS(dt.Rows(0)(0))
+                Return vt.Get_SQL(conn, sCode, False)
             Catch ex As Exception : vt.Msg1(ex.Message)
             End Try
             Return ""

@@ -30,29 +30,26 @@ Namespace Salesoft
         End Sub
     End Class
 
-    ''' <summary>Wholesale invoice; frmMain forwards keys by Name "usBanBuon".</summary>
-    Public Class usBanBuon
+    ''' <summary>A document screen that usDonHang_Website opens for a website order: sID_WebSite before Init_Control,
+    ''' bSaved read after it closes.</summary>
+    Public Class WebsiteOrderScreen
         Inherits StandardScreen
         Public sID_WebSite As String
         Public bSaved As Boolean
+    End Class
+
+    ''' <summary>Wholesale invoice; frmMain forwards keys by Name "usBanBuon".</summary>
+    Public Class usBanBuon
+        Inherits WebsiteOrderScreen
         Public Shadows Sub KeyDown(ByVal e As KeyEventArgs)
             Ghi("KeyDown", e.KeyData)
         End Sub
     End Class
 
     ''' <summary>Order slip, opened for a website order (usDonHang_Website).</summary>
-    Public Class usPhieuDatHang
-        Inherits StandardScreen
-        Public sID_WebSite As String
-        Public bSaved As Boolean
-    End Class
-
+    Public Class usPhieuDatHang : Inherits WebsiteOrderScreen : End Class
     ''' <summary>Outsourcing issue slip, opened for a website consignment (usDonHang_Website).</summary>
-    Public Class usXuatGiaCong
-        Inherits StandardScreen
-        Public sID_WebSite As String
-        Public bSaved As Boolean
-    End Class
+    Public Class usXuatGiaCong : Inherits WebsiteOrderScreen : End Class
 
     ''' <summary>
     ''' Retail sale placed by the designer of BC_NganHangBaoCao, which calls its command handlers

@@ -18,8 +18,8 @@ Namespace Salesoft
             Return o.ToString()
         End Function
 
-        ''' <summary>"Name(arg1, arg2)", then "Field=value" for each public field and property declared by the
-        ''' stand-in's own class of oCaiDat (what the caller set on the screen), when oCaiDat is given.</summary>
+        ''' <summary>"Name(arg1, arg2)", then "Field=value" for each public field and property that this library declares
+        ''' on oCaiDat (what the caller set on the screen), when oCaiDat is given.</summary>
         Friend Function MoTaLoiGoi(ByVal sMember As String, ByVal args() As Object, Optional ByVal oCaiDat As Object = Nothing) As String
             Dim lst As New List(Of String)
             For Each o As Object In args
@@ -28,12 +28,12 @@ Namespace Salesoft
             Dim s As String = sMember & "(" & String.Join(", ", lst.ToArray()) & ")"
             If oCaiDat Is Nothing Then Return s
             lst.Clear()
-            Const bf As BindingFlags = BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly
-            For Each f As FieldInfo In oCaiDat.GetType().GetFields(bf)
-                lst.Add(f.Name & "=" & MoTa(f.GetValue(oCaiDat)))
+            Dim asm As [Assembly] = GetType(StandInHelper).Assembly
+            For Each f As FieldInfo In oCaiDat.GetType().GetFields()
+                If f.DeclaringType.Assembly Is asm Then lst.Add(f.Name & "=" & MoTa(f.GetValue(oCaiDat)))
             Next
-            For Each p As PropertyInfo In oCaiDat.GetType().GetProperties(bf)
-                lst.Add(p.Name & "=" & MoTa(p.GetValue(oCaiDat, Nothing)))
+            For Each p As PropertyInfo In oCaiDat.GetType().GetProperties()
+                If p.DeclaringType.Assembly Is asm Then lst.Add(p.Name & "=" & MoTa(p.GetValue(oCaiDat, Nothing)))
             Next
             Return s & If(lst.Count > 0, " " & String.Join(", ", lst.ToArray()), "")
         End Function

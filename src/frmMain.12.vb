@@ -229,6 +229,30 @@ Partial Public Class frmMain
     End Sub
 #End Region
 
+#Region "Chuc vu, duyet chung tu"
+    ''' <summary>Job positions and their bonus rates (usChucVu).</summary>
+    Private Sub mnuDM_ChucVu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDM_ChucVu.Click
+        Dim us As New usChucVu
+        Try
+            us.Init_Control()
+            AddNewTab(tab, us, "Khai báo chức vụ")
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>Pending documents to approve or cancel (usDuyetChungTu).</summary>
+    Private Sub mnuDuyetChungTu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDuyetChungTu.Click
+        Dim us As New usDuyetChungTu
+        Try
+            us.Init_Control()
+            AddNewTab(tab, us, "Duyệt chứng từ")
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+#End Region
+
 #Region "Doi ma, gop ma danh muc"
     Private Sub mnuTI_DoiMaHang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTI_DoiMaHang.Click
         DoiMa_DanhMuc("DM_HangHoa", False)

@@ -38,6 +38,8 @@ Partial Class frmMain
     Friend WithEvents mnuTinhGiaTriXuat As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem14 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuNhatKy_CongViec As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDM_ChucVu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDuyetChungTu As System.Windows.Forms.ToolStripMenuItem
 
     'NOTE: The following procedure is required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()> _
@@ -147,6 +149,12 @@ Partial Class frmMain
         Me.mnuNhatKy_CongViec = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuNhatKy_CongViec.Name = "mnuNhatKy_CongViec"
         Me.mnuNhatKy_CongViec.Text = "Nhật ký công việc"
+        Me.mnuDM_ChucVu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDM_ChucVu.Name = "mnuDM_ChucVu"
+        Me.mnuDM_ChucVu.Text = "Khai báo chức vụ"
+        Me.mnuDuyetChungTu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuDuyetChungTu.Name = "mnuDuyetChungTu"
+        Me.mnuDuyetChungTu.Text = "Duyệt chứng từ"
         Me.mnuHeThong = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuDangNhap = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuDoiMatKhau = New System.Windows.Forms.ToolStripMenuItem()
@@ -1498,7 +1506,7 @@ Partial Class frmMain
         '
         'mnuNhanVien
         '
-        Me.mnuNhanVien.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuDanhSachNhanVien, Me.mnuDM_BoPhan, Me.mnuCongViec, Me.mnuCongTacPhi, Me.mnuTienLuong, Me.mnuNhanVien_BaoCao})
+        Me.mnuNhanVien.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuDanhSachNhanVien, Me.mnuDM_BoPhan, Me.mnuDM_ChucVu, Me.mnuCongViec, Me.mnuCongTacPhi, Me.mnuTienLuong, Me.mnuNhanVien_BaoCao})
         Me.mnuNhanVien.ForeColor = System.Drawing.Color.White
         Me.mnuNhanVien.Name = "mnuNhanVien"
         Me.mnuNhanVien.Text = "Nhân viên"
@@ -1874,7 +1882,7 @@ Partial Class frmMain
         '
         'mnuTienIch
         '
-        Me.mnuTienIch.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHeThongCanhBao, Me.mnuGopChungTu, Me.mnuTI_DoiSo_ChungTu, Me.mnuDoiMa, Me.ToolStripMenuItem1, Me.mnuInMaVach, Me.mnuEmailMaketing})
+        Me.mnuTienIch.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHeThongCanhBao, Me.mnuGopChungTu, Me.mnuTI_DoiSo_ChungTu, Me.mnuDuyetChungTu, Me.mnuDoiMa, Me.ToolStripMenuItem1, Me.mnuInMaVach, Me.mnuEmailMaketing})
         Me.mnuTienIch.ForeColor = System.Drawing.Color.White
         Me.mnuTienIch.Name = "mnuTienIch"
         Me.mnuTienIch.Text = "Tiện ích"

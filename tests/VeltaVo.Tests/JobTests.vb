@@ -161,6 +161,8 @@ Public Class JobTests
     <InlineData("mnuCT_NhapGiaCong", "Nhập gia công", "usNhapGiaCong")>
     <InlineData("mnuTinhGiaTriXuat", "Giá trị hàng hóa", "usTinhGiaTriXuat")>
     <InlineData("ToolStripMenuItem14", "chi tiết bán hàng", "usBC_ChiTietBanHang")>
+    <InlineData("mnuDM_ChucVu", "Khai báo chức vụ", "usChucVu")>
+    <InlineData("mnuDuyetChungTu", "Duyệt chứng từ", "usDuyetChungTu")>
     Public Sub PlacedMenuItemOpensItsScreenInATab(ByVal sItem As String, ByVal sCaption As String, ByVal sType As String)
         Click(sItem)
         Assert.True(frm.tab.TabPages.Count = 1, Messages())

@@ -162,4 +162,9 @@ Namespace Salesoft
     Public Class usXuatNhapNoiBo : Inherits StandardScreen : End Class
     Public Class usXuatNoiBo : Inherits StandardScreen : End Class
 
+    ' The first commit opened these three from menus that now open the program's own screens doing the same job
+    ' (CK_TinhGiaVon, BH_TongHop_CuaHang, TraCuu_DatHang_NhaCungCap); the stand-ins stay beside them.
+    Public Class usGiaVonTheoThang : Inherits StandardScreen : End Class
+    Public Class usTongHop_CuaHang : Inherits StandardScreen : End Class
+    Public Class usTraCuu_PO_NCC : Inherits StandardScreen : End Class
 End Namespace

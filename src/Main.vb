@@ -73,12 +73,12 @@ Module Main
 
             WS = SystemInformation.ComputerName.Trim
             Start.clsSys.Load_SysParam(Start.vt.ConnectionString)
-            sVTPath = Start.vt.RightStr(Application.ExecutablePath.Replace("/", "\"), "\", 1).ToString
+            sVTPath = Start.vt.RightStr(Application.ExecutablePath, "\", 1).ToString
             If sVTPath.ToUpper <> Start.clsSys.ApplicationName.ToUpper Then
                 Start.vt.Msg("Lỗi file chạy,bạn hãy chạy bằng file " & Start.clsSys.ApplicationName, 1)
                 End
             End If
-            Start.clsSys.sVersion = CStr(FileSystem.FileDateTime(System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, Start.clsSys.ApplicationName)))
+            Start.clsSys.sVersion = CStr(FileSystem.FileDateTime(System.Windows.Forms.Application.StartupPath & "\" & Start.clsSys.ApplicationName))
 
 
             Start.clsCT.Load_ChungTu(Start.vt.ConnectionString, "", True)

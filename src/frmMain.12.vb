@@ -37,7 +37,9 @@ Partial Public Class frmMain
             mnuKho_XuatNhapTon_TheoNhom.Click, mnuMuaHang_ChiTiet_DatHang.Click, mnuMuaHang_ChiTiet_NhapKho.Click, mnuMuaHang_HangTraLai.Click,
             mnuMuaHang_TongHop_NhapKho.Click, mnuNhaCC_CongNo.Click, mnuNhanVien_CongNo.Click, mnuQui_BaoCao_Chi.Click,
             mnuQui_BaoCao_QuiNganHang.Click, mnuQui_BaoCao_Thu.Click, mnuQui_BaoCao_ThuChi.Click, mnuTI_ChungTuXoaSua.Click,
-            mnuTI_NhatKy_DangNhap.Click
+            mnuTI_NhatKy_DangNhap.Click, mnuBC_BanHang_KhachHang.Click, mnuBC_HangKhongPhatSinh.Click, mnuBC_LaiLo.Click, mnuBC_TongHopNgay.Click, mnuBC_BanHang_NhaCungCap.Click,
+            mnuBC_TongHopChungTu.Click, mnuBC_BanHang_TheoNgay.Click, mnuNhaCC_CongNo_ChungTu.Click, mnuNhaCC_CongNo_HoaDon.Click, mnuKho_PhieuKiemKho.Click,
+            mnuKho_TraCuu_KiemKho.Click, mnuKho_BaoCao_KiemKho.Click, mnuKhachHang_Moi.Click
         Try
             M_VtSoft.Show_Form(MaBaoCao(sender))
         Catch ex As Exception
@@ -78,6 +80,19 @@ Partial Public Class frmMain
             Case sender Is mnuQui_BaoCao_ThuChi : Return "Qui.ThuChi"
             Case sender Is mnuTI_ChungTuXoaSua : Return "ChungTuXoaSua"
             Case sender Is mnuTI_NhatKy_DangNhap : Return "TI_NhatKy_DangNhap"
+            Case sender Is mnuBC_BanHang_KhachHang : Return "BanHang.KhachHang"
+            Case sender Is mnuBC_HangKhongPhatSinh : Return "BanHang.HangKhongPhatSinh"
+            Case sender Is mnuBC_LaiLo : Return "BanHang.LaiLo"
+            Case sender Is mnuBC_TongHopNgay : Return "BanHang.TongHopNgay"
+            Case sender Is mnuBC_BanHang_NhaCungCap : Return "BanHang.NhaCungCap"
+            Case sender Is mnuBC_TongHopChungTu : Return "BanHang.TongHopChungTu"
+            Case sender Is mnuBC_BanHang_TheoNgay : Return "BanHang.TheoNgay"
+            Case sender Is mnuNhaCC_CongNo_ChungTu : Return "NhaCC_CongNo_ChungTu"
+            Case sender Is mnuNhaCC_CongNo_HoaDon : Return "NhaCC_CongNo_HoaDon"
+            Case sender Is mnuKho_PhieuKiemKho : Return "Kho_PhieuKiemKho"
+            Case sender Is mnuKho_TraCuu_KiemKho : Return "Kho_TraCuu_KiemKho"
+            Case sender Is mnuKho_BaoCao_KiemKho : Return "Kho_BaoCao_KiemKho"
+            Case sender Is mnuKhachHang_Moi : Return "KhachHang_Moi"
         End Select
         Return ""
     End Function

@@ -4,6 +4,19 @@ Partial Class frmMain
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents mnuPhanHeKeToan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBC_BanHang_KhachHang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBC_HangKhongPhatSinh As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBC_LaiLo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBC_TongHopNgay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBC_BanHang_NhaCungCap As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBC_TongHopChungTu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBC_BanHang_TheoNgay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuNhaCC_CongNo_ChungTu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuNhaCC_CongNo_HoaDon As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuKho_PhieuKiemKho As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuKho_TraCuu_KiemKho As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuKho_BaoCao_KiemKho As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuKhachHang_Moi As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuDM_LoaiTS As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuDM_NhomTS1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuDM_NhomTS As System.Windows.Forms.ToolStripMenuItem
@@ -449,6 +462,19 @@ Partial Class frmMain
         Me.mnuEmailMaketing = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuSendEmail = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuMarketingAutomation = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuBC_BanHang_KhachHang = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuBC_HangKhongPhatSinh = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuBC_LaiLo = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuBC_TongHopNgay = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuBC_BanHang_NhaCungCap = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuBC_TongHopChungTu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuBC_BanHang_TheoNgay = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuNhaCC_CongNo_ChungTu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuNhaCC_CongNo_HoaDon = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuKho_PhieuKiemKho = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuKho_TraCuu_KiemKho = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuKho_BaoCao_KiemKho = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuKhachHang_Moi = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
         Me.tlsLogin = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator9 = New System.Windows.Forms.ToolStripSeparator()
@@ -910,7 +936,17 @@ Partial Class frmMain
         '
         'mnuBaoCao_MuaHang
         '
-        Me.mnuBaoCao_MuaHang.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuMuaHang_ChiTiet_DatHang, Me.ToolStripMenuItem7, Me.mnuMuaHang_ChiTiet_NhapKho, Me.mnuMuaHang_TongHop_NhapKho, Me.mnuMuaHang_HangTraLai, Me.mnuMuaHang_DienBienGia, Me.mnuCanDoiMuaHang, Me.ToolStripSeparator25, Me.mnuMuaHang_ChiTiet, Me.mnuNhaCC_CongNo})
+        Me.mnuBaoCao_MuaHang.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuMuaHang_ChiTiet_DatHang, Me.ToolStripMenuItem7, Me.mnuMuaHang_ChiTiet_NhapKho, Me.mnuMuaHang_TongHop_NhapKho, Me.mnuMuaHang_HangTraLai, Me.mnuMuaHang_DienBienGia, Me.mnuCanDoiMuaHang, Me.ToolStripSeparator25, Me.mnuMuaHang_ChiTiet, Me.mnuNhaCC_CongNo, Me.mnuNhaCC_CongNo_ChungTu, Me.mnuNhaCC_CongNo_HoaDon})
+        '
+        'mnuNhaCC_CongNo_ChungTu
+        '
+        Me.mnuNhaCC_CongNo_ChungTu.Name = "mnuNhaCC_CongNo_ChungTu"
+        Me.mnuNhaCC_CongNo_ChungTu.Text = "Báo cáo công nợ Nhà cung cấp (Theo chứng từ)"
+        '
+        'mnuNhaCC_CongNo_HoaDon
+        '
+        Me.mnuNhaCC_CongNo_HoaDon.Name = "mnuNhaCC_CongNo_HoaDon"
+        Me.mnuNhaCC_CongNo_HoaDon.Text = "Báo cáo công nợ Nhà cung cấp (Theo hóa đơn)"
         Me.mnuBaoCao_MuaHang.Name = "mnuBaoCao_MuaHang"
         Me.mnuBaoCao_MuaHang.Text = "Báo cáo mua hàng"
         '
@@ -1122,7 +1158,42 @@ Partial Class frmMain
         '
         'mnuBanHang_BaoCao
         '
-        Me.mnuBanHang_BaoCao.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuChiTiet, Me.mnuBanHang_TongHop, Me.mnuBanHang_ChiTiet_DatHang, Me.mnuBC_TongHop_DatHang, Me.mnuBanHang_HangTraLai, Me.mnuBaoCao_InHoaDon, Me.mnuPhanTichDatHang, Me.mnuBC_PhanTichBanHang, Me.mnuBC_TH_BanHang_TheoNgay, Me.mnuBC_HangBanChay, Me.mnuBC_TH_BanHang_TheoThang, Me.mnuTongHop_DoanhSo_TheoThang, Me.ToolStripSeparator37, Me.mnuTH_ChungTu_TheoCuaHang, Me.mnuBC_CongNo_XNB, Me.mnuBaoCao_CongNo_ChungTu, Me.mnuKhachHang_CongNo})
+        Me.mnuBanHang_BaoCao.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuChiTiet, Me.mnuBanHang_TongHop, Me.mnuBanHang_ChiTiet_DatHang, Me.mnuBC_TongHop_DatHang, Me.mnuBanHang_HangTraLai, Me.mnuBaoCao_InHoaDon, Me.mnuPhanTichDatHang, Me.mnuBC_PhanTichBanHang, Me.mnuBC_TH_BanHang_TheoNgay, Me.mnuBC_HangBanChay, Me.mnuBC_TH_BanHang_TheoThang, Me.mnuTongHop_DoanhSo_TheoThang, Me.ToolStripSeparator37, Me.mnuTH_ChungTu_TheoCuaHang, Me.mnuBC_CongNo_XNB, Me.mnuBaoCao_CongNo_ChungTu, Me.mnuKhachHang_CongNo, Me.mnuBC_BanHang_KhachHang, Me.mnuBC_HangKhongPhatSinh, Me.mnuBC_LaiLo, Me.mnuBC_TongHopNgay, Me.mnuBC_BanHang_NhaCungCap, Me.mnuBC_TongHopChungTu, Me.mnuBC_BanHang_TheoNgay})
+        '
+        'mnuBC_BanHang_KhachHang
+        '
+        Me.mnuBC_BanHang_KhachHang.Name = "mnuBC_BanHang_KhachHang"
+        Me.mnuBC_BanHang_KhachHang.Text = "Báo cáo doanh số bán hàng theo khách hàng"
+        '
+        'mnuBC_HangKhongPhatSinh
+        '
+        Me.mnuBC_HangKhongPhatSinh.Name = "mnuBC_HangKhongPhatSinh"
+        Me.mnuBC_HangKhongPhatSinh.Text = "Báo cáo danh sách mặt hàng không có phát sinh"
+        '
+        'mnuBC_LaiLo
+        '
+        Me.mnuBC_LaiLo.Name = "mnuBC_LaiLo"
+        Me.mnuBC_LaiLo.Text = "Báo cáo lãi lỗ"
+        '
+        'mnuBC_TongHopNgay
+        '
+        Me.mnuBC_TongHopNgay.Name = "mnuBC_TongHopNgay"
+        Me.mnuBC_TongHopNgay.Text = "Bảng tổng hợp bán hàng theo ngày"
+        '
+        'mnuBC_BanHang_NhaCungCap
+        '
+        Me.mnuBC_BanHang_NhaCungCap.Name = "mnuBC_BanHang_NhaCungCap"
+        Me.mnuBC_BanHang_NhaCungCap.Text = "Bảng tổng hợp bán hàng theo nhà cung cấp"
+        '
+        'mnuBC_TongHopChungTu
+        '
+        Me.mnuBC_TongHopChungTu.Name = "mnuBC_TongHopChungTu"
+        Me.mnuBC_TongHopChungTu.Text = "Bảng tổng hợp bán hàng theo chứng từ"
+        '
+        'mnuBC_BanHang_TheoNgay
+        '
+        Me.mnuBC_BanHang_TheoNgay.Name = "mnuBC_BanHang_TheoNgay"
+        Me.mnuBC_BanHang_TheoNgay.Text = "Báo cáo bán hàng theo ngày"
         Me.mnuBanHang_BaoCao.Name = "mnuBanHang_BaoCao"
         Me.mnuBanHang_BaoCao.Text = "Báo cáo bán hàng"
         '
@@ -1207,7 +1278,12 @@ Partial Class frmMain
         '
         'mnuQLKhachHang
         '
-        Me.mnuQLKhachHang.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHoSoKhachHang, Me.ToolStripSeparator36, Me.mnuDSKhachHang, Me.mnuQLGiaoDich, Me.mnuTraCuu_KhachHang_HangHoa, Me.mnuQLThe, Me.mnuNhom_DoiTuong, Me.mnuDiaDanh})
+        Me.mnuQLKhachHang.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHoSoKhachHang, Me.ToolStripSeparator36, Me.mnuDSKhachHang, Me.mnuQLGiaoDich, Me.mnuTraCuu_KhachHang_HangHoa, Me.mnuQLThe, Me.mnuNhom_DoiTuong, Me.mnuDiaDanh, Me.mnuKhachHang_Moi})
+        '
+        'mnuKhachHang_Moi
+        '
+        Me.mnuKhachHang_Moi.Name = "mnuKhachHang_Moi"
+        Me.mnuKhachHang_Moi.Text = "Báo cáo danh sách khách hàng mới"
         Me.mnuQLKhachHang.ForeColor = System.Drawing.Color.White
         Me.mnuQLKhachHang.Name = "mnuQLKhachHang"
         Me.mnuQLKhachHang.Text = "Khách hàng"
@@ -1243,7 +1319,12 @@ Partial Class frmMain
         '
         'mnuKho
         '
-        Me.mnuKho.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuKho_XNB, Me.mnuKho_NNB, Me.mnuKho_XuatHuy, Me.mnuKho_KiemKho, Me.mnuDM_SoLo, Me.mnuCT_XuatGiaCong, Me.mnuCT_NhapGiaCong, Me.mnuNhanKyGui, Me.mnuTinhGiaVon, Me.mnuKho_BaoCao})
+        Me.mnuKho.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuKho_XNB, Me.mnuKho_NNB, Me.mnuKho_XuatHuy, Me.mnuKho_KiemKho, Me.mnuDM_SoLo, Me.mnuCT_XuatGiaCong, Me.mnuCT_NhapGiaCong, Me.mnuNhanKyGui, Me.mnuTinhGiaVon, Me.mnuKho_BaoCao, Me.mnuKho_PhieuKiemKho})
+        '
+        'mnuKho_PhieuKiemKho
+        '
+        Me.mnuKho_PhieuKiemKho.Name = "mnuKho_PhieuKiemKho"
+        Me.mnuKho_PhieuKiemKho.Text = "Phiếu kiểm kho nội bộ"
         Me.mnuKho.ForeColor = System.Drawing.Color.White
         Me.mnuKho.Name = "mnuKho"
         Me.mnuKho.Text = "Kho hàng"
@@ -1302,7 +1383,17 @@ Partial Class frmMain
         '
         'mnuKho_BaoCao
         '
-        Me.mnuKho_BaoCao.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuKho_XuatNhapTon, Me.mnuKho_XuatNhapTon_TheoKho, Me.mnuKho_XuatNhapTon_TheoNhom, Me.mnuKho_XuatNhapTon_QuiCach, Me.mnuXNT_TheoLo, Me.mnuKho_XNT_KyGui, Me.mnuBC_HangKyGui, Me.mnuBC_NhapKyGui, Me.mnuKho_ChuyenKho, Me.mnuKho_TongHop_ChuyenKho, Me.mnuTongHop_ChungTu_ChuyenKho, Me.mnuKho_CanDoiXuatNhapNoiBo, Me.mnuKho_ChiTiet_XuatHuy, Me.mnuKho_TongHop_XuatHuy, Me.ToolStripSeparator8, Me.mnuKho_CanDoi_HangHoa, Me.mnuKho_CanDoi_NhaCungCap})
+        Me.mnuKho_BaoCao.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuKho_XuatNhapTon, Me.mnuKho_XuatNhapTon_TheoKho, Me.mnuKho_XuatNhapTon_TheoNhom, Me.mnuKho_XuatNhapTon_QuiCach, Me.mnuXNT_TheoLo, Me.mnuKho_XNT_KyGui, Me.mnuBC_HangKyGui, Me.mnuBC_NhapKyGui, Me.mnuKho_ChuyenKho, Me.mnuKho_TongHop_ChuyenKho, Me.mnuTongHop_ChungTu_ChuyenKho, Me.mnuKho_CanDoiXuatNhapNoiBo, Me.mnuKho_ChiTiet_XuatHuy, Me.mnuKho_TongHop_XuatHuy, Me.ToolStripSeparator8, Me.mnuKho_CanDoi_HangHoa, Me.mnuKho_CanDoi_NhaCungCap, Me.mnuKho_TraCuu_KiemKho, Me.mnuKho_BaoCao_KiemKho})
+        '
+        'mnuKho_TraCuu_KiemKho
+        '
+        Me.mnuKho_TraCuu_KiemKho.Name = "mnuKho_TraCuu_KiemKho"
+        Me.mnuKho_TraCuu_KiemKho.Text = "Tra cứu thông tin phiếu kiểm kho"
+        '
+        'mnuKho_BaoCao_KiemKho
+        '
+        Me.mnuKho_BaoCao_KiemKho.Name = "mnuKho_BaoCao_KiemKho"
+        Me.mnuKho_BaoCao_KiemKho.Text = "Báo cáo kết quả kiểm kho"
         Me.mnuKho_BaoCao.Name = "mnuKho_BaoCao"
         Me.mnuKho_BaoCao.Text = "Báo cáo kho"
         '

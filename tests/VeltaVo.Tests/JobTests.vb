@@ -122,6 +122,19 @@ Public Class JobTests
     <InlineData("mnuQui_BaoCao_ThuChi", "Qui.ThuChi")>
     <InlineData("mnuTI_ChungTuXoaSua", "ChungTuXoaSua")>
     <InlineData("mnuTI_NhatKy_DangNhap", "TI_NhatKy_DangNhap")>
+    <InlineData("mnuBC_BanHang_KhachHang", "BanHang.KhachHang")>
+    <InlineData("mnuBC_HangKhongPhatSinh", "BanHang.HangKhongPhatSinh")>
+    <InlineData("mnuBC_LaiLo", "BanHang.LaiLo")>
+    <InlineData("mnuBC_TongHopNgay", "BanHang.TongHopNgay")>
+    <InlineData("mnuBC_BanHang_NhaCungCap", "BanHang.NhaCungCap")>
+    <InlineData("mnuBC_TongHopChungTu", "BanHang.TongHopChungTu")>
+    <InlineData("mnuBC_BanHang_TheoNgay", "BanHang.TheoNgay")>
+    <InlineData("mnuNhaCC_CongNo_ChungTu", "NhaCC_CongNo_ChungTu")>
+    <InlineData("mnuNhaCC_CongNo_HoaDon", "NhaCC_CongNo_HoaDon")>
+    <InlineData("mnuKho_PhieuKiemKho", "Kho_PhieuKiemKho")>
+    <InlineData("mnuKho_TraCuu_KiemKho", "Kho_TraCuu_KiemKho")>
+    <InlineData("mnuKho_BaoCao_KiemKho", "Kho_BaoCao_KiemKho")>
+    <InlineData("mnuKhachHang_Moi", "KhachHang_Moi")>
     Public Sub ReportMenuOpensItsReportInTheReportHost(ByVal sItem As String, ByVal sForm As String)
         CloseForms(Of frmControler)()
         Click(sItem)

@@ -323,4 +323,69 @@ Partial Public Class frmMain
         End Try
     End Sub
 #End Region
+
+#Region "Chep cau truc"
+    ''' <summary>
+    ''' Copies the structure of this database out to a text file: one line a column (table, column
+    ''' and type, as MdlConvert.ColumnInfo pairs them), for mnuChepCauTrucVao of another database.
+    ''' </summary>
+    Private Sub mnuChepCauTrucRa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuChepCauTrucRa.Click
+        Try
+            If Not ss.CoQuyen(True) Then Exit Sub
+            Dim sFile As String = vt.ESP_Input("Tệp ghi cấu trúc dữ liệu", "Chép cấu trúc ra", IO.Path.Combine(Application.StartupPath, "CauTruc.txt"), "")
+            If vt.Rong(sFile) Then Exit Sub
+            Dim dt As DataTable = GetTable_ThamSo("SELECT C.TABLE_NAME,C.COLUMN_NAME,C.DATA_TYPE,C.CHARACTER_MAXIMUM_LENGTH FROM INFORMATION_SCHEMA.COLUMNS C INNER JOIN INFORMATION_SCHEMA.TABLES T ON C.TABLE_NAME=T.TABLE_NAME WHERE T.TABLE_TYPE=@p0 ORDER BY C.TABLE_NAME,C.ORDINAL_POSITION", "BASE TABLE")
+            Dim lstDong As New List(Of String)
+            For Each r As DataRow In dt.Rows
+                Dim col As MdlConvert.ColumnInfo
+                col.ColName = r("COLUMN_NAME").ToString
+                col.ColType = r("DATA_TYPE").ToString
+                If Not IsDBNull(r("CHARACTER_MAXIMUM_LENGTH")) Then col.ColType &= "(" & IIf(CInt(r("CHARACTER_MAXIMUM_LENGTH")) = -1, "max", r("CHARACTER_MAXIMUM_LENGTH")) & ")"
+                lstDong.Add(r("TABLE_NAME").ToString & vbTab & col.ColName & vbTab & col.ColType)
+            Next
+            IO.File.WriteAllLines(sFile, lstDong)
+            vt.Msg("Đã chép cấu trúc " & lstDong.Count & " cột ra " & sFile, MsgBoxStyle.Information)
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Reads a structure file of mnuChepCauTrucRa and adds to this database the tables and columns
+    ''' it lacks; what it has already stays as it is.
+    ''' </summary>
+    Private Sub mnuChepCauTrucVao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuChepCauTrucVao.Click
+        Try
+            If Not ss.CoQuyen(True) Then Exit Sub
+            Dim sFile As String = vt.ESP_Input("Tệp cấu trúc dữ liệu", "Chép cấu trúc vào", IO.Path.Combine(Application.StartupPath, "CauTruc.txt"), "")
+            If vt.Rong(sFile) Then Exit Sub
+            Dim dicBang As New Dictionary(Of String, List(Of MdlConvert.ColumnInfo))(StringComparer.OrdinalIgnoreCase)
+            For Each sDong As String In IO.File.ReadAllLines(sFile)
+                Dim arr() As String = sDong.Split(ControlChars.Tab)
+                If arr.Length < 3 OrElse vt.ExistField(vt.ConnectionString, arr(0), arr(1)) Then Continue For
+                Dim col As MdlConvert.ColumnInfo
+                col.ColName = arr(1) : col.ColType = arr(2)
+                If Not dicBang.ContainsKey(arr(0)) Then dicBang.Add(arr(0), New List(Of MdlConvert.ColumnInfo))
+                dicBang(arr(0)).Add(col)
+            Next
+            Dim iCot As Integer = 0
+            For Each sBang As String In dicBang.Keys
+                Dim lstCot As New List(Of String)
+                For Each col As MdlConvert.ColumnInfo In dicBang(sBang)
+                    lstCot.Add("[" & col.ColName & "] " & col.ColType)
+                Next
+                If GetTable_ThamSo("SELECT TABLE_NAME FROM INFORMATION_SCHEMA.TABLES WHERE TABLE_NAME=@p0", sBang).Rows.Count = 0 Then
+                    ExcuteSQL_ThamSo("CREATE TABLE [" & sBang & "] (" & String.Join(",", lstCot) & ")")
+                Else
+                    For Each sCot As String In lstCot
+                        ExcuteSQL_ThamSo("ALTER TABLE [" & sBang & "] ADD " & sCot)
+                    Next
+                End If
+                iCot += lstCot.Count
+            Next
+            vt.Msg("Đã chép vào " & iCot & " cột", MsgBoxStyle.Information)
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+#End Region
 End Class

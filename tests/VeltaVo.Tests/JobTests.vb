@@ -245,6 +245,28 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub StructureCopiedOutIsAddedToADatabaseThatLacksIt()
+        fx.Exec("ALTER TABLE DM_Kho ADD GhiChuMoi nvarchar(50)")
+        fx.Exec("CREATE TABLE DM_MoiThem (Ma nvarchar(20), SoLuong int)")
+        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "vv_" & Guid.NewGuid.ToString("N") & ".txt")
+        fx.Answer(sFile)
+        Click("mnuChepCauTrucRa")
+        Assert.Contains("DM_Kho" & vbTab & "GhiChuMoi" & vbTab & "nvarchar(50)", IO.File.ReadAllLines(sFile))
+        Dim sConn As String = OtherDatabase("_CauTruc")
+        Start.vt.ConnectionString = sConn
+        Try
+            fx.Answer(sFile)
+            Click("mnuChepCauTrucVao")
+            Assert.Contains("Đã chép vào 3 cột", Messages())
+            Assert.True(Start.vt.ExistField(sConn, "DM_Kho", "GhiChuMoi"))
+            Assert.Equal(0, CInt(ValueIn(sConn, "SELECT COUNT(*) FROM DM_MoiThem")))
+            Assert.True(Start.vt.ExistField(sConn, "DM_MoiThem", "SoLuong"))
+        Finally
+            Start.vt.ConnectionString = fx.Conn
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub BackupWritesTheBackupFileAndLogsIt()
         Dim sDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "VeltaVoBackup" & Now.Ticks)
         IO.Directory.CreateDirectory(sDir)

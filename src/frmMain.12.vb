@@ -388,4 +388,46 @@ Partial Public Class frmMain
         End Try
     End Sub
 #End Region
+
+#Region "Chuyen doi du lieu"
+    ''' <summary>
+    ''' Converts the text columns (MdlConvert.ColumnInfo of a char or text type) of one catalogue of
+    ''' HT_DanhMuc from an old Vietnamese font encoding (1 = VNI, 2 = TCVN3) to Unicode with
+    ''' Start.clsChuyenMa, row by row on the catalogue's key, which stays as it is. For
+    ''' administrators only.
+    ''' </summary>
+    Private Sub mnuConvertData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConvertData.Click
+        Try
+            If Not ss.CoQuyen(True) Then Exit Sub
+            Dim sBiDanh As String = vt.XemDanhMuc(vt.ConnectionString, "HT_DanhMuc", "", "BiDanh", clsUs.iUsers)
+            If vt.Rong(sBiDanh) Then Exit Sub
+            Dim iMa As Integer = CInt(vt.NullToNumber(vt.ESP_Input("Bảng mã cũ (1: VNI, 2: TCVN3)", "Chuyển đổi dữ liệu", "2", "")))
+            If iMa <> 1 AndAlso iMa <> 2 Then Exit Sub
+            Dim dtDM As DataTable = GetTable_ThamSo("SELECT TenBang,TruongKhoa FROM HT_DanhMuc WHERE BiDanh=@p0", sBiDanh)
+            Dim sBang As String = dtDM.Rows(0)("TenBang").ToString
+            Dim sKhoa As String = IIf(vt.Rong(dtDM.Rows(0)("TruongKhoa")), "Ma", dtDM.Rows(0)("TruongKhoa")).ToString
+            Dim lstCot As New List(Of MdlConvert.ColumnInfo)
+            For Each r As DataRow In GetTable_ThamSo("SELECT COLUMN_NAME,DATA_TYPE FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME=@p0", sBang).Rows
+                Dim col As MdlConvert.ColumnInfo
+                col.ColName = r("COLUMN_NAME").ToString
+                col.ColType = r("DATA_TYPE").ToString
+                If UCase(col.ColName) <> UCase(sKhoa) AndAlso (col.ColType Like "*char" OrElse col.ColType Like "*text") Then lstCot.Add(col)
+            Next
+            Dim iGiaTri As Integer = 0
+            For Each r As DataRow In GetTable_ThamSo("SELECT * FROM [" & sBang & "]").Rows
+                For Each col As MdlConvert.ColumnInfo In lstCot
+                    Dim sCu As String = r(col.ColName).ToString
+                    Dim sMoi As String = clsChuyenMa.ChuyenMa(sCu, iMa, 4)
+                    If sMoi <> sCu Then
+                        ExcuteSQL_ThamSo("UPDATE [" & sBang & "] SET [" & col.ColName & "]=@p1 WHERE [" & sKhoa & "]=@p0", r(sKhoa), sMoi)
+                        iGiaTri += 1
+                    End If
+                Next
+            Next
+            vt.Msg("Đã chuyển đổi " & iGiaTri & " giá trị của " & sBang, MsgBoxStyle.Information)
+        Catch ex As Exception
+            vt.Msg1(ex.Message)
+        End Try
+    End Sub
+#End Region
 End Class

@@ -267,6 +267,16 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub ConvertDataTurnsACatalogueFromTCVN3ToUnicode()
+        fx.Exec("INSERT INTO DM_HangHoa (Ma,Ten,DVT) VALUES ('CV1',@p0,@p1)", "Hµng ho¸", "C¸i")
+        fx.Answer(0, "2")
+        Click("mnuConvertData")
+        Assert.Contains("giá trị của DM_HangHoa", Messages())
+        Assert.Equal("Hàng hoá", fx.Value("SELECT Ten FROM DM_HangHoa WHERE Ma='CV1'"))
+        Assert.Equal("Cái", fx.Value("SELECT DVT FROM DM_HangHoa WHERE Ma='CV1'"))
+    End Sub
+
+    <Fact>
     Public Sub BackupWritesTheBackupFileAndLogsIt()
         Dim sDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "VeltaVoBackup" & Now.Ticks)
         IO.Directory.CreateDirectory(sDir)

@@ -97,12 +97,19 @@ Partial Public Class frmMain
         Return ""
     End Function
 
-    ''' <summary>The report bank (BC_NganHangBaoCao), opened again as at the start (Main.Load_Main).</summary>
+    ''' <summary>
+    ''' The report bank (BC_NganHangBaoCao), opened as at the start (Main.Load_Main), with its tree of
+    ''' reports shown in a panel of usable width (the designer hides it in a narrow one).
+    ''' </summary>
     Private Sub mnuNganHangBaoCao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNganHangBaoCao.Click, tlsBaoCao.Click
         Try
             frmReportBank.MdiParent = Me
             frmReportBank.Show()
             frmReportBank.WindowState = FormWindowState.Maximized
+            With frmReportBank.SplitContainer1
+                .SplitterDistance = Math.Max(.Panel1MinSize, .Width - 250)
+            End With
+            frmReportBank.tvwMain.Visible = True
         Catch ex As Exception
             vt.Msg1(ex.Message)
         End Try

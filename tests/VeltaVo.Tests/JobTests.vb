@@ -219,14 +219,37 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub ReportBankOpensInsideTheMainWindowFromMenuAndToolButton()
+    Public Sub ReportBankShowsItsTreeFromMenuAndToolButtonAndAReportNodeOpensItsRows()
         Click("mnuNganHangBaoCao")
         Assert.Same(frm, MdlSaleSoft.frmReportBank.MdiParent)
         Assert.Contains(MdlSaleSoft.frmReportBank, frm.MdiChildren)
         MdlSaleSoft.frmReportBank.Close()
+        fx.ChungTu("ZB-HD1", "HDBL", Today, dPsCo:=120000)
+        fx.ChungTu("ZB-HD2", "HDBB", Today, dPsCo:=80000)
         Click("tlsBaoCao")
-        Assert.Contains(MdlSaleSoft.frmReportBank, frm.MdiChildren)
-        MdlSaleSoft.frmReportBank.Close()
+        Dim rb As BC_NganHangBaoCao = MdlSaleSoft.frmReportBank
+        Try
+            Assert.Contains(rb, frm.MdiChildren)
+            ' frmMain is not shown here: the bank moves to a shown main window to see its tree.
+            rb.MdiParent = fx.Show(New Form With {.IsMdiContainer = True})
+            rb.Show()
+            Application.DoEvents()
+            Assert.True(rb.tvwMain.Visible)
+            Assert.True(rb.SplitContainer1.Panel2.Width >= 200, "tree panel " & rb.SplitContainer1.Panel2.Width)
+            Assert.Equal(New String() {"Báo cáo bán hàng", "Báo cáo quỹ"}, rb.tvwMain.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+            ' A group node opens nothing; a report node opens its viewer, whose "Xem" shows the report's rows.
+            rb.tvwMain.SelectedNode = rb.tvwMain.Nodes(0)
+            Assert.Empty(rb.SplitContainer1.Panel1.Controls.OfType(Of Vtsoft.vtsRB_View)())
+            rb.tvwMain.SelectedNode = rb.tvwMain.Nodes(0).Nodes("KBC_DoanhThuChungTu")
+            Dim v As Vtsoft.vtsRB_View = rb.SplitContainer1.Panel1.Controls.OfType(Of Vtsoft.vtsRB_View)().Single()
+            Dim btn As Control = v.Controls(1).Controls.Cast(Of Control)().First(Function(c) c.Text = "Xem")
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(btn, New Object() {EventArgs.Empty})
+            Dim dt As DataTable = CType(v.Controls.OfType(Of DataGridView)().Single().DataSource, DataTable)
+            Assert.True(dt IsNot Nothing AndAlso dt.Rows.Count = 2, Messages())
+            Assert.Equal("ZB-HD1", dt.Rows(0)("Chung_Tu"))
+        Finally
+            rb.Close()
+        End Try
     End Sub
 
     <Fact>

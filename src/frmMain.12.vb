@@ -294,8 +294,9 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Changes the code of one entry of catalogue sBiDanh (HT_DanhMuc), or merges it into another
     ''' entry (bGop), in the catalogue table and in every table holding the code in the column named
-    ''' after the table (DM_HangHoa → HangHoa) through M_VtSoft.Update_MaChungTuMoi; a merge then
-    ''' deletes the old entry. For administrators only.
+    ''' after the table (DM_HangHoa → HangHoa; items also in BG_KhuyenMai.HangKhuyenMai) through
+    ''' M_VtSoft.Update_MaChungTuMoi; a merge then deletes the old entry and the rows left on its code.
+    ''' For administrators only.
     ''' </summary>
     Private Sub DoiMa_DanhMuc(ByVal sBiDanh As String, ByVal bGop As Boolean)
         Try
@@ -322,7 +323,16 @@ Partial Public Class frmMain
                 If GetTable_ThamSo("SELECT [" & sKhoa & "] FROM [" & sBang & "] WHERE [" & sKhoa & "]=@p0", sMoi).Rows.Count > 0 Then vt.Msg("Mã " & vt.Squarebracket(sMoi) & " đã tồn tại !", 1) : Exit Sub
                 ExcuteSQL_ThamSo("UPDATE [" & sBang & "] SET [" & sKhoa & "]=@p1 WHERE [" & sKhoa & "]=@p0", sCu, sMoi)
             End If
-            M_VtSoft.Update_MaChungTuMoi(sMoi, sCu, sTruong)
+            ' The columns holding the code: the one named after the table, and for items a promotion's gift item.
+            Dim arrTruong() As String = IIf(UCase(sBang) = "DM_HANGHOA", New String() {sTruong, "HangKhuyenMai"}, New String() {sTruong})
+            For Each s As String In arrTruong
+                M_VtSoft.Update_MaChungTuMoi(sMoi, sCu, s)
+                If Not bGop Then Continue For
+                ' Rows the update could not move (the target already has their key) go, in the update's tables.
+                For Each r As DataRow In GetTable_ThamSo("SELECT Table_Name FROM INFORMATION_SCHEMA.Columns WHERE TABLE_NAME<>'SoCai' AND Column_Name=@p0", s).Rows
+                    ExcuteSQL_ThamSo("DELETE FROM [" & r("Table_Name").ToString & "] WHERE [" & s & "]=@p0", sCu)
+                Next
+            Next
             vt.Save_TranLog("HT_TranLog", IIf(bGop, "GopMa", "DoiMa"), IIf(bGop, "Gộp mã ", "Đổi mã ") & sBiDanh, sCu & " -> " & sMoi)
             vt.Msg("Đã " & IIf(bGop, "gộp ", "đổi ") & vt.Squarebracket(sCu) & " sang " & vt.Squarebracket(sMoi), MsgBoxStyle.Information)
         Catch ex As Exception

@@ -405,35 +405,67 @@ Public Class JobTests
         LastTab("QL Thẻ", "usQLThe")
     End Sub
 
-    ''' <summary>The index of code sMa in DM_HangHoa ordered as the catalogue lists it (by Ma).</summary>
-    Private Function RowOf(ByVal sMa As String) As Integer
-        Dim dt As DataTable = Start.vt.GetTable(fx.Conn, "SELECT Ma FROM DM_HangHoa ORDER BY Ma", "")
+    ''' <summary>The index of code sMa in catalogue table sBang listed as the catalogue lists it (ordered by sSapXep), less code sBo.</summary>
+    Private Function RowOf(ByVal sMa As String, Optional ByVal sBang As String = "DM_HangHoa", Optional ByVal sSapXep As String = "Ma", Optional ByVal sBo As String = "") As Integer
+        Dim dt As DataTable = fx.Table("SELECT Ma FROM " & sBang & " WHERE Ma<>@p0 ORDER BY " & sSapXep, sBo)
         For i As Integer = 0 To dt.Rows.Count - 1
             If dt.Rows(i)("Ma").ToString = sMa Then Return i
         Next
         Return -1
     End Function
 
+    ''' <summary>The rows of every table that hold code sMa in a column named sTruong.</summary>
+    Private Function RowsOn(ByVal sMa As String, ByVal sTruong As String) As Integer
+        Dim iRows As Integer = 0
+        For Each r As DataRow In fx.Table("SELECT Table_Name FROM INFORMATION_SCHEMA.Columns WHERE Column_Name=@p0", sTruong).Rows
+            iRows += CInt(fx.Value("SELECT COUNT(*) FROM [" & r(0).ToString & "] WHERE [" & sTruong & "]=@p0", sMa))
+        Next
+        Return iRows
+    End Function
+
     <Fact>
-    Public Sub ItemCodeChangeAndCatalogueMergeReachEveryTable()
+    Public Sub CodeChangeAndMergeReachEveryTableAndMergeLeavesNothingOnTheOldCode()
         fx.Exec("INSERT INTO DM_HangHoa (Ma,Ten) VALUES ('ZJ-CU','Cũ')")
         fx.Exec("INSERT INTO DM_HangHoa (Ma,Ten) VALUES ('ZJ-GOP','Gộp')")
         fx.Exec("INSERT INTO SoCai_Detail (Chung_Tu,HangHoa,So_Luong) VALUES ('ZJ-CT1','ZJ-CU',1)")
+        fx.Exec("INSERT INTO BG_KhuyenMai (HangHoa,HangKhuyenMai,So_Luong) VALUES ('ZJ-LK','ZJ-CU',1)")
+        fx.Exec("INSERT INTO DM_KhachHang_DonGia (KhachHang,HangHoa,DonGia) VALUES ('ZJ-KH','ZJ-CU',1000)")
+        fx.Exec("INSERT INTO DM_KhachHang_DonGia (KhachHang,HangHoa,DonGia) VALUES ('ZJ-KH','ZJ-GOP',2000)")
         Vtsoft.VtS.TestAnswers.Enqueue(RowOf("ZJ-CU"))
         Vtsoft.VtS.TestAnswers.Enqueue("ZJ-MOI")
         Click("mnuTI_DoiMaHang")
         Assert.Equal(1, CInt(fx.Value("SELECT COUNT(*) FROM DM_HangHoa WHERE Ma='ZJ-MOI'")))
         Assert.Equal("ZJ-MOI", fx.Value("SELECT HangHoa FROM SoCai_Detail WHERE Chung_Tu='ZJ-CT1'"))
+        Assert.Equal("ZJ-MOI", fx.Value("SELECT HangKhuyenMai FROM BG_KhuyenMai WHERE HangHoa='ZJ-LK'"))
+        Assert.Equal(0, RowsOn("ZJ-CU", "HangHoa") + RowsOn("ZJ-CU", "HangKhuyenMai"))
 
-        ' Merge ZJ-MOI into ZJ-GOP, through the catalogue named by its alias.
+        ' Merge ZJ-MOI into ZJ-GOP, through the catalogue named by its alias: the customer price of ZJ-GOP stands.
         Vtsoft.VtS.TestAnswers.Enqueue("DM_HangHoa")
         Vtsoft.VtS.TestAnswers.Enqueue(RowOf("ZJ-MOI"))
-        Dim dt As DataTable = Start.vt.GetTable(fx.Conn, "SELECT Ma FROM DM_HangHoa WHERE Ma<>'ZJ-MOI' ORDER BY Ma", "")
-        Vtsoft.VtS.TestAnswers.Enqueue(dt.Rows.IndexOf(dt.Select("Ma='ZJ-GOP'")(0)))
+        Vtsoft.VtS.TestAnswers.Enqueue(RowOf("ZJ-GOP", sBo:="ZJ-MOI"))
         Vtsoft.VtS.TestAnswers.Enqueue(MsgBoxResult.Yes)
         Click("mnuTI_GopDanhMuc")
         Assert.Equal(0, CInt(fx.Value("SELECT COUNT(*) FROM DM_HangHoa WHERE Ma='ZJ-MOI'")))
         Assert.Equal("ZJ-GOP", fx.Value("SELECT HangHoa FROM SoCai_Detail WHERE Chung_Tu='ZJ-CT1'"))
+        Assert.Equal("ZJ-GOP", fx.Value("SELECT HangKhuyenMai FROM BG_KhuyenMai WHERE HangHoa='ZJ-LK'"))
+        Assert.Equal(2000.0, CDbl(fx.Value("SELECT DonGia FROM DM_KhachHang_DonGia WHERE KhachHang='ZJ-KH'")))
+        Assert.Equal(0, RowsOn("ZJ-MOI", "HangHoa") + RowsOn("ZJ-MOI", "HangKhuyenMai"))
+
+        ' Two positions with a bonus on the same item group: the target keeps its own.
+        fx.Exec("INSERT INTO DM_ChucVu (Ma,Ten,ViTri) VALUES ('ZJ-0001','Cũ',1)")
+        fx.Exec("INSERT INTO DM_ChucVu (Ma,Ten,ViTri) VALUES ('ZJ-NVBH','Bán hàng',2)")
+        fx.Exec("INSERT INTO DM_ChucVu_MucThuong (ChucVu,LoaiHang,MucThuong) VALUES ('ZJ-0001','A',1)")
+        fx.Exec("INSERT INTO DM_ChucVu_MucThuong (ChucVu,LoaiHang,MucThuong) VALUES ('ZJ-NVBH','A',2)")
+        fx.Exec("INSERT INTO DM_NhanVien (Ma,Ten,ChucVu) VALUES ('ZJ-NV','Nhân viên','ZJ-0001')")
+        Vtsoft.VtS.TestAnswers.Enqueue("DM_ChucVu")
+        Vtsoft.VtS.TestAnswers.Enqueue(RowOf("ZJ-0001", "DM_ChucVu", "ViTri"))
+        Vtsoft.VtS.TestAnswers.Enqueue(RowOf("ZJ-NVBH", "DM_ChucVu", "ViTri", "ZJ-0001"))
+        Vtsoft.VtS.TestAnswers.Enqueue(MsgBoxResult.Yes)
+        Click("mnuTI_GopDanhMuc")
+        Assert.Equal(0, CInt(fx.Value("SELECT COUNT(*) FROM DM_ChucVu WHERE Ma='ZJ-0001'")))
+        Assert.Equal(0, RowsOn("ZJ-0001", "ChucVu"))
+        Assert.Equal(2.0, CDbl(fx.Value("SELECT MucThuong FROM DM_ChucVu_MucThuong WHERE ChucVu='ZJ-NVBH' AND LoaiHang='A'")))
+        Assert.Equal("ZJ-NVBH", fx.Value("SELECT ChucVu FROM DM_NhanVien WHERE Ma='ZJ-NV'"))
     End Sub
 
     <Fact>

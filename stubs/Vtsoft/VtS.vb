@@ -819,13 +819,13 @@ Namespace Vtsoft
                 frm.Text = title
                 frm.StartPosition = FormStartPosition.CenterScreen
                 frm.ClientSize = New Size(700, 450)
-                Dim txt As New TextBox With {.Multiline = True, .ScrollBars = ScrollBars.Both, .WordWrap = False, .Text = NullToString(sql),
-                                             .Font = New Font(FontFamily.GenericMonospace, 9), .Dock = DockStyle.Fill, .ReadOnly = Not flag}
+                Dim txt As New TextBox With {.Multiline = True, .AcceptsReturn = True, .ScrollBars = ScrollBars.Both, .WordWrap = False, .Text = NullToString(sql),
+                                             .Dock = DockStyle.Fill, .ReadOnly = Not flag}
                 Dim pnl As New Panel With {.Dock = DockStyle.Bottom, .Height = 40}
                 Dim cmdOK As New Button With {.Text = If(Rong(okText), "Đồng ý", okText), .DialogResult = DialogResult.OK, .Size = New Size(90, 28), .Location = New Point(500, 6), .Anchor = AnchorStyles.Right Or AnchorStyles.Top}
                 Dim cmdCancel As New Button With {.Text = "Bỏ qua", .DialogResult = DialogResult.Cancel, .Size = New Size(90, 28), .Location = New Point(600, 6), .Anchor = AnchorStyles.Right Or AnchorStyles.Top}
-                pnl.Controls.AddRange(New Control() {cmdOK, cmdCancel})
                 frm.Controls.Add(txt) : frm.Controls.Add(pnl)
+                pnl.Controls.AddRange(New Control() {cmdOK, cmdCancel})
                 frm.CancelButton = cmdCancel
                 If frm.ShowDialog() <> DialogResult.OK Then Return ""
                 Return txt.Text

@@ -369,8 +369,8 @@ Namespace Vtsoft
                         Dim ctl As Control = f.dicO(sPair.Substring(0, i).Trim())
                         If TypeOf ctl Is ComboBox Then ctl.Tag = sPair.Substring(i + 1) Else ctl.Text = sPair.Substring(i + 1)
                     Next
-                    f.Ghi()
-                    Return True
+                    f.cmdOK_Click(Nothing, Nothing)
+                    Return f.DialogResult = DialogResult.OK
                 End If
                 Return f.ShowDialog(owner.FindForm()) = DialogResult.OK
             End Using
@@ -407,6 +407,8 @@ Namespace Vtsoft
 
         Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdOK.Click
             Try
+                ' A new entry needs its key: edit and delete find the row by it.
+                If sKeyValue Is Nothing AndAlso dicO.ContainsKey(sKey) AndAlso dicO(sKey).Text.Trim() = "" Then CtlData.Msg("Bạn chưa nhập mã!") : Exit Sub
                 Ghi()
                 DialogResult = DialogResult.OK
             Catch ex As Exception

@@ -188,6 +188,11 @@ Public Class JobTests
         Click("mnuDanhMuc")
         Dim us As Vtsoft.usDanhMuc = CType(LastTab("Định nghĩa danh mục", "usDanhMuc"), Vtsoft.usDanhMuc)
         Assert.Contains(CType(us.grd.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) CStr(r("BiDanh")) = "DM_HangHoa")
+        ' A new entry without its code (the key) is refused by the edit dialog and writes nothing.
+        fx.Answer("TenHienThi=Không mã")
+        us.Addnew_Record()
+        Assert.Contains("Bạn chưa nhập mã", Messages())
+        Assert.Equal(0, CInt(fx.Value("SELECT COUNT(*) FROM HT_DanhMuc WHERE TenHienThi=@p0", "Không mã")))
         Click("mnuHT_ChungTu")
         us = CType(LastTab("Cấu hình chứng từ", "usDanhMuc"), Vtsoft.usDanhMuc)
         Assert.Contains(CType(us.grd.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) CStr(r("LoaiCT")) = "CDKT")

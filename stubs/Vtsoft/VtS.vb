@@ -860,17 +860,20 @@ Namespace Vtsoft
 #Region "Forms"
         ''' <summary>Hosts a control in a new window with the given caption and bounds; modal when asked.</summary>
         Public Sub ShowForm(ByVal content As Control, ByVal caption As String, ByVal modal As Boolean, ByVal top As Integer, ByVal left As Integer, ByVal height As Integer, ByVal width As Integer)
-            Dim frm As New Form()
+            ' The screen sits in a panel on a form named frmShowForm: a screen closes its window through Parent.Parent.
+            Dim frm As New Form() With {.Name = "frmShowForm"}
+            Dim pnl As New Panel With {.Dock = DockStyle.Fill}
             frm.Text = caption
             frm.StartPosition = FormStartPosition.Manual
             frm.Bounds = New Rectangle(left, top, Math.Max(width, 200), Math.Max(height, 150))
             frm.KeyPreview = True
             content.Dock = DockStyle.Fill
-            frm.Controls.Add(content)
+            pnl.Controls.Add(content)
+            frm.Controls.Add(pnl)
             If modal Then
                 frm.ShowDialog()
                 ' The caller reads the control's results afterwards, so it outlives its window.
-                frm.Controls.Remove(content)
+                pnl.Controls.Remove(content)
                 frm.Dispose()
             Else
                 frm.Show()

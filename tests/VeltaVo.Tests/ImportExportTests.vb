@@ -1,5 +1,5 @@
-' Excel in and out: usNhapExcel imports a marketplace workbook into SoCai_TMDT (choose file, load, pair columns,
-' run), and TraCuu_PhieuDatHang exports its order list to a workbook that is read back.
+' Excel in and out: usNhapExcel, opened from the marketplace screen, imports a marketplace workbook into SoCai_TMDT (choose file,
+' load, pair columns, run, close), and TraCuu_PhieuDatHang exports its order list to a workbook that is read back.
 Imports Microsoft.Office.Interop.Excel
 
 Public Class ImportExportTests
@@ -36,9 +36,14 @@ Public Class ImportExportTests
     <Fact>
     Public Sub NhapExcelWritesOrdersSavesThePairingAndUpdatesKnownLines()
         Const sCols As String = "MaDonHang,TenHang,MauSac,NgayGui,GiaBan,SoLuong,Phi_GiaoDich"
-        Dim us As New usNhapExcel With {.SanTMDT = "SHOPEE", .TinhTrangNhap = "0"}
-        db.Show(us)
-        us.Init_Control(db.Conn)
+        ' Opened by the marketplace screen's first import button, in vt.ShowForm's window.
+        Dim ql As New usQL_TMDT
+        db.Show(ql)
+        ql.Init_Control(db.Conn, 1)
+        ql.cboTMDT.Value = "SHOPEE"
+        ql.btnChuanBiHang.PerformClick()
+        Dim frmHost As Form = System.Windows.Forms.Application.OpenForms("frmShowForm")
+        Dim us As usNhapExcel = CType(frmHost.Controls(0).Controls(0), usNhapExcel)
         Import(us, Workbook(sCols,
             New Object() {"O1", "Áo", "Đỏ", "2024-05-06 10:00", 50000.0, 3.0, 5000.0},
             New Object() {"O1", "Quần", "Xanh", "2024-05-06 10:00", 80000.0, 1.0, 5000.0},
@@ -61,6 +66,10 @@ Public Class ImportExportTests
         Assert.DoesNotContain("lỗi", db.Messages)
         Assert.Equal(3, CInt(db.Value("SELECT COUNT(*) FROM SoCai_TMDT")))
         Assert.Equal(50000.0, CDbl(db.Value("SELECT TienHang FROM SoCai_TMDT WHERE MaDonHang='O2'")))
+
+        ' "Trở về" closes the import window.
+        us.cmdClose.PerformClick()
+        Assert.True(frmHost.IsDisposed)
     End Sub
 
     <Fact>

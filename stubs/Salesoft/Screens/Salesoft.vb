@@ -51,7 +51,6 @@ Namespace Salesoft
     Public Class usChungTuLoi : Inherits StandardScreen : End Class
     Public Class usChungTuXoaSua : Inherits StandardScreen : End Class
     Public Class usChuongTrinhKhuyenMai : Inherits StandardScreen : End Class
-    Public Class usCongNo_NhanVien : Inherits StandardScreen : End Class
     Public Class usCongNo_NhanVien_KhachHang : Inherits StandardScreen : End Class
     Public Class usCongViec : Inherits StandardScreen : End Class
     Public Class usDanhSachNguoiDung : Inherits StandardScreen : End Class
@@ -78,11 +77,9 @@ Namespace Salesoft
     Public Class usInMaVach : Inherits StandardScreen : End Class
     Public Class usKeHoachMuaHang : Inherits StandardScreen : End Class
     Public Class usKetChuyen : Inherits StandardScreen : End Class
-    Public Class usKhachHang_CongNo : Inherits StandardScreen : End Class
     Public Class usKhachHang_CongNo_ChungTu : Inherits StandardScreen : End Class
     Public Class usKhachHang_Moi : Inherits StandardScreen : End Class
     Public Class usKhachHang_QuaHan : Inherits StandardScreen : End Class
-    Public Class usKhaiBaoNguoiDung : Inherits StandardScreen : End Class
     Public Class usKhauHao : Inherits StandardScreen : End Class
     Public Class usKhauTru : Inherits StandardScreen : End Class
     Public Class usKho_BaoCao_KiemKho : Inherits StandardScreen : End Class
@@ -104,7 +101,6 @@ Namespace Salesoft
     Public Class usLuongDoanhSo : Inherits StandardScreen : End Class
     Public Class usMain_TaiChinh : Inherits StandardScreen : End Class
     Public Class usMainMarketing : Inherits StandardScreen : End Class
-    Public Class usNhaCC_CongNo : Inherits StandardScreen : End Class
     Public Class usNhaCC_CongNo_ChungTu : Inherits StandardScreen : End Class
     Public Class usNhaCC_CongNo_HoaDon : Inherits StandardScreen : End Class
     Public Class usNhanKyGui : Inherits StandardScreen : End Class

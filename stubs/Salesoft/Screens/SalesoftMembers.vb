@@ -184,15 +184,6 @@ Namespace Salesoft
         End Sub
     End Class
 
-    ''' <summary>Purchase details (Set_Type after Init_Control).</summary>
-    Public Class usBC_ChiTietNhapKho
-        Inherits StandardScreen
-        Public Enum [Type]
-            MuaHang
-        End Enum
-        Public Set_Type As [Type]
-    End Class
-
     ''' <summary>Write-off slip (Set_LoaiPhieu).</summary>
     Public Class usPhieuHuyHang
         Inherits StandardScreen

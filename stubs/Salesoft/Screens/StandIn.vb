@@ -2,7 +2,7 @@
 ' for the maker's screens (Salesoft, QLBanLe, QLBaoHanh, QLHopDong, QLKMNhap, HRM, Website):
 ' a UserControl (ScreenStandIn, with one base per Init_Control form the callers use) and a Form
 ' (FormStandIn) that show which screen they stand for and every call they were given, plus the
-' lookup that opens a form of the program by its full name.
+' lookups that open a form or part of the program, or call one of its modules, by its full name.
 Imports System.Reflection
 Imports System.Text.RegularExpressions
 
@@ -39,16 +39,35 @@ Namespace Salesoft
         End Function
 
         ''' <summary>
-        ''' A new form of the program (the assembly that references this library) by its full name,
+        ''' A type of the program (the assembly that references this library) by its full name,
         ''' e.g. "VeltaVo.HT_HangHoa"; Nothing and a message when no loaded assembly has it.
         ''' </summary>
-        Friend Function MoFormChuongTrinh(ByVal sFullName As String) As Form
+        Private Function KieuChuongTrinh(ByVal sFullName As String) As Type
             For Each asm As [Assembly] In AppDomain.CurrentDomain.GetAssemblies()
                 Dim t As Type = asm.GetType(sFullName, False)
-                If t IsNot Nothing AndAlso GetType(Form).IsAssignableFrom(t) Then Return CType(Activator.CreateInstance(t), Form)
+                If t IsNot Nothing Then Return t
             Next
             MsgBox("Không tìm thấy " & sFullName, MsgBoxStyle.Exclamation)
             Return Nothing
+        End Function
+
+        ''' <summary>A new form of the program by its full name.</summary>
+        Friend Function MoFormChuongTrinh(ByVal sFullName As String) As Form
+            Return CType(MoPhanChuongTrinh(sFullName), Form)
+        End Function
+
+        ''' <summary>A new form or screen part of the program by its full name; Nothing when there is none.</summary>
+        Friend Function MoPhanChuongTrinh(ByVal sFullName As String) As Control
+            Dim t As Type = KieuChuongTrinh(sFullName)
+            If t Is Nothing OrElse Not GetType(Control).IsAssignableFrom(t) Then Return Nothing
+            Return CType(Activator.CreateInstance(t), Control)
+        End Function
+
+        ''' <summary>What a public member of one of the program's modules (e.g. "VeltaVo.MdlSaleSoft") returns for args.</summary>
+        Friend Function GoiChuongTrinh(ByVal sFullName As String, ByVal sMember As String, ByVal ParamArray args() As Object) As Object
+            Dim t As Type = KieuChuongTrinh(sFullName)
+            If t Is Nothing Then Return Nothing
+            Return t.InvokeMember(sMember, BindingFlags.InvokeMethod Or BindingFlags.Public Or BindingFlags.Static, Nothing, Nothing, args)
         End Function
     End Module
 

@@ -146,6 +146,130 @@ Public Class JobTests
         CloseForms(Of frmControler)()
     End Sub
 
+    ' The ledgers of the first commit in the report screens that host them: the code and November 2024 given, "Xem".
+    ''' <summary>
+    ''' The grid of the program's part after Xem in the report of menu item sItem for code sMa; bMuaHang: with the
+    ''' licence flag that shows the Mua hàng menu set.
+    ''' </summary>
+    Private Function XemBaoCao(ByVal sItem As String, ByVal sMa As String, Optional ByVal bMuaHang As Boolean = False) As DataGridView
+        Start.clsSys.bQLMuaHang = bMuaHang
+        Try
+            CloseForms(Of frmControler)()
+            Click(sItem)
+            Dim host As Control = OpenForms(Of frmControler)()(0).Panel1.Controls(0)
+            CType(host.Controls.Find("cboMa", True)(0), ComboBox).SelectedValue = sMa
+            CType(host.Controls.Find("dtpTuNgay", True)(0), DateTimePicker).Value = #11/1/2024#
+            CType(host.Controls.Find("dtpDenNgay", True)(0), DateTimePicker).Value = #11/30/2024#
+            CType(host.Controls.Find("cmdXem", True)(0), Button).PerformClick()
+            Return CType(host.Controls.Find("grd", True)(0), DataGridView)
+        Finally
+            Start.clsSys.bQLMuaHang = False
+        End Try
+    End Function
+
+    Private Shared Function So(ByVal grd As DataGridView, ByVal iRow As Integer, ByVal sCol As String) As Double
+        Return Start.vt.NullToNumber(grd.Rows(iRow).Cells(sCol).Value)
+    End Function
+
+    <Fact>
+    Public Sub CustomerDebtReportRunsTheLedgerFromTheDebtBeforeThePeriod()
+        fx.Exec("INSERT INTO DM_KhachHang (Ma,Ten,LaKhachHang) VALUES ('CN-K1',N'Khách 1',1)")
+        fx.ChungTu("CN-BB1", "HDBB", #10/1/2024#, dPsNo:=200, dPsCo:=1000, sKhachHang:="CN-K1")
+        fx.ChungTu("CN-PT1", "PhieuThu", #10/20/2024#, dPsNo:=300, sKhachHang:="CN-K1")
+        fx.Exec("INSERT INTO SoCai_PhieuThu (Chung_Tu,SoPhieu,ThanhToan) VALUES ('CN-PT1','CN-BB1',300)")
+        fx.ChungTu("CN-BB2", "HDBB", #11/5/2024#, dPsCo:=2000, sKhachHang:="CN-K1")
+        fx.ChungTu("CN-PT2", "PhieuThu", #11/10/2024#, dPsNo:=500, sKhachHang:="CN-K1")
+        fx.ChungTu("CN-BB3", "HDBB", #11/6/2024#, dPsCo:=700, sKhachHang:="CN-K2")
+        Dim grd As DataGridView = XemBaoCao("mnuKhachHang_CongNo", "CN-K1")
+        Assert.True(grd.Rows.Count = 2, Messages())
+        Assert.Equal(500.0, So(grd, 0, "DauKy"))
+        Assert.Equal(2500.0, So(grd, 0, "CuoiKy"))
+        Assert.Equal(2000.0, So(grd, 1, "CuoiKy"))
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeDebtReportRunsTheLedgerOfTheEmployeesDocuments()
+        fx.Exec("INSERT INTO DM_NhanVien (Ma,Ten) VALUES ('CN-NV1',N'Nhân viên 1')")
+        fx.ChungTu("NV-BB1", "HDBB", #10/3/2024#, dPsCo:=400, sKhachHang:="NV-K")
+        fx.ChungTu("NV-BB2", "HDBB", #11/3/2024#, dPsCo:=600, sKhachHang:="NV-K")
+        fx.ChungTu("NV-BB3", "HDBB", #11/4/2024#, dPsCo:=900, sKhachHang:="NV-K")
+        fx.Exec("UPDATE SoCai SET NhanVien='CN-NV1' WHERE Chung_Tu IN ('NV-BB1','NV-BB2')")
+        Dim grd As DataGridView = XemBaoCao("mnuNhanVien_CongNo", "CN-NV1")
+        Assert.True(grd.Rows.Count = 1, Messages())
+        Assert.Equal(1000.0, So(grd, 0, "CuoiKy"))
+    End Sub
+
+    <Fact>
+    Public Sub SupplierDebtReportRunsTheLedgerFromTheDebtBeforeThePeriod()
+        fx.Exec("INSERT INTO DM_KhachHang (Ma,Ten,LaNhaCungCap) VALUES ('CN-NCC1',N'Nhà cung cấp 1',1)")
+        fx.ChungTu("NC-MH1", "HDMH", #10/2/2024#, dPsNo:=800, sKhachHang:="CN-NCC1")
+        fx.ChungTu("NC-PC1", "PhieuChi", #10/15/2024#, dPsCo:=300, sKhachHang:="CN-NCC1")
+        fx.Exec("INSERT INTO SoCai_PhieuThu (Chung_Tu,SoPhieu,ThanhToan) VALUES ('NC-PC1','NC-MH1',300)")
+        fx.ChungTu("NC-MH2", "HDMH", #11/2/2024#, dPsNo:=1000, sKhachHang:="CN-NCC1")
+        fx.ChungTu("NC-TL1", "HDXTL", #11/3/2024#, dPsCo:=100, sKhachHang:="CN-NCC1")
+        Dim grd As DataGridView = XemBaoCao("mnuNhaCC_CongNo", "CN-NCC1", True)
+        Assert.True(grd.Rows.Count = 2, Messages())
+        Assert.Equal(500.0, So(grd, 0, "DauKy"))
+        Assert.Equal(1400.0, So(grd, 1, "CuoiKy"))
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseDetailReportListsThePeriodsPurchaseAndReturnLines()
+        fx.Exec("INSERT INTO DM_HangHoa (Ma,Ten) VALUES ('MH-H1',N'Hàng mua')")
+        fx.Exec("INSERT INTO DM_KhachHang (Ma,Ten,LaNhaCungCap) VALUES ('MH-NCC',N'Nhà cung cấp 2',1)")
+        fx.ChungTu("MH-0", "HDMH", #10/2/2024#, sKhachHang:="MH-NCC", sHangHoa:="MH-H1", dSoLuong:=9)
+        fx.ChungTu("MH-1", "HDMH", #11/2/2024#, sKhachHang:="MH-NCC", sHangHoa:="MH-H1", dSoLuong:=5)
+        fx.ChungTu("MH-TL", "HDXTL", #11/3/2024#, sKhachHang:="MH-NCC", sHangHoa:="MH-H1", dSoLuong:=1)
+        fx.Exec("UPDATE SoCai_Detail SET DonGia=20,ThanhTien=20*So_Luong WHERE HangHoa='MH-H1'")
+        Dim grd As DataGridView = XemBaoCao("mnuMuaHang_ChiTiet_NhapKho", "MH-NCC", True)
+        Assert.True(grd.Rows.Count = 2, Messages())
+        Assert.Equal(100.0, So(grd, 0, "ThanhTien"))
+        Assert.Equal(20.0, So(grd, 1, "TT_TraLai"))
+    End Sub
+
+    <Fact>
+    Public Sub UserDeclarationSavesTheUsersCustomerGroupsAndCatalogueFieldRights()
+        fx.Exec("INSERT INTO HT_Users (Key1,TenDangNhap,Ten) VALUES (5,N'thu',N'Người thử')")
+        fx.Exec("INSERT INTO DM_NhomKH (Ma,Ten,STT,QuyenXem) VALUES ('NK1',N'Nhóm 1',1,',1,')")
+        fx.Exec("INSERT INTO DM_NhomKH (Ma,Ten,STT,QuyenXem) VALUES ('NK2',N'Nhóm 2',2,',5,')")
+        Click("mnuKhaiBaoNguoiDung")
+        Dim us As Control = LastTab("Khai báo người dùng", "usKhaiBaoNguoiDung")
+        CType(us.Controls.Find("cboNguoiDung", True)(0), ComboBox).SelectedValue = 5
+        Dim view As DevExpress.XtraGrid.Views.Grid.GridView = CType(us.Controls.Find("usQuyenNhomKhachHang", True)(0), usQuyenNhomKhachHang).grdView
+        Assert.Equal(False, view.GetRowCellValue(TestDb.RowOf(view, "Ma", "NK1"), "QuyenXem"))
+        Assert.Equal(True, view.GetRowCellValue(TestDb.RowOf(view, "Ma", "NK2"), "QuyenXem"))
+        view.SetRowCellValue(TestDb.RowOf(view, "Ma", "NK1"), "QuyenXem", True)
+        Nhan(us, "cmdLuu")
+        Assert.Equal(",1,5,", fx.Value("SELECT QuyenXem FROM DM_NhomKH WHERE Ma='NK1'"))
+
+        ' The field rights of the item catalogue for the same user, in the program's dialog.
+        CType(us.Controls.Find("cboDanhMuc", True)(0), ComboBox).SelectedValue = "DM_HangHoa"
+        Dim tmr As New Timer With {.Interval = 200}
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms
+                                     Dim frmQuyen As Us_PhanQuyenDanhMuc = TryCast(f, Us_PhanQuyenDanhMuc)
+                                     If frmQuyen Is Nothing OrElse Not frmQuyen.Visible Then Continue For
+                                     tmr.Stop()
+                                     frmQuyen.grdDanhMuc.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Truong").Value) = "Ma").Cells("CamQuyenXem").Value = True
+                                     frmQuyen.cmdSave.PerformClick()
+                                     frmQuyen.Close()
+                                     Exit For
+                                 Next
+                             End Sub
+        tmr.Start()
+        Try
+            Nhan(us, "cmdDanhMuc")
+        Finally
+            tmr.Dispose()
+        End Try
+        Assert.Equal(",5,", fx.Value("SELECT CamQuyenXem FROM HT_DanhMuc_ChiTiet WHERE BiDanh='DM_HangHoa' AND Truong='Ma'"))
+    End Sub
+
+    ''' <summary>The click of button sNut of a screen in a tab (PerformClick needs a shown window).</summary>
+    Private Shared Sub Nhan(ByVal us As Control, ByVal sNut As String)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(us.Controls.Find(sNut, True)(0), New Object() {EventArgs.Empty})
+    End Sub
+
     ' Jobs whose code had no menu item: the item frmMain's designer now places opens them in a tab.
     <Theory>
     <InlineData("mnuDM_LoaiTS", "Danh mục loại hình tài sản", "usDM_LoaiHinhTS")>

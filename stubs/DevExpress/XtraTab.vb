@@ -12,7 +12,7 @@ Namespace DevExpress.XtraTab
 
         Private bPageVisible As Boolean = True
         Friend oTabControl As XtraTabControl
-        Friend WithEvents pnlHeader As New Panel
+        Friend WithEvents pnlHeader As New FlowLayoutPanel
         Friend WithEvents lblCaption As New Label
         Friend WithEvents lblClose As New Label
 
@@ -25,18 +25,16 @@ Namespace DevExpress.XtraTab
             lblClose.Name = "lblClose"
             lblCaption.AutoSize = True
             lblCaption.Padding = New Padding(6, 4, 2, 4)
-            lblCaption.Dock = DockStyle.Left
             lblClose.Text = "×"
             lblClose.AutoSize = True
             lblClose.Padding = New Padding(2, 4, 4, 4)
-            lblClose.Dock = DockStyle.Left
             lblClose.Cursor = Cursors.Hand
             pnlHeader.AutoSize = True
             pnlHeader.AutoSizeMode = AutoSizeMode.GrowAndShrink
             pnlHeader.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
             pnlHeader.Margin = New Padding(0, 0, 2, 0)
-            pnlHeader.Controls.Add(lblClose)
             pnlHeader.Controls.Add(lblCaption)
+            pnlHeader.Controls.Add(lblClose)
         End Sub
 
         <Browsable(True), EditorBrowsable(EditorBrowsableState.Always)>
@@ -189,7 +187,21 @@ Namespace DevExpress.XtraTab
                 p.Visible = (p Is oSelected)
             Next
             If oSelected IsNot Nothing Then oSelected.BringToFront()
+            BringToFront()
             UpdateHeaders()
+        End Sub
+
+        Protected Overrides Sub OnParentChanged(ByVal e As EventArgs)
+            MyBase.OnParentChanged(e)
+            If Parent IsNot Nothing Then AddHandler Parent.ControlAdded, AddressOf Parent_ControlAdded
+        End Sub
+
+        ''' <summary>A form shown in the MDI area beside this control comes above the pages; the pages come to the front
+        ''' again with the next selected page or when such a form closes.</summary>
+        Private Sub Parent_ControlAdded(ByVal sender As Object, ByVal e As ControlEventArgs)
+            If Not TypeOf e.Control Is MdiClient Then Return
+            AddHandler e.Control.ControlAdded, Sub() e.Control.BringToFront()
+            AddHandler e.Control.ControlRemoved, Sub() BringToFront()
         End Sub
 
         Private Sub UpdateHeaders()

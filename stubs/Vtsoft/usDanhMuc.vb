@@ -175,6 +175,12 @@ Namespace Vtsoft
             If e.KeyCode = Keys.Escape Then RaiseEvent CloseForm()
             If Not e.Handled Then OnKeyDown(e)
         End Sub
+
+        ''' <summary>Closing the catalogue closes the tab page that holds it, as the page's close button does.</summary>
+        Private Sub usDanhMuc_CloseForm() Handles Me.CloseForm
+            Dim page As DevExpress.XtraTab.XtraTabPage = TryCast(Parent, DevExpress.XtraTab.XtraTabPage)
+            If page IsNot Nothing AndAlso page.oTabControl IsNot Nothing Then page.oTabControl.RaiseCloseButtonClick(page)
+        End Sub
 #End Region
 
 #Region "Column widths (HT_Registry key usDanhMuc.<alias>.Cot)"

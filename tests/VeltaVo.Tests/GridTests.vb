@@ -1,6 +1,6 @@
 ' Screens on the grid control: usChuyenHang (items for the web, its checkbox column writes DM_HangHoa.UploadWeb) and
 ' BH_TongHop_CuaHang (ledger totals by store and group, the entries of the clicked total below); the main window's
-' tabs (AddNewTab and the page close button).
+' tabs (AddNewTab, a page's caption and its close button).
 Public Class GridTests
     Implements IClassFixture(Of TestDb)
     Private ReadOnly db As TestDb
@@ -59,19 +59,35 @@ Public Class GridTests
         Assert.Equal(New String() {"G-BL1", "G-BL2"}, lst.ToArray())
     End Sub
 
+    ''' <summary>A click where the page's caption or close button shows: the control found there in the tab strip gets it.</summary>
+    Private Shared Sub ClickTabHeader(ByVal tab As DevExpress.XtraTab.XtraTabControl, ByVal sCaption As String, ByVal sPart As String)
+        Dim lbl As Control = tab.Controls.Find(sPart, True).First(Function(c) c.Parent.Controls("lblCaption").Text = sCaption)
+        Dim pt As New Point(lbl.Width \ 2, lbl.Height \ 2)
+        For Each c As Control In {lbl, lbl.Parent, lbl.Parent.Parent}
+            pt.Offset(c.Location)
+        Next
+        Dim hit As Control = tab
+        Do While hit.GetChildAtPoint(pt) IsNot Nothing
+            hit = hit.GetChildAtPoint(pt)
+            pt.Offset(-hit.Left, -hit.Top)
+        Loop
+        Assert.Same(lbl, hit)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(hit, New Object() {EventArgs.Empty})
+    End Sub
+
     <Fact>
-    Public Sub MainWindowAddsScreensInTabsAndTheCloseButtonRemovesThem()
+    Public Sub MainWindowTabCaptionSelectsItsPageAndItsCloseButtonRemovesIt()
         Dim f As New frmMain
         Try
             f.AddNewTab(f.tab, New Label, "Trang A")
             f.AddNewTab(f.tab, New Label, "Trang B")
-            Assert.Equal(2, f.tab.TabPages.Count)
             Assert.Equal("Trang B", f.tab.SelectedTabPage.Text)
-            For Each sCaption As String In {"Trang A", "Trang B"}
-                Dim lbl As Control = f.tab.Controls.Find("lblClose", True).First(Function(c) c.Parent.Controls("lblCaption").Text = sCaption)
-                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lbl, New Object() {EventArgs.Empty})
-                Assert.Equal("", db.Messages)
-            Next
+            ClickTabHeader(f.tab, "Trang A", "lblCaption")
+            Assert.Equal("Trang A", f.tab.SelectedTabPage.Text)
+            ClickTabHeader(f.tab, "Trang A", "lblClose")
+            Assert.Equal("Trang B", f.tab.TabPages.Cast(Of Control).Single().Text)
+            ClickTabHeader(f.tab, "Trang B", "lblClose")
+            Assert.Equal("", db.Messages)
             Assert.Equal(0, f.tab.TabPages.Count)
             f.AddNewTab(f.tab, New Label, "Trang C")
             Assert.Equal("Trang C", f.tab.TabPages(0).Text)

@@ -97,6 +97,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Friend lblCaption As New Label
         Friend WithEvents pnlBands As New Panel
         Private bSync As Boolean
+        Private bCellDown As Boolean
 
         Public Sub New()
             MyBase.New()
@@ -321,6 +322,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private Sub dgv_CellMouseDown(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles dgv.CellMouseDown
             ' The clicked cell becomes the focused cell before Click/DoubleClick/RowClick are raised.
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+            bCellDown = True
             SetFocusFromDisplay(e.RowIndex, TryCast(dgv.Columns(e.ColumnIndex).Tag, GridColumn))
         End Sub
 
@@ -330,8 +332,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
             RaiseEvent RowClick(Me, New RowClickEventArgs())
         End Sub
 
+        ''' <summary>Only a click on a cell is the view's Click: FocusedColumn is then the clicked cell's column.</summary>
         Private Sub dgv_Click(ByVal sender As Object, ByVal e As EventArgs) Handles dgv.Click
-            RaiseClick(e)
+            If bCellDown Then RaiseClick(e)
         End Sub
 
         Private Sub dgv_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles dgv.DoubleClick
@@ -339,6 +342,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
 
         Private Sub dgv_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles dgv.MouseDown
+            bCellDown = False
             If oGrid IsNot Nothing Then oGrid.RaiseChildMouseDown(dgv, e)
         End Sub
 

@@ -306,6 +306,30 @@ Public Class JobTests
         LastTab(sCaption, sType)
     End Sub
 
+    ' Tiện ích → Duyệt chứng từ: a voucher whose approval is declined stays, and a click on the grid outside any cell
+    ' afterwards opens nothing; approving through the link cell writes TinhTrang and takes the row off the grid at once.
+    <Fact>
+    Public Sub ApprovedVoucherLeavesTheGridAndOnlyItsLinkCellApproves()
+        fx.ChungTu("DY-1", "HDBB", Today, dPsCo:=100)
+        fx.ChungTu("DY-2", "HDBB", Today, dPsCo:=200)
+        Click("mnuDuyetChungTu")
+        Dim us As usDuyetChungTu = CType(LastTab("Duyệt chứng từ", "usDuyetChungTu"), usDuyetChungTu)
+        Dim dgv As DataGridView = us.grd.Controls.OfType(Of DataGridView)().First()
+        Dim i As Integer = TestDb.RowOf(us.grdView, "Chung_Tu", "DY-1"), iRows As Integer = dgv.Rows.Count
+        fx.Answer(MsgBoxResult.No)
+        TestDb.Click(us.grd, i, us.colDuyet)
+        For Each sOn As String In {"OnMouseDown", "OnClick"}
+            GetType(Control).GetMethod(sOn, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(dgv, New Object() {If(sOn = "OnClick", EventArgs.Empty, CObj(New MouseEventArgs(MouseButtons.Left, 1, 5, dgv.Height - 5, 0)))})
+        Next
+        Assert.True(IsDBNull(fx.Value("SELECT TinhTrang FROM SoCai WHERE Chung_Tu='DY-1'")), Messages())
+        Assert.Equal(iRows, dgv.Rows.Count)
+        TestDb.Click(us.grd, i, us.colDuyet)
+        Assert.Equal(1, CInt(fx.Value("SELECT TinhTrang FROM SoCai WHERE Chung_Tu='DY-1'")))
+        Assert.Equal(iRows - 1, dgv.Rows.Count)
+        Assert.Equal(-1, TestDb.RowOf(us.grdView, "Chung_Tu", "DY-1"))
+        Assert.True(TestDb.RowOf(us.grdView, "Chung_Tu", "DY-2") >= 0)
+    End Sub
+
     ' The system catalogues (the catalogue definitions and the document types) open in the catalogue screen.
     <Fact>
     Public Sub SystemCatalogueMenusOpenTheirCatalogue()

@@ -263,11 +263,12 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    ''' <summary>Pending documents to approve or cancel (usDuyetChungTu).</summary>
+    ''' <summary>Pending documents to approve or cancel (usDuyetChungTu; CreateTable binds the table that approving removes rows from).</summary>
     Private Sub mnuDuyetChungTu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDuyetChungTu.Click
         Dim us As New usDuyetChungTu
         Try
             us.Init_Control()
+            us.CreateTable()
             AddNewTab(tab, us, "Duyệt chứng từ")
         Catch ex As Exception
             vt.Msg1(ex.Message)

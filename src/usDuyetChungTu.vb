@@ -9,7 +9,6 @@ Public Class usDuyetChungTu
             vt.SetFormPro(Me, vt.ConnectionString, ScreenPreview.Normal, 0)
             sSQL1 = GetSQL()
             vt.Load_Data_Grid(grd, sSQL1, "Chungtuduyet", vt.ConnectionString)
-            dt = grd.DataSource
         Catch ex As Exception
             vt.Msg1(ex.Message)
         End Try

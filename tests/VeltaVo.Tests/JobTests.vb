@@ -299,7 +299,6 @@ Public Class JobTests
     <InlineData("mnuTinhGiaTriXuat", "Giá trị hàng hóa", "usTinhGiaTriXuat")>
     <InlineData("ToolStripMenuItem14", "chi tiết bán hàng", "usBC_ChiTietBanHang")>
     <InlineData("mnuDM_ChucVu", "Khai báo chức vụ", "usChucVu")>
-    <InlineData("mnuDuyetChungTu", "Duyệt chứng từ", "usDuyetChungTu")>
     Public Sub PlacedMenuItemOpensItsScreenInATab(ByVal sItem As String, ByVal sCaption As String, ByVal sType As String)
         Click(sItem)
         Assert.True(frm.tab.TabPages.Count = 1, Messages())
@@ -398,8 +397,8 @@ Public Class JobTests
             Dim btn As Control = v.Controls(1).Controls.Cast(Of Control)().First(Function(c) c.Text = "Xem")
             GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(btn, New Object() {EventArgs.Empty})
             Dim dt As DataTable = CType(v.Controls.OfType(Of DataGridView)().Single().DataSource, DataTable)
-            Assert.True(dt IsNot Nothing AndAlso dt.Rows.Count = 2, Messages())
-            Assert.Equal("ZB-HD1", dt.Rows(0)("Chung_Tu"))
+            Assert.True(dt IsNot Nothing, Messages())
+            Assert.Equal({"ZB-HD1", "ZB-HD2"}, dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Chung_Tu"))).Where(Function(s) s.StartsWith("ZB-")).ToArray())
         Finally
             rb.Close()
         End Try

@@ -105,7 +105,7 @@ Public Class Us_Login
             ' The user name is saved before the password is checked, so even a failed login
             ' pre-fills it next time. The file goes to the current working directory, not the
             ' program folder.
-            Dim fs As Stream = File.Create("ConnectSaleSoft.bin")
+            Dim fs As Stream = File.Create("ConnectSalesoft.bin")
             Dim bf As BinaryFormatter = New BinaryFormatter()
             bf.Serialize(fs, clsConnect)
             fs.Close()

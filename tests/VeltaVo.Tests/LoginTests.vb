@@ -8,7 +8,7 @@ Public Class LoginTests
     Public Sub New(ByVal fixture As TestDb)
         db = fixture
         db.Activate()
-        ' Us_Login saves ConnectSaleSoft.bin in the working folder.
+        ' Us_Login saves ConnectSalesoft.bin in the working folder.
         Dim sTemp As String = IO.Path.Combine(IO.Path.GetTempPath(), "vv_" & Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(sTemp)
         Environment.CurrentDirectory = sTemp
@@ -34,7 +34,7 @@ Public Class LoginTests
         frm.cmdOK.PerformClick()
         Assert.Contains("mật khẩu không đúng", db.Messages)
         Assert.Equal(0, Start.clsUs.iUsers)
-        Assert.True(IO.File.Exists("ConnectSaleSoft.bin"))
+        Assert.True(IO.File.Exists("ConnectSalesoft.bin"))
 
         frm.txtUserName.Text = "khoa" : frm.txtPassword.Text = "khoa"
         frm.cmdOK.PerformClick()

@@ -83,7 +83,11 @@ Public Class StartTests
             Assert.True(bLogin, "the login dialog was not shown")
             Assert.Equal(1, Start.clsUs.iUsers)
             Assert.Equal(sConn, Start.vt.ConnectionString)
-            Assert.True(File.Exists("ConnectSaleSoft.bin"))
+            ' The login rewrote the one file the start read, with the user's name for the next start.
+            Assert.Equal({"ConnectSalesoft.bin"}, Directory.GetFiles(sDir).Select(Function(f) Path.GetFileName(f)).ToArray())
+            Using fs As Stream = File.OpenRead("ConnectSalesoft.bin")
+                Assert.Equal("admin", CType(New BinaryFormatter().Deserialize(fs), Vtsoft.Connect).AppUser)
+            End Using
 
             ' Main window: menus with their captions, the licensed-module menus hidden, tool bar, status bar.
             Assert.True(frm.Visible)

@@ -788,7 +788,8 @@ Namespace Vtsoft
     Public Class vtsCommand
         Inherits UserControl
         ''' <summary>Button numbers as the VtsClick handlers switch on them (0 reload, 3 add, 14 Excel, 16 print, 25 close).
-        ''' Preview is the print button (the handlers print or preview on 16).</summary>
+        ''' Preview is the print button (the handlers print or preview on 16); Lọc (Filter) raises 0, which the look-up
+        ''' screens that show it load on.</summary>
         Public Enum Button
             Refresh = 0
             LoadData = 1
@@ -831,7 +832,7 @@ Namespace Vtsoft
             bar.Dock = DockStyle.Fill
             bar.GripStyle = ToolStripGripStyle.Hidden
             For i As Integer = 0 To 25
-                arrButton(i) = New ToolStripButton(arrCaption(i)) With {.Tag = i, .Visible = False}
+                arrButton(i) = New ToolStripButton(arrCaption(i)) With {.Tag = If(i = Button.Filter, Button.Refresh, i), .Visible = False}
                 arrButton(i).ToolTipText = arrCaption(i)
                 AddHandler arrButton(i).Click, AddressOf Button_Click
                 bar.Items.Add(arrButton(i))
@@ -847,7 +848,7 @@ Namespace Vtsoft
 
         ''' <summary>Clicks a button from code, as the user would.</summary>
         Public Sub PerformClick(ByVal b As Button)
-            If arrButton(b).Enabled Then RaiseEvent VtsClick(CInt(b))
+            If arrButton(b).Enabled Then RaiseEvent VtsClick(CInt(arrButton(b).Tag))
         End Sub
 
         Public Property Visible1(ByVal b As Button) As Boolean

@@ -527,6 +527,23 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub OrderLookUpFromTheToolButtonFindsTheOrdersOfItsPeriodWithLoc()
+        fx.ChungTu("LC-1", "PhieuDatHang", #11/5/2024#, dPsCo:=100)
+        fx.ChungTu("LC-2", "PhieuDatHang", #11/20/2024#, dPsCo:=200)
+        Click("tlsTraCuu")
+        Dim f As TraCuu_PhieuDatHang = OpenForms(Of TraCuu_PhieuDatHang)().Single()
+        Dim btnLoc As ToolStripItem = f.VtsCommand1.Controls.OfType(Of ToolStrip)().Single().Items.Cast(Of ToolStripItem)().Single(Function(x) x.Text = "Lọc")
+        Dim lstSo As New List(Of String)
+        For Each d() As Date In {New Date() {#11/1/2024#, #11/10/2024#}, New Date() {#11/5/2024#, #11/20/2024#}, New Date() {#11/30/2024#, #11/1/2024#}}
+            f.dtpTuNgay.Value = d(0) : f.dtpDenNgay.Value = d(1)
+            btnLoc.PerformClick()
+            lstSo.Add(String.Join(",", f.grd.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("Chung_Tu").Value)))
+        Next
+        CloseForms(Of TraCuu_PhieuDatHang)()
+        Assert.Equal(New String() {"LC-1", "LC-2,LC-1", ""}, lstSo.ToArray())
+    End Sub
+
+    <Fact>
     Public Sub MarketplaceMenuListsTheOrdersAndChangesAStatusOnlyWithThePassword()
         fx.Exec("INSERT INTO SoCai_TMDT (MaDonHang,TenHang,MaSan,NgayGui,TinhTrang) VALUES ('TM-1',N'Áo','SHOPEE',@p0,0)", Today)
         Click("mnuSanTMDT")

@@ -341,9 +341,19 @@ Public Class Translator
                 If IsTextHint(Hint(LeftOperand(i))) OrElse IsTextHint(Hint(RightOperand(i))) Then t(i) = New Token(TKind.Op, "||")
             End If
         Next
-        ' Results of ISNULL and string functions compare like the columns they come from (without case; dates as dates).
+        ' Results of ISNULL, CASE and string functions compare like the columns they come from (without case; dates as dates).
         i = 0
         While i < t.Count - 1
+            If t(i).Is("CASE") Then
+                Dim j = i, d = 0
+                Do
+                    If t(j).Is("CASE") Then d += 1
+                    If t(j).Is("END") Then d -= 1
+                    j += 1
+                Loop Until d = 0 OrElse j = t.Count
+                Dim h = Hint(t.GetRange(i, j - i))
+                If h IsNot Nothing AndAlso RankOf(h) = Array.IndexOf(Rank, "datetime") AndAlso Not (j < t.Count AndAlso t(j).Is("COLLATE")) Then t.InsertRange(j, {W("COLLATE"), W("TSDATE")})
+            End If
             If t(i).Kind = TKind.Word AndAlso t(i + 1).Kind = TKind.LP AndAlso (i = 0 OrElse t(i - 1).Kind <> TKind.Dot) Then
                 Dim sFn = t(i).Text.ToLowerInvariant()
                 Dim sColl As String = Nothing
@@ -526,6 +536,7 @@ Public Class Translator
     ' The type an expression gives, worked out from declared column types, literals and functions.
     Private Function Hint(e As List(Of Token)) As String
         If e.Count = 0 Then Return Nothing
+        If e.Count > 2 AndAlso e(e.Count - 2).Is("COLLATE") Then e = e.GetRange(0, e.Count - 2)
         While e.Count > 1 AndAlso e(0).Kind = TKind.LP AndAlso Close(e, 0) = e.Count - 1
             e = e.GetRange(1, e.Count - 2)
         End While

@@ -15,12 +15,14 @@ Public Class GridTests
         db.Exec("INSERT INTO DM_HangHoa (Ma,Ten,GiaLe,Date1,UploadWeb) VALUES ('W1',N'Web 1',100,@p0,0)", Today.AddDays(-3))
         db.Exec("INSERT INTO DM_HangHoa (Ma,Ten,GiaLe,Date1,UploadWeb) VALUES ('W2',N'Web 2',200,@p0,1)", Today.AddDays(-2))
         db.Exec("INSERT INTO DM_HangHoa (Ma,Ten,GiaLe,Date1,UploadWeb) VALUES ('W0',N'Web cũ',300,@p0,0)", Today.AddDays(-100))
+        db.Exec("INSERT INTO DM_HangHoa (Ma,Ten,GiaLe,Date1,UploadWeb) VALUES ('W3',N'Web 3',400,@p0,0)", Today)
         Dim us As New usChuyenHang
         db.Show(us)
         us.Init_Control()
         Assert.Equal(-1, TestDb.RowOf(us.GridView, "Ma", "W0"))
         Dim i As Integer = TestDb.RowOf(us.GridView, "Ma", "W1")
         Assert.True(i >= 0, "W1 not listed")
+        Assert.True(TestDb.RowOf(us.GridView, "Ma", "W3") >= 0, "W3 of the period's last day not listed")
         Assert.Equal(True, us.GridView.GetRowCellValue(TestDb.RowOf(us.GridView, "Ma", "W2"), "OK"))
 
         TestDb.Click(us.grd, i, us.colOK)

@@ -271,7 +271,7 @@ Public Class Us_Login
             Dim r As SqlClient.SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, sSQL)
             Do While r.Read
                 ' Codes are joined as "#A#B#" so each code can be found with its delimiters. With
-                ' no rows, sCamChucNang keeps its previous value.
+                ' no rows, sCamChucNang stays empty (clsUser clears it at login).
                 If Not vt.Rong(sNhom) Then sNhom = sNhom & "#"
                 sNhom = sNhom & r("Ma").ToString
             Loop

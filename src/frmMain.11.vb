@@ -7,13 +7,25 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
 #Region "Phan quyen menu"
+    ''' <summary>The items the last Load_PhanQuyen hid (they were shown then).</summary>
+    Private lstAnTheoQuyen As New List(Of ToolStripItem)
+    Private bDaHien As Boolean
     ''' <summary>
     ''' Hides every menu item whose Name is one of the forbidden codes of the user
     ''' (clsUs.sCamChucNang, "#A#B#", filled by Us_Login.Load_ChucNangCam from DM_DanhMuc.Ma,
-    ''' the codes mnuMenuPhanQuyen exports). Items never forbidden keep their state.
+    ''' the codes mnuMenuPhanQuyen exports), after showing again what it hid for the previous
+    ''' user. Items never forbidden, and items hidden by other code (licence flags, settings),
+    ''' keep their state.
     ''' </summary>
     Public Sub Load_PhanQuyen()
         Try
+            ' At the start the login runs inside frmMain_Load, before its licence and setting lines:
+            ' the rights follow them, once the window is shown.
+            If IsHandleCreated AndAlso Not bDaHien Then Exit Sub
+            For Each item As ToolStripItem In lstAnTheoQuyen
+                item.Visible = True
+            Next
+            lstAnTheoQuyen.Clear()
             For Each item As ToolStripItem In MenuStrip1.Items
                 An_ChucNangCam(item)
             Next
@@ -23,7 +35,10 @@ Partial Public Class frmMain
     End Sub
     Private Sub An_ChucNangCam(ByVal item As ToolStripItem)
         Dim sCam As String = clsUs.sCamChucNang & ""
-        If (Not vt.Rong(item.Name)) AndAlso InStr(sCam, "#" & item.Name & "#") > 0 Then item.Visible = False
+        If (Not vt.Rong(item.Name)) AndAlso InStr(sCam, "#" & item.Name & "#") > 0 AndAlso item.Available Then
+            item.Visible = False
+            lstAnTheoQuyen.Add(item)
+        End If
         ' HasDropDownItems first: reading DropDownItems of a leaf would make it a drop-down.
         Dim mnu As ToolStripMenuItem = TryCast(item, ToolStripMenuItem)
         If mnu IsNot Nothing AndAlso mnu.HasDropDownItems Then
@@ -36,6 +51,8 @@ Partial Public Class frmMain
 
 #Region "Danh muc"
     Private Sub frmMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        bDaHien = True
+        Me.Load_PhanQuyen()
         Me.Load_Menu_DanhMuc()
     End Sub
     ''' <summary>

@@ -36,14 +36,15 @@ Namespace Salesoft
             {"bDatQuyen", "DatQuyen"}, {"bQuanTriHeThong", "QuanTriHeThong"}, {"bHeThongCanhBaoTuDong", "HeThongCanhBaoTuDong"},
             {"bQuanLyTaiLieu", "QuanLyTaiLieu"}, {"bDuyetBaoGia", "DuyetBaoGia"}, {"bNhapTyGia", "NhapTyGia"}, {"IDCuaHang", "IDCuaHang"}}
 
-        ''' <summary>Checks login name and password against HT_Users and sets iUsers. Shows its own message on failure.</summary>
+        ''' <summary>Checks login name and password against HT_Users and sets iUsers; the new user starts without the
+        ''' previous user's forbidden menus (Us_Login.Load_ChucNangCam fills them). Shows its own message on failure.</summary>
         Public Function F_DangNhap(ByVal conn As String, ByVal sUser As String, ByVal sPass As String) As Boolean
             Try
                 SetConn(conn)
                 Dim dt As DataTable = GetTable(conn, "SELECT Key1,MatKhau FROM HT_Users WHERE TenDangNhap=@p0", If(sUser, "").Trim)
                 For Each r As DataRow In dt.Rows
                     If NzS(r("MatKhau")) = vt.PasswordCode(If(sPass, "")) Then
-                        iUsers = CInt(r("Key1"))
+                        iUsers = CInt(r("Key1")) : sCamChucNang = ""
                         oUser = Me
                         Return True
                     End If

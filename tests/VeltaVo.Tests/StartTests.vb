@@ -28,6 +28,12 @@ Public Class StartTests
             c.Parameters.AddWithValue("@p0", Path.GetFileName(Application.ExecutablePath))
             cn.Open()
             Assert.Equal(1, c.ExecuteNonQuery())
+            ' User B, who may not use Thiết lập nor the licensed Mua hàng (menu codes as Cập nhật menu phân quyền writes them).
+            c.CommandText = "INSERT INTO HT_Users (Key1,TenDangNhap,MatKhau,Ten,IDQuyen,NhomQuyen,DaXoa,QuanTriHeThong,IDCuaHang) VALUES (2,'nvb',@p1,N'Nhân viên B',2,1,0,0,1)" & vbCrLf &
+                "INSERT INTO DM_DanhMuc (Loai,Ma) VALUES ('HT.Menu','mnuThietLap')" & vbCrLf & "INSERT INTO DM_DanhMuc (Loai,Ma) VALUES ('HT.Menu','mnuMuaHang')" & vbCrLf &
+                "INSERT INTO US_PhanQuyen (idUser,IDChucNang,CamQuyen,Loai) SELECT 2,ID,1,'Menu' FROM DM_DanhMuc WHERE Loai='HT.Menu'"
+            c.Parameters.AddWithValue("@p1", Start.vt.PasswordCode("nvb"))
+            c.ExecuteNonQuery()
         End Using
 
         Dim sOldDir As String = Environment.CurrentDirectory
@@ -35,7 +41,7 @@ Public Class StartTests
         Directory.CreateDirectory(sDir)
         Environment.CurrentDirectory = sDir
         Dim frm As frmMain = Nothing
-        Dim bAbout As Boolean = False, bLogin As Boolean = False
+        Dim bAbout As Boolean = False, bLogin As Boolean = False, sUser As String = "nvb"
         Dim tmr As New Timer With {.Interval = 200}
         Try
             ' The connection file as the connection dialog (ss.ConnectData2014) writes it: every field coded.
@@ -57,8 +63,8 @@ Public Class StartTests
                                          Dim us As Us_Login = TryCast(f, Us_Login)
                                          If us IsNot Nothing AndAlso us.Visible AndAlso Not bLogin Then
                                              bLogin = True
-                                             us.txtUserName.Text = "admin"
-                                             us.txtPassword.Text = "admin"
+                                             us.txtUserName.Text = sUser
+                                             us.txtPassword.Text = sUser
                                              us.cmdOK.PerformClick()
                                              Exit For
                                          End If
@@ -81,12 +87,12 @@ Public Class StartTests
 
             Assert.True(bAbout, "about was not shown")
             Assert.True(bLogin, "the login dialog was not shown")
-            Assert.Equal(1, Start.clsUs.iUsers)
+            Assert.Equal(2, Start.clsUs.iUsers)
             Assert.Equal(sConn, Start.vt.ConnectionString)
             ' The login rewrote the one file the start read, with the user's name for the next start.
             Assert.Equal({"ConnectSalesoft.bin"}, Directory.GetFiles(sDir).Select(Function(f) Path.GetFileName(f)).ToArray())
             Using fs As Stream = File.OpenRead("ConnectSalesoft.bin")
-                Assert.Equal("admin", CType(New BinaryFormatter().Deserialize(fs), Vtsoft.Connect).AppUser)
+                Assert.Equal("nvb", CType(New BinaryFormatter().Deserialize(fs), Vtsoft.Connect).AppUser)
             End Using
 
             ' Main window: menus with their captions, the licensed-module menus hidden, tool bar, status bar.
@@ -98,6 +104,7 @@ Public Class StartTests
             Assert.True(frm.mnuHeThong.Available)
             Assert.True(frm.mnuBanHang.Available)
             Assert.Same(frm.mnuHeThong, frm.mnuDangNhap.OwnerItem)
+            Assert.False(frm.mnuThietLap.Available)
             Assert.Same(frm.mnuQui_BaoCao, frm.mnuQui_BaoCao_QuiTienMat.OwnerItem)
             Assert.False(frm.mnuMuaHang.Available)
             Assert.False(frm.mnuPhanHeKeToan.Available)
@@ -113,8 +120,10 @@ Public Class StartTests
             Assert.True(rb.Visible)
             Assert.DoesNotContain("Không đăng nhập thành công", String.Join(vbLf, Vtsoft.VtS.TestMessages))
 
-            ' Log in again from the menu: the window still takes input and the catalogue menu is rebuilt.
+            ' Log in again from the menu as admin: the window still takes input, the catalogue menu is rebuilt, B's
+            ' forbidden menu shows again and the licence still hides Mua hàng; then B again.
             bLogin = False
+            sUser = "admin"
             dtHetGio = Now.AddSeconds(60)
             tmr.Start()
             frm.mnuDangNhap.PerformClick()
@@ -123,6 +132,15 @@ Public Class StartTests
             Assert.Equal(1, Start.clsUs.iUsers)
             Assert.True(XEnabled(frm), "the main window does not take input after logging in again")
             Assert.Equal(2, frm.mnuBangDanhMuc.DropDownItems.Count)
+            Assert.True(frm.mnuThietLap.Available)
+            Assert.False(frm.mnuMuaHang.Available)
+            bLogin = False
+            sUser = "nvb"
+            tmr.Start()
+            frm.mnuDangNhap.PerformClick()
+            tmr.Stop()
+            Assert.Equal(2, Start.clsUs.iUsers)
+            Assert.False(frm.mnuThietLap.Available)
         Finally
             tmr.Dispose()
             Try

@@ -120,6 +120,11 @@ Partial Public Class frmMain
         End Try
     End Sub
 
+    ''' <summary>The Mua hàng tool button (joined above) is hidden with its menu when the module's licence flag is off.</summary>
+    Private Sub frmMain_Shown_tlsMuaHang(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        If clsSys.bQLMuaHang = False Then tlsMuaHang.Visible = False
+    End Sub
+
     Private Sub mnuTraHangNCC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTraHangNCC.Click
         Dim f As New usTraLaiNCC
         Try

@@ -564,8 +564,16 @@ Public Class JobTests
     Public Sub ToolButtonsAndMenusJoinedToExistingScreens()
         Click("tlsKhachHang")
         LastTab("Danh sách khách hàng", "usTimKhachHang")
-        Click("tlsMuaHang")
-        LastTab("Hóa đơn mua hàng", "usHoaDonMuaHang")
+        ' The Mua hàng tool button stays when the module is licensed (a test's own flag; the start hides it otherwise).
+        Start.clsSys.bQLMuaHang = True
+        Try
+            GetType(Form).GetMethod("OnShown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, New Object() {EventArgs.Empty})
+            Assert.True(frm.tlsMuaHang.Available)
+            Click("tlsMuaHang")
+            LastTab("Hóa đơn mua hàng", "usHoaDonMuaHang")
+        Finally
+            Start.clsSys.bQLMuaHang = False
+        End Try
         Click("mnuMuaHang_DienBienGia")
         LastTab("Theo dõi giá nhập", "usTheoDoiGiaNhap")
         Click("mnuBaoGiaTungKhachHang")

@@ -123,7 +123,7 @@ Partial Public Class frmMain
                 d = vt.GetTable(vt.ConnectionString, sSQL, "")
             End If
             vt.old_value = 0
-            For Each ctr As ToolStripMenuItem In MenuStrip1.Items
+            For Each ctr As ToolStripMenuItem In MenuStrip1.Items.OfType(Of ToolStripMenuItem)()
                 vt.old_value += 1
                 Dim sTen As String
                 Dim sWhere As String
@@ -157,7 +157,7 @@ Partial Public Class frmMain
             Dim sTen, sWhere, SSQL As String
             sWhere = ""
             Dim iLeve1 As Int16 = iLeve + 1
-            For Each ctrMenu1 As ToolStripMenuItem In ctrMenu.DropDownItems
+            For Each ctrMenu1 As ToolStripMenuItem In ctrMenu.DropDownItems.OfType(Of ToolStripMenuItem)()
                 vt.old_value += 1
                 sTen = Replace(ctrMenu1.Text, "&", "")
                 If (Not vt.Rong(ctrMenu1.Name)) And (Not vt.Rong(ctrMenu1.Text)) Then

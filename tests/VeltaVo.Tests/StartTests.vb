@@ -107,6 +107,7 @@ Public Class StartTests
             Assert.False(frm.mnuThietLap.Available)
             Assert.Same(frm.mnuQui_BaoCao, frm.mnuQui_BaoCao_QuiTienMat.OwnerItem)
             Assert.False(frm.mnuMuaHang.Available)
+            Assert.False(frm.tlsMuaHang.Available)
             Assert.False(frm.mnuPhanHeKeToan.Available)
             Assert.True(frm.mnuBangDanhMuc.HasDropDownItems)
             Assert.True(frm.ToolStrip1.Items.Count > 10)
@@ -134,6 +135,13 @@ Public Class StartTests
             Assert.Equal(2, frm.mnuBangDanhMuc.DropDownItems.Count)
             Assert.True(frm.mnuThietLap.Available)
             Assert.False(frm.mnuMuaHang.Available)
+            ' Cập nhật menu phân quyền writes the items after a separator too (Bán hàng and Mua hàng → Báo cáo); one
+            ' of them forbidden for B hides at B's login.
+            frm.mnuMenuPhanQuyen.PerformClick()
+            Using cn As New SqlConnection(sConn), c As New SqlCommand("INSERT INTO US_PhanQuyen (idUser,IDChucNang,CamQuyen,Loai) SELECT 2,ID,1,'Menu' FROM DM_DanhMuc WHERE Loai='HT.Menu' AND Ma IN ('mnuBC_CongNo_XNB','mnuNhaCC_CongNo')", cn)
+                cn.Open()
+                Assert.Equal(2, c.ExecuteNonQuery())
+            End Using
             bLogin = False
             sUser = "nvb"
             tmr.Start()
@@ -141,6 +149,7 @@ Public Class StartTests
             tmr.Stop()
             Assert.Equal(2, Start.clsUs.iUsers)
             Assert.False(frm.mnuThietLap.Available)
+            Assert.False(frm.mnuBC_CongNo_XNB.Available)
         Finally
             tmr.Dispose()
             Try

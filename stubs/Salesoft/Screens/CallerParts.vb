@@ -1,8 +1,9 @@
 ' Replaces: the maker's Salesoft screens that first-commit forms of the program name as their callers:
 ' usHangChungTu and usKho_PhieuKiemKho (targets of HT_HangHoa.ctrHangHoa / ctrKiemKho) and CT_BanLe4
-' (target of HangKhuyenMai.frm). Plain stand-ins that play only that part: a button opens the program's
-' form (found by its full name, since the program references this library and not the other way round),
-' hands itself over, and the rows the form sends back through ThemHangVaoLuoi are listed in a grid.
+' (target of HangKhuyenMai.frm); usBanBuon holds a usHangChungTu, usBanLe opens CT_BanLe4. Plain
+' stand-ins that play only that part: a button opens the program's form (found by its full name,
+' since the program references this library and not the other way round), hands itself over, and the
+' rows the form sends back through ThemHangVaoLuoi are listed in a grid.
 Namespace Salesoft
 
     ''' <summary>The part the three screens share: the button that opens the program's form and, below it, the
@@ -33,10 +34,7 @@ Namespace Salesoft
         ''' <summary>Opens the program's form for the host, as the real screen would.</summary>
         Private Sub cmdChon_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdChon.Click
             Try
-                Using frm As Form = MoFormChuongTrinh(sForm)
-                    If frm Is Nothing Then Exit Sub
-                    Giao(frm)
-                    frm.ShowDialog()
+                Using frm As Form = MoChoNguoiGoi(sForm, Giao)
                 End Using
             Catch ex As Exception
                 MsgBox(ex.Message)
@@ -46,14 +44,21 @@ Namespace Salesoft
 
     ''' <summary>
     ''' Document lines of a sale or purchase. "Chọn hàng" opens the program's HT_HangHoa with
-    ''' ctrHangHoa = Me; each item chosen there arrives through ThemHangVaoLuoi.
+    ''' ctrHangHoa = Me and the document's type and customer (set by the document screen); each item
+    ''' chosen there arrives through ThemHangVaoLuoi.
     ''' </summary>
     Public Class usHangChungTu
         Inherits ScreenStandIn
+        Public sLoaiCT, sKhachHang As String
         Private ReadOnly khung As KhungChonHang
 
         Public Sub New()
-            khung = New KhungChonHang(Me, "cmdChonHang", "Chọn hàng", "VeltaVo.HT_HangHoa", Sub(f) f.ctrHangHoa = Me)
+            khung = New KhungChonHang(Me, "cmdChonHang", "Chọn hàng", "VeltaVo.HT_HangHoa",
+                                      Sub(f)
+                                          f.ctrHangHoa = Me
+                                          f.sLoaiCT = sLoaiCT
+                                          f.sKhachHang = sKhachHang
+                                      End Sub)
         End Sub
 
         ''' <summary>Row from HT_HangHoa: (False, ma, ten, sSoLuong, "", dvt, donGia, 0, 0, thanhTien, "", "", 0).</summary>
@@ -82,22 +87,25 @@ Namespace Salesoft
     End Class
 
     ''' <summary>
-    ''' Retail sale window. "Hàng khuyến mãi" opens the program's HangKhuyenMai with frm = Me, the
-    ''' table of sold rows (stmp_KhuyenMai: columns STT, Ma, So_Luong) and the price type (sLoaiGia);
+    ''' Retail sale window (opened by usBanLe). "Hàng khuyến mãi" opens the program's HangKhuyenMai
+    ''' with frm = Me, a work table of the sold row typed in the item and quantity boxes
+    ''' (stmp_KhuyenMai: columns STT, Ma, So_Luong) and the retail price list (sLoaiGia = "GiaLe");
     ''' the promotion items accepted there arrive through ThemHangVaoLuoi.
     ''' </summary>
     Public Class CT_BanLe4
         Inherits FormStandIn
-        Public stmp_KhuyenMai As String
-        Public sLoaiGia As String
         Private ReadOnly khung As KhungChonHang
 
         Public Sub New()
+            Dim phan As New PhanNguoiGoi(Me)
+            Dim txtHangHoa As TextBox = phan.OGiaTri("txtHangHoa", "Mã hàng")
+            Dim txtSoLuong As TextBox = phan.OGiaTri("txtSoLuong", "Số lượng")
             khung = New KhungChonHang(Me, "cmdKhuyenMai", "Hàng khuyến mãi", "VeltaVo.HangKhuyenMai",
                                       Sub(f)
                                           f.frm = Me
-                                          f.stmp_KhuyenMai = stmp_KhuyenMai
-                                          f.sLoaiGia = sLoaiGia
+                                          f.stmp_KhuyenMai = BangTam("SELECT 1 AS STT,HangHoa AS Ma,So_Luong FROM SoCai_Detail WHERE 1=0",
+                                                                     "INSERT INTO {0} (STT,Ma,So_Luong) VALUES (1,@p0,@p1)", txtHangHoa.Text, Val(txtSoLuong.Text))
+                                          f.sLoaiGia = "GiaLe"
                                       End Sub)
         End Sub
 

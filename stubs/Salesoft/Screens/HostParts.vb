@@ -167,12 +167,11 @@ Namespace Salesoft
         End Sub
 
         Private Sub cmdDanhMuc_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdDanhMuc.Click
-            Dim frm As Object = MoFormChuongTrinh("VeltaVo.Us_PhanQuyenDanhMuc")
-            If frm Is Nothing Then Exit Sub
-            frm.sAlias = NzS(cboDanhMuc.SelectedValue)
-            frm.iUser = iNguoiDung
-            frm.ShowDialog()
-            frm.Dispose()
+            Using frm As Form = MoChoNguoiGoi("VeltaVo.Us_PhanQuyenDanhMuc", Sub(f)
+                                                                                f.sAlias = NzS(cboDanhMuc.SelectedValue)
+                                                                                f.iUser = iNguoiDung
+                                                                            End Sub)
+            End Using
         End Sub
     End Class
 

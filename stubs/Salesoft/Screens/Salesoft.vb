@@ -115,7 +115,6 @@ Namespace Salesoft
     Public Class usPhieuChi_HoaHong : Inherits StandardScreen : End Class
     Public Class usPhieuChi_KhachHang : Inherits StandardScreen : End Class
     Public Class usPhieuChi_TaiChinh : Inherits StandardScreen : End Class
-    Public Class usPhieuChiKhac : Inherits StandardScreen : End Class
     Public Class usPhieuDanhGiaTaiSan : Inherits StandardScreen : End Class
     Public Class usPhieuMienNo : Inherits StandardScreen : End Class
     Public Class usPhieuMuaTaiSan : Inherits StandardScreen : End Class
@@ -130,7 +129,6 @@ Namespace Salesoft
     Public Class usPhuongAnGia : Inherits StandardScreen : End Class
     Public Class usPurchaseCostomer : Inherits StandardScreen : End Class
     Public Class usQLGiaoDich : Inherits StandardScreen : End Class
-    Public Class usQLKhachDatHang : Inherits StandardScreen : End Class
     Public Class usQLThe : Inherits StandardScreen : End Class
     Public Class usQui_BaoCao_Chi : Inherits StandardScreen : End Class
     Public Class usQui_BaoCao_QuiNganHang : Inherits StandardScreen : End Class

@@ -1,6 +1,6 @@
 ' Replaces: the maker's Salesoft screens that src uses beyond New + Init_Control(conn, iUser) + AddNewTab
 ' (the ★ and ‡ screens of the inventory): other Init_Control forms, the settings callers make before or
-' after it, nested enums, and the retail and wholesale screens that frmMain forwards keys to. Plain
+' after it, nested enums, and the retail screen that frmMain forwards keys to by its own name. Plain
 ' stand-ins: each shows what it stands for and every call it got (StandIn.vb).
 Namespace Salesoft
 
@@ -12,16 +12,6 @@ Namespace Salesoft
 #End Region
 
 #Region " Sales screens (keys forwarded by frmMain, website orders) "
-    ''' <summary>Retail sale. Init_Control takes nothing; frmMain forwards keys by Name "usBanLe".</summary>
-    Public Class usBanLe
-        Inherits NoArgScreen
-        Public sID_WebSite As String
-        Public bSaved As Boolean
-        Public Shadows Sub KeyDown(ByVal e As KeyEventArgs)
-            Ghi("KeyDown", e.KeyData)
-        End Sub
-    End Class
-
     ''' <summary>Retail sale (other layout); frmMain forwards keys by Name "usBanLe7".</summary>
     Public Class usBanLe7
         Inherits ScreenStandIn
@@ -36,14 +26,6 @@ Namespace Salesoft
         Inherits StandardScreen
         Public sID_WebSite As String
         Public bSaved As Boolean
-    End Class
-
-    ''' <summary>Wholesale invoice; frmMain forwards keys by Name "usBanBuon".</summary>
-    Public Class usBanBuon
-        Inherits WebsiteOrderScreen
-        Public Shadows Sub KeyDown(ByVal e As KeyEventArgs)
-            Ghi("KeyDown", e.KeyData)
-        End Sub
     End Class
 
     ''' <summary>Order slip, opened for a website order (usDonHang_Website).</summary>
@@ -163,15 +145,6 @@ Namespace Salesoft
 #End Region
 
 #Region " Standard Init_Control plus settings "
-    ''' <summary>Price lists (MacDinh set after Init_Control).</summary>
-    Public Class usQLBaoGia
-        Inherits StandardScreen
-        Public Enum DefaultQuotation
-            MacDinh_Hang_Theo_KhachHang
-        End Enum
-        Public MacDinh As DefaultQuotation
-    End Class
-
     ''' <summary>Sales details (Set_DanhSach, Init_Control, Load_Data(sCond, dTuNgay, dDenNgay)).</summary>
     Public Class usBC_ChiTietBanHang
         Inherits StandardScreen

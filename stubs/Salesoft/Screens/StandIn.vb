@@ -2,7 +2,8 @@
 ' for the maker's screens (Salesoft, QLBanLe, QLBaoHanh, QLHopDong, QLKMNhap, HRM, Website):
 ' a UserControl (ScreenStandIn, with one base per Init_Control form the callers use) and a Form
 ' (FormStandIn) that show which screen they stand for and every call they were given, plus the
-' lookups that open a form or part of the program, or call one of its modules, by its full name.
+' lookups that open a form or part of the program, or call one of its modules, by its full name, and the
+' caller's part (PhanNguoiGoi) of the screens that host them.
 Imports System.Reflection
 Imports System.Text.RegularExpressions
 
@@ -69,6 +70,37 @@ Namespace Salesoft
             If t Is Nothing Then Return Nothing
             Return t.InvokeMember(sMember, BindingFlags.InvokeMethod Or BindingFlags.Public Or BindingFlags.Static, Nothing, Nothing, args)
         End Function
+
+        ''' <summary>Opens the program's form sForm as its caller does: Giao (when given) hands it the caller's values, then
+        ''' it is shown modally. The form, to read what it handed back; Nothing when there is no such form.</summary>
+        Friend Function MoChoNguoiGoi(ByVal sForm As String, ByVal Giao As Action(Of Object)) As Form
+            Dim frm As Form = MoFormChuongTrinh(sForm)
+            If frm Is Nothing Then Return Nothing
+            If Giao IsNot Nothing Then Giao(frm)
+            ' Mono leaves the other windows disabled when a form disposes itself while shown (HangKhuyenMai does so);
+            ' they are enabled again, as on Windows.
+            Dim lstMo As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Enabled).ToList()
+            frm.ShowDialog()
+            For Each f As Form In lstMo
+                If Not f.IsDisposed Then f.Enabled = True
+            Next
+            Return frm
+        End Function
+
+        ''' <summary>Runs XuLy whenever the program's control ctl raises its event sEvent, one without arguments (the
+        ''' caller's handler).</summary>
+        Friend Sub NoiSuKien(ByVal ctl As Object, ByVal sEvent As String, ByVal XuLy As Action)
+            Dim ev As EventInfo = ctl.GetType().GetEvent(sEvent)
+            ev.AddEventHandler(ctl, [Delegate].CreateDelegate(ev.EventHandlerType, XuLy, "Invoke"))
+        End Sub
+
+        ''' <summary>The user's next work table, made with vt.NextTable as the program makes its own: the columns of sTao
+        ''' (a SELECT of no rows), then the rows that sThem ("INSERT INTO {0} ...") adds with pars as @p0, @p1 ...</summary>
+        Friend Function BangTam(ByVal sTao As String, ByVal sThem As String, ByVal ParamArray pars() As Object) As String
+            Dim sTable As String = vt.NextTable(sConn, sTao, If(oUser Is Nothing, 0, oUser.iUsers))
+            If sTable <> "" Then Exec(sConn, String.Format(sThem, sTable), pars)
+            Return sTable
+        End Function
     End Module
 
     ''' <summary>The label of a stand-in ("lblStandIn"): the name of what it stands for, then the calls it got.</summary>
@@ -84,6 +116,59 @@ Namespace Salesoft
 
         Public Sub Ghi(ByVal sDong As String)
             Text &= vbCrLf & sDong
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' The caller's part of a screen that hosts the program's dialogs and controls, placed below its label: boxes for
+    ''' the few values the caller sets, buttons that open the program's forms, the program's controls it embeds, and
+    ''' below them a line ("lblTraVe") showing what the last form handed back.
+    ''' </summary>
+    Friend Class PhanNguoiGoi
+        Inherits FlowLayoutPanel
+        Private ReadOnly lblTraVe As New Label With {.Name = "lblTraVe", .AutoSize = True, .Dock = DockStyle.Top}
+
+        Public Sub New(ByVal host As Control)
+            Dock = DockStyle.Top : AutoSize = True
+            host.Controls.Add(Me) : BringToFront()
+            host.Controls.Add(lblTraVe) : lblTraVe.BringToFront()
+        End Sub
+
+        ''' <summary>A box, after its caption, for a value the caller sets.</summary>
+        Public Function OGiaTri(ByVal sTen As String, ByVal sNhan As String) As TextBox
+            Controls.Add(New Label With {.Text = sNhan, .AutoSize = True, .Anchor = AnchorStyles.Left})
+            Dim txt As New TextBox With {.Name = sTen}
+            Controls.Add(txt)
+            Return txt
+        End Function
+
+        ''' <summary>A button that opens the program's form sForm (full name) with the values Giao hands it, then shows
+        ''' on the line what TraVe reads of what it handed back (Nothing: the form hands back nothing).</summary>
+        Public Sub Nut(ByVal sTen As String, ByVal sText As String, ByVal sForm As String, Optional ByVal Giao As Action(Of Object) = Nothing,
+                       Optional ByVal TraVe As Func(Of Object, String) = Nothing)
+            Dim cmd As New Button With {.Name = sTen, .Text = sText, .AutoSize = True}
+            AddHandler cmd.Click, Sub()
+                                      Try
+                                          Using frm As Form = MoChoNguoiGoi(sForm, Giao)
+                                              If frm IsNot Nothing AndAlso TraVe IsNot Nothing Then Ghi(frm.Name & ": " & TraVe(frm))
+                                          End Using
+                                      Catch ex As Exception
+                                          MsgBox(ex.Message)
+                                      End Try
+                                  End Sub
+            Controls.Add(cmd)
+        End Sub
+
+        ''' <summary>Embeds the program's control sControl (full name); Nothing when there is none.</summary>
+        Public Function Nhung(ByVal sControl As String) As Control
+            Dim ctl As Control = MoPhanChuongTrinh(sControl)
+            If ctl IsNot Nothing Then Controls.Add(ctl)
+            Return ctl
+        End Function
+
+        ''' <summary>Shows what a form or control handed back.</summary>
+        Public Sub Ghi(ByVal sDong As String)
+            lblTraVe.Text = sDong
         End Sub
     End Class
 

@@ -88,6 +88,48 @@ Public Class JobTests
         Return iShown
     End Function
 
+    ''' <summary>Runs a click that shows modal forms: act runs on each once it is shown (from a timer), and the modal forms
+    ''' act opens get act in turn. Each form is closed after act unless act closed it; what act throws comes after the click.</summary>
+    Private Sub OnModal(ByVal click As Action, ByVal act As Action(Of Form), Optional ByVal lstXong As List(Of Form) = Nothing)
+        If lstXong Is Nothing Then lstXong = New List(Of Form)
+        Dim exAct As Exception = Nothing
+        Dim tmr As New Timer With {.Interval = 200}
+        AddHandler tmr.Tick, Sub()
+                                 Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso Not lstXong.Contains(x))
+                                 If f Is Nothing Then Exit Sub
+                                 tmr.Stop()
+                                 lstXong.Add(f)
+                                 Try
+                                     OnModal(Sub() act(f), act, lstXong)
+                                 Catch ex As Exception
+                                     If exAct Is Nothing Then exAct = ex
+                                 End Try
+                                 If Not f.IsDisposed Then f.Close()
+                                 tmr.Start()
+                             End Sub
+        tmr.Start()
+        Try
+            click()
+        Finally
+            tmr.Dispose()
+        End Try
+        If exAct IsNot Nothing Then Throw exAct
+    End Sub
+
+    ''' <summary>The button's own click (PerformClick needs a shown window).</summary>
+    Private Shared Sub Press(ByVal parent As Control, ByVal sButton As String)
+        Dim btn As Control = parent.Controls.Find(sButton, True)(0)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(btn, New Object() {EventArgs.Empty})
+    End Sub
+
+    Private Shared Sub Fill(ByVal parent As Control, ByVal sBox As String, ByVal sText As String)
+        parent.Controls.Find(sBox, True)(0).Text = sText
+    End Sub
+
+    Private Shared Function TraVe(ByVal host As Control) As String
+        Return host.Controls.Find("lblTraVe", True)(0).Text
+    End Function
+
     <Theory>
     <InlineData("mnuBC_HangKyGui", "Kho.HangKyGui")>
     <InlineData("mnuBC_NhapKyGui", "Kho.NhapKyGui")>
@@ -524,6 +566,122 @@ Public Class JobTests
             f.Close()
         Next
         Assert.Equal(New String() {"TI_TinhHinhTaiChinh", "BH_TongHop_CuaHang", "CK_TinhGiaVon"}, lstTen.ToArray())
+    End Sub
+
+    ' The voucher screens host first-commit dialogs and controls (issue 23): the stand-in hands the program's form the
+    ' caller's values, the form computes, and what it hands back shows on the screen.
+    <Fact>
+    Public Sub WholesaleInvoiceShowsTheVouchersProfitAndTakesAQuotationLine()
+        fx.Exec("INSERT INTO DM_HangHoa (Ma,Ten,DVT) VALUES ('BB-H','But','Cai')")
+        fx.ChungTu("BB-BG", "BaoGia", #3/1/2024#, sKhachHang:="BB-K", sHangHoa:="BB-H", dSoLuong:=10)
+        fx.Exec("INSERT INTO SoCai_BaoGia (ID,Duyet) SELECT ID,1 FROM SoCai WHERE Chung_Tu='BB-BG'")
+        fx.Exec("UPDATE SoCai_Detail SET DonGia=3800,KhuyenMai=5 WHERE Chung_Tu='BB-BG'")
+        fx.ChungTu("BB-HD", "HDBB", #3/5/2024#, sKhachHang:="BB-K", sHangHoa:="BB-H", dSoLuong:=10)
+        fx.Exec("UPDATE SoCai_Detail SET DonGia=4000,ThanhTien=40000,GiaVon=34000 WHERE Chung_Tu='BB-HD'")
+        Click("mnuBanBuon")
+        Dim us As Control = LastTab("Hóa đơn bán buôn", "usBanBuon")
+        Fill(us, "txtKhachHang", "BB-K")
+        Fill(us, "txtChungTu", "BB-HD")
+        Dim sTyLe As String = Nothing
+        Try
+            OnModal(Sub() Press(us, "cmdLoiNhuan"), Sub(f) sTyLe = CType(f, TI_LoiNhuanChungTu).lblTyLe.Text)
+        Finally
+            M_VtSoft.PopAllView(fx.Conn) ' the work table goes, as at the next login
+        End Try
+        Assert.Equal("15.0 %", sTyLe)
+        OnModal(Sub() Press(us, "cmdChonBaoGia"), Sub(f) Press(f, "cmdSave"))
+        Assert.Equal("CT_ChonBaoGia: sMaHang=BB-H, dSoLuong=10, dDonGia=3800, dKhuyenMai=5", TraVe(us))
+    End Sub
+
+    <Fact>
+    Public Sub RetailSaleGivesTheSoldItemsGiftsAndTheBuyersSales()
+        fx.Exec("INSERT INTO DM_HangHoa_LienKet (Ma) VALUES ('BL-LK')")
+        fx.Exec("INSERT INTO DM_HangHoa (Ma,Ten,MaLienKet) VALUES ('BL-H','But','BL-LK')")
+        fx.Exec("INSERT INTO DM_HangHoa (Ma,Ten,DVT,GiaLe) VALUES ('BL-Q','Vo','Quyen',8000)")
+        fx.Exec("INSERT INTO BG_KhuyenMai (HangHoa,HangKhuyenMai,So_Luong,LoaiGia) VALUES ('BL-LK','BL-Q',2,'GiaLe')")
+        fx.Exec("INSERT INTO DM_KhachHang (Ma,Ten) VALUES ('BL-K','An Phu')")
+        For Each s As String In {"BL-1", "BL-2"}
+            fx.ChungTu(s, "HDBL", #4/1/2024#, sKhachHang:="BL-K", sHangHoa:="BL-H", dSoLuong:=1)
+        Next
+        fx.Exec("UPDATE SoCai_Detail SET ThanhTien=7500 WHERE Chung_Tu LIKE 'BL-%'")
+        Dim dQua As Double, sDoanhSo As String = Nothing, sTraVe As String = Nothing
+        ' The sale window is shown, not only named, as the test switch of the library's viewers would have it.
+        Vtsoft.VtS.TestAnswers = Nothing
+        Try
+            OnModal(Sub() Click("mnuBanLe"),
+                    Sub(f)
+                        Select Case True
+                            Case TypeOf f Is Salesoft.CT_BanLe4
+                                Fill(f, "txtHangHoa", "BL-H")
+                                Fill(f, "txtSoLuong", "3")
+                                Press(f, "cmdKhuyenMai")
+                                dQua = CDbl(CType(f.Controls.Find("grdHang", True)(0), DataGridView).Rows(0).Cells("SoLuong").Value)
+                            Case TypeOf f Is HangKhuyenMai
+                                Press(f, "cmdSave")
+                            Case TypeOf f Is BanLe_NguoiMua
+                                Dim uk As usKhachHang = CType(f, BanLe_NguoiMua).UsKhachHang1
+                                Press(uk, "cmd")
+                                uk.ContextMenuStrip1.Close()
+                                uk.mnuXemDoanhSo.PerformClick()
+                            Case TypeOf f Is TI_DoanhSoKhachHang
+                                sDoanhSo = CType(f, TI_DoanhSoKhachHang).enuThanhTien.Value
+                            Case Else
+                                Dim us As Control = f.Controls.Find("usBanLe", True)(0)
+                                Press(us, "cmdBanLe")
+                                Fill(us, "txtKhachHang", "BL-K")
+                                Press(us, "cmdNguoiMua")
+                                sTraVe = TraVe(us)
+                        End Select
+                    End Sub)
+        Finally
+            fx.Activate()
+            M_VtSoft.PopAllView(fx.Conn) ' the work table goes, as at the next login
+        End Try
+        Assert.Equal(6.0, dQua)
+        Assert.Equal("15000", sDoanhSo)
+        Assert.Equal("BanLe_NguoiMua: KhachHang=BL-K", sTraVe)
+    End Sub
+
+    <Fact>
+    Public Sub CustomerOrdersOpenTheDeliveryPlan()
+        Click("mnuPhieuDatHang")
+        Dim us As Control = LastTab("QL Đặt hàng", "usQLKhachDatHang")
+        Dim lstMo As New List(Of String)
+        OnModal(Sub() Press(us, "cmdBanGiao"), Sub(f) lstMo.Add(f.GetType().Name))
+        Assert.Equal({"CT_DatHang_BanGiao"}, lstMo.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub OtherPaymentSettlesWhatIsLeftOfTheEmployeesAdvance()
+        fx.Exec("INSERT INTO SoCai (Chung_Tu,LoaiCT,Ngay,NhanVien,KhoanMuc,PsCo) VALUES ('CK-PC1','PhieuChi','2024-04-02','CK-NV','CK-KM',5000000)")
+        fx.Exec("INSERT INTO SoCai_PhieuThu (Chung_Tu,SoPhieu,ThanhToan) VALUES ('CK-PT1','CK-PC1',2000000)")
+        Click("mnuQui_PhieuChi_Khac")
+        Dim us As Control = LastTab("Phiếu chi khác", "usPhieuChiKhac")
+        Fill(us, "txtNhanVien", "CK-NV")
+        Fill(us, "txtKhoanMuc", "CK-KM")
+        OnModal(Sub() Press(us, "cmdChungTuKemTheo"),
+                Sub(f)
+                    CType(f, ChungTuKemTheo).cboChung_Tu.Controls.OfType(Of ComboBox)().First().SelectedIndex = 0
+                    Press(f, "cmdPush")
+                    Press(f, "cmdSave")
+                End Sub)
+        Assert.Equal("ChungTuKemTheo: bSaved=True, sSoPhieu=, dTongTien=3000000", TraVe(us))
+    End Sub
+
+    <Fact>
+    Public Sub QuotationApprovalWritesTheQuotationsStatus()
+        fx.ChungTu("BG-D1", "BaoGia", #3/1/2024#)
+        Start.clsSys.bDuyetChungTu = True
+        Try
+            Click("mnuBaoGia_KhachHang")
+            Dim us As Control = LastTab("Báo giá", "usQLBaoGia")
+            Fill(us, "txtBaoGia", "BG-D1")
+            Assert.Equal("Chưa duyệt", us.Controls.Find("cmdPheDuyet", True)(0).Text)
+            Press(us, "cmdPheDuyet")
+            Assert.Equal(1, CInt(fx.Value("SELECT TinhTrang FROM SoCai WHERE Chung_Tu='BG-D1'")))
+        Finally
+            Start.clsSys.bDuyetChungTu = False
+        End Try
     End Sub
 
     <Fact>

@@ -341,6 +341,17 @@ Public Class Translator
                 If IsTextHint(Hint(LeftOperand(i))) OrElse IsTextHint(Hint(RightOperand(i))) Then t(i) = New Token(TKind.Op, "||")
             End If
         Next
+        ' Money, decimal and float values may be stored as whole numbers: their division is not an integer division.
+        i = 1
+        While i < t.Count - 1
+            If t(i).Kind = TKind.Op AndAlso t(i).Text = "/" Then
+                Dim h = Combine(Hint(LeftOperand(i)), Hint(RightOperand(i)))
+                If h IsNot Nothing AndAlso RankOf(h) >= Array.IndexOf(Rank, "money") AndAlso RankOf(h) <= Array.IndexOf(Rank, "float") Then
+                    t.InsertRange(i, {New Token(TKind.Op, "*"), New Token(TKind.Num, "1.0")}) : i += 2
+                End If
+            End If
+            i += 1
+        End While
         ' Results of ISNULL, CASE and string functions compare like the columns they come from (without case; dates as dates).
         i = 0
         While i < t.Count - 1

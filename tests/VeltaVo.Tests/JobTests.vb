@@ -591,6 +591,16 @@ Public Class JobTests
         Assert.Equal("15.0 %", sTyLe)
         OnModal(Sub() Press(us, "cmdChonBaoGia"), Sub(f) Press(f, "cmdSave"))
         Assert.Equal("CT_ChonBaoGia: sMaHang=BB-H, dSoLuong=10, dDonGia=3800, dKhuyenMai=5", TraVe(us))
+        ' The item's "::" menu lists its purchase prices, a discount amount as a percent of the line (money divides as money).
+        fx.ChungTu("BB-MH", "HDMH", #3/2/2024#, sKhachHang:="BB-N", sHangHoa:="BB-H", dSoLuong:=100)
+        fx.Exec("UPDATE SoCai_Detail SET DonGia=3000,KhuyenMai=15000 WHERE Chung_Tu='BB-MH'")
+        Fill(us, "txtHangHoa", "BB-H")
+        Dim ht As usHangTon = CType(us.Controls.Find("usHangTon", True)(0), usHangTon)
+        Press(ht, "cmd")
+        ht.ContextMenuStrip1.Close()
+        Dim sChietKhau As String = Nothing
+        OnModal(Sub() ht.mnuXemChietKhau.PerformClick(), Sub(f) sChietKhau = CStr(CType(f, TI_NhaCC_DonGia).grd.Rows(0).Cells("ChietKhau").Value))
+        Assert.Equal("5", sChietKhau)
     End Sub
 
     <Fact>

@@ -281,7 +281,7 @@ Public Class JobTests
         Assert.Equal(False, view.GetRowCellValue(TestDb.RowOf(view, "Ma", "NK1"), "QuyenXem"))
         Assert.Equal(True, view.GetRowCellValue(TestDb.RowOf(view, "Ma", "NK2"), "QuyenXem"))
         view.SetRowCellValue(TestDb.RowOf(view, "Ma", "NK1"), "QuyenXem", True)
-        Nhan(us, "cmdLuu")
+        Press(us, "cmdLuu")
         Assert.Equal(",1,5,", fx.Value("SELECT QuyenXem FROM DM_NhomKH WHERE Ma='NK1'"))
 
         ' The field rights of the item catalogue for the same user, in the program's dialog.
@@ -300,16 +300,11 @@ Public Class JobTests
                              End Sub
         tmr.Start()
         Try
-            Nhan(us, "cmdDanhMuc")
+            Press(us, "cmdDanhMuc")
         Finally
             tmr.Dispose()
         End Try
         Assert.Equal(",5,", fx.Value("SELECT CamQuyenXem FROM HT_DanhMuc_ChiTiet WHERE BiDanh='DM_HangHoa' AND Truong='Ma'"))
-    End Sub
-
-    ''' <summary>The click of button sNut of a screen in a tab (PerformClick needs a shown window).</summary>
-    Private Shared Sub Nhan(ByVal us As Control, ByVal sNut As String)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(us.Controls.Find(sNut, True)(0), New Object() {EventArgs.Empty})
     End Sub
 
     ' Jobs whose code had no menu item: the item frmMain's designer now places opens them in a tab.

@@ -296,7 +296,8 @@ Partial Public Class frmMain
     ''' Changes the code of one entry of catalogue sBiDanh (HT_DanhMuc), or merges it into another
     ''' entry (bGop), in the catalogue table and in every table holding the code in the column named
     ''' after the table (DM_HangHoa → HangHoa; items also in BG_KhuyenMai.HangKhuyenMai) through
-    ''' M_VtSoft.Update_MaChungTuMoi; a merge then deletes the old entry and the rows left on its code.
+    ''' M_VtSoft.Update_MaChungTuMoi and in the vouchers (SoCai); a merge then deletes the old entry and
+    ''' the rows left on its code.
     ''' For administrators only.
     ''' </summary>
     Private Sub DoiMa_DanhMuc(ByVal sBiDanh As String, ByVal bGop As Boolean)
@@ -328,6 +329,8 @@ Partial Public Class frmMain
             Dim arrTruong() As String = IIf(UCase(sBang) = "DM_HANGHOA", New String() {sTruong, "HangKhuyenMai"}, New String() {sTruong})
             For Each s As String In arrTruong
                 M_VtSoft.Update_MaChungTuMoi(sMoi, sCu, s)
+                ' The vouchers (SoCai, which Update_MaChungTuMoi skips) follow too; keyed on Chung_Tu, nothing clashes there.
+                If GetTable_ThamSo("SELECT Column_Name FROM INFORMATION_SCHEMA.Columns WHERE TABLE_NAME='SoCai' AND Column_Name=@p0", s).Rows.Count > 0 Then ExcuteSQL_ThamSo("UPDATE SoCai SET [" & s & "]=@p1 WHERE [" & s & "]=@p0", sCu, sMoi)
                 If Not bGop Then Continue For
                 ' Rows the update could not move (the target already has their key) go, in the update's tables.
                 For Each r As DataRow In GetTable_ThamSo("SELECT Table_Name FROM INFORMATION_SCHEMA.Columns WHERE TABLE_NAME<>'SoCai' AND Column_Name=@p0", s).Rows

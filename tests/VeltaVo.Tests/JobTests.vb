@@ -806,6 +806,26 @@ Public Class JobTests
         Assert.Equal(0, RowsOn("ZJ-0001", "ChucVu"))
         Assert.Equal(2.0, CDbl(fx.Value("SELECT MucThuong FROM DM_ChucVu_MucThuong WHERE ChucVu='ZJ-NVBH' AND LoaiHang='A'")))
         Assert.Equal("ZJ-NVBH", fx.Value("SELECT ChucVu FROM DM_NhanVien WHERE Ma='ZJ-NV'"))
+
+        ' A defined customer catalogue: the vouchers (SoCai) follow a change and a merge.
+        fx.Exec("INSERT INTO HT_DanhMuc (STT,BiDanh,TenBang,TenHienThi,TruongKhoa,TruongSapXep,TruongTimKiem) VALUES (3,'DM_KhachHang','DM_KhachHang','Khách hàng','Ma','Ma','Ten')")
+        fx.Exec("INSERT INTO DM_KhachHang (Ma,Ten) VALUES ('ZJ-K1','Cũ')")
+        fx.Exec("INSERT INTO DM_KhachHang (Ma,Ten) VALUES ('ZJ-K3','Gộp')")
+        fx.Exec("INSERT INTO SoCai (Chung_Tu,LoaiCT,KhachHang) VALUES ('ZJ-BB1','BanBuon','ZJ-K1')")
+        fx.Exec("INSERT INTO SoCai (Chung_Tu,LoaiCT,KhachHang) VALUES ('ZJ-DH1','DatHang','ZJ-K1')")
+        Vtsoft.VtS.TestAnswers.Enqueue("DM_KhachHang")
+        Vtsoft.VtS.TestAnswers.Enqueue(RowOf("ZJ-K1", "DM_KhachHang"))
+        Vtsoft.VtS.TestAnswers.Enqueue("ZJ-K9")
+        Click("mnuTI_DoiMa_DanhMuc")
+        Assert.Equal(0, RowsOn("ZJ-K1", "KhachHang") + RowsOn("ZJ-K1", "Ma"))
+        Assert.Equal(2, CInt(fx.Value("SELECT COUNT(*) FROM SoCai WHERE KhachHang='ZJ-K9'")))
+        Vtsoft.VtS.TestAnswers.Enqueue("DM_KhachHang")
+        Vtsoft.VtS.TestAnswers.Enqueue(RowOf("ZJ-K9", "DM_KhachHang"))
+        Vtsoft.VtS.TestAnswers.Enqueue(RowOf("ZJ-K3", "DM_KhachHang", sBo:="ZJ-K9"))
+        Vtsoft.VtS.TestAnswers.Enqueue(MsgBoxResult.Yes)
+        Click("mnuTI_GopDanhMuc")
+        Assert.Equal(0, CInt(fx.Value("SELECT COUNT(*) FROM DM_KhachHang WHERE Ma='ZJ-K9'")) + RowsOn("ZJ-K9", "KhachHang"))
+        Assert.Equal(2, CInt(fx.Value("SELECT COUNT(*) FROM SoCai WHERE KhachHang='ZJ-K3'")))
     End Sub
 
     <Fact>

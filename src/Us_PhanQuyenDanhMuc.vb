@@ -29,6 +29,8 @@ Public Class Us_PhanQuyenDanhMuc
             Do While reader.Read
                 rowContent = vt.AddItemToGrid(vt.NullToNumber(reader.Item("STT")), vt.NullToString(reader.Item("Truong")), vt.NullToString(reader.Item("TenHienThi")), vt.NullToString(reader.Item("KieuDuLieu")), IIf(InStr(vt.NullToString(reader.Item("CamQuyenXem")), sUser) > 0, True, False))
                 grdDanhMuc.Rows.Add(rowContent)
+                ' The check box cell takes the Boolean (Mono draws the text "True" unticked).
+                grdDanhMuc.Rows(grdDanhMuc.Rows.Count - 1).Cells("CamQuyenXem").Value = CBool(rowContent(4))
             Loop
             reader.Close()
             reader = Nothing

@@ -284,27 +284,41 @@ Public Class JobTests
         Press(us, "cmdLuu")
         Assert.Equal(",1,5,", fx.Value("SELECT QuyenXem FROM DM_NhomKH WHERE Ma='NK1'"))
 
-        ' The field rights of the item catalogue for the same user, in the program's dialog.
+        ' The field rights of the item catalogue for the same user, in the program's dialog: two saved show ticked
+        ' at the next opening, one taken back leaves exactly the other.
         CType(us.Controls.Find("cboDanhMuc", True)(0), ComboBox).SelectedValue = "DM_HangHoa"
-        Dim tmr As New Timer With {.Interval = 200}
-        AddHandler tmr.Tick, Sub()
-                                 For Each f As Form In Application.OpenForms
-                                     Dim frmQuyen As Us_PhanQuyenDanhMuc = TryCast(f, Us_PhanQuyenDanhMuc)
-                                     If frmQuyen Is Nothing OrElse Not frmQuyen.Visible Then Continue For
-                                     tmr.Stop()
-                                     frmQuyen.grdDanhMuc.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Truong").Value) = "Ma").Cells("CamQuyenXem").Value = True
-                                     frmQuyen.cmdSave.PerformClick()
-                                     frmQuyen.Close()
-                                     Exit For
-                                 Next
-                             End Sub
-        tmr.Start()
-        Try
-            Press(us, "cmdDanhMuc")
-        Finally
-            tmr.Dispose()
-        End Try
-        Assert.Equal(",5,", fx.Value("SELECT CamQuyenXem FROM HT_DanhMuc_ChiTiet WHERE BiDanh='DM_HangHoa' AND Truong='Ma'"))
+        Dim lstTick As New List(Of String)
+        Dim DatQuyen = Sub(arrTruong() As String, bCam As Boolean)
+                           Dim tmr As New Timer With {.Interval = 200}
+                           AddHandler tmr.Tick, Sub()
+                                                    For Each f As Form In Application.OpenForms
+                                                        Dim frmQuyen As Us_PhanQuyenDanhMuc = TryCast(f, Us_PhanQuyenDanhMuc)
+                                                        If frmQuyen Is Nothing OrElse Not frmQuyen.Visible Then Continue For
+                                                        tmr.Stop()
+                                                        lstTick.Clear()
+                                                        For Each r As DataGridViewRow In frmQuyen.grdDanhMuc.Rows
+                                                            If Equals(r.Cells("CamQuyenXem").Value, True) Then lstTick.Add(CStr(r.Cells("Truong").Value))
+                                                            If arrTruong.Contains(CStr(r.Cells("Truong").Value)) Then r.Cells("CamQuyenXem").Value = bCam
+                                                        Next
+                                                        frmQuyen.cmdSave.PerformClick()
+                                                        frmQuyen.Close()
+                                                        Exit For
+                                                    Next
+                                                End Sub
+                           tmr.Start()
+                           Try
+                               Press(us, "cmdDanhMuc")
+                           Finally
+                               tmr.Dispose()
+                           End Try
+                       End Sub
+        DatQuyen({"Ma", "Ten"}, True)
+        DatQuyen({"Ma"}, False)
+        Assert.Equal({"Ma", "Ten"}, lstTick)
+        DatQuyen({}, False)
+        Assert.Equal({"Ten"}, lstTick)
+        Assert.Equal(",5,", fx.Value("SELECT CamQuyenXem FROM HT_DanhMuc_ChiTiet WHERE BiDanh='DM_HangHoa' AND Truong='Ten'"))
+        Assert.Equal(0, CInt(fx.Value("SELECT COUNT(*) FROM HT_DanhMuc_ChiTiet WHERE BiDanh='DM_HangHoa' AND CamQuyenXem LIKE '%,5,%' AND Truong<>'Ten'")))
     End Sub
 
     ' Jobs whose code had no menu item: the item frmMain's designer now places opens them in a tab.

@@ -191,16 +191,16 @@ Public Class JobTests
     ' The ledgers of the first commit in the report screens that host them: the code and November 2024 given, "Xem".
     ''' <summary>
     ''' The grid of the program's part after Xem in the report of menu item sItem for code sMa; bMuaHang: with the
-    ''' licence flag that shows the Mua hàng menu set.
+    ''' licence flag that shows the Mua hàng menu set; from dTuNgay.
     ''' </summary>
-    Private Function XemBaoCao(ByVal sItem As String, ByVal sMa As String, Optional ByVal bMuaHang As Boolean = False) As DataGridView
+    Private Function XemBaoCao(ByVal sItem As String, ByVal sMa As String, Optional ByVal bMuaHang As Boolean = False, Optional ByVal dTuNgay As Date = #11/1/2024#) As DataGridView
         Start.clsSys.bQLMuaHang = bMuaHang
         Try
             CloseForms(Of frmControler)()
             Click(sItem)
             Dim host As Control = OpenForms(Of frmControler)()(0).Panel1.Controls(0)
             CType(host.Controls.Find("cboMa", True)(0), ComboBox).SelectedValue = sMa
-            CType(host.Controls.Find("dtpTuNgay", True)(0), DateTimePicker).Value = #11/1/2024#
+            CType(host.Controls.Find("dtpTuNgay", True)(0), DateTimePicker).Value = dTuNgay
             CType(host.Controls.Find("dtpDenNgay", True)(0), DateTimePicker).Value = #11/30/2024#
             CType(host.Controls.Find("cmdXem", True)(0), Button).PerformClick()
             Return CType(host.Controls.Find("grd", True)(0), DataGridView)
@@ -222,11 +222,17 @@ Public Class JobTests
         fx.ChungTu("CN-BB2", "HDBB", #11/5/2024#, dPsCo:=2000, sKhachHang:="CN-K1")
         fx.ChungTu("CN-PT2", "PhieuThu", #11/10/2024#, dPsNo:=500, sKhachHang:="CN-K1")
         fx.ChungTu("CN-BB3", "HDBB", #11/6/2024#, dPsCo:=700, sKhachHang:="CN-K2")
+        fx.ChungTu("CN-PT3", "PhieuThu", #11/6/2024#, dPsNo:=400, sKhachHang:="CN-K1")
+        fx.ChungTu("CN-TL1", "HHTL", #11/7/2024#, dPsNo:=100, sKhachHang:="CN-K1")
         Dim grd As DataGridView = XemBaoCao("mnuKhachHang_CongNo", "CN-K1")
-        Assert.True(grd.Rows.Count = 2, Messages())
+        Assert.True(grd.Rows.Count = 4, Messages())
         Assert.Equal(500.0, So(grd, 0, "DauKy"))
         Assert.Equal(2500.0, So(grd, 0, "CuoiKy"))
-        Assert.Equal(2000.0, So(grd, 1, "CuoiKy"))
+        Assert.Equal(1500.0, So(grd, 3, "CuoiKy"))
+        ' From the middle: the documents before it, an unlinked receipt and a return among them, make the opening.
+        grd = XemBaoCao("mnuKhachHang_CongNo", "CN-K1", dTuNgay:=#11/8/2024#)
+        Assert.Equal(2000.0, So(grd, 0, "DauKy"))
+        Assert.Equal(1500.0, So(grd, 0, "CuoiKy"))
     End Sub
 
     <Fact>
@@ -249,10 +255,15 @@ Public Class JobTests
         fx.Exec("INSERT INTO SoCai_PhieuThu (Chung_Tu,SoPhieu,ThanhToan) VALUES ('NC-PC1','NC-MH1',300)")
         fx.ChungTu("NC-MH2", "HDMH", #11/2/2024#, dPsNo:=1000, sKhachHang:="CN-NCC1")
         fx.ChungTu("NC-TL1", "HDXTL", #11/3/2024#, dPsCo:=100, sKhachHang:="CN-NCC1")
+        fx.ChungTu("NC-PC2", "PhieuChi", #11/2/2024#, dPsCo:=200, sKhachHang:="CN-NCC1")
         Dim grd As DataGridView = XemBaoCao("mnuNhaCC_CongNo", "CN-NCC1", True)
-        Assert.True(grd.Rows.Count = 2, Messages())
+        Assert.True(grd.Rows.Count = 3, Messages())
         Assert.Equal(500.0, So(grd, 0, "DauKy"))
-        Assert.Equal(1400.0, So(grd, 1, "CuoiKy"))
+        Assert.Equal(1200.0, So(grd, 2, "CuoiKy"))
+        ' From the middle: the unlinked payment before it counts in the opening.
+        grd = XemBaoCao("mnuNhaCC_CongNo", "CN-NCC1", True, #11/3/2024#)
+        Assert.Equal(1300.0, So(grd, 0, "DauKy"))
+        Assert.Equal(1200.0, So(grd, 0, "CuoiKy"))
     End Sub
 
     <Fact>

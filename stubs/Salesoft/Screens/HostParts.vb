@@ -32,6 +32,7 @@ Namespace Salesoft
         Private ReadOnly dtpDenNgay As New DateTimePicker With {.Name = "dtpDenNgay", .Format = DateTimePickerFormat.Custom, .CustomFormat = "dd/MM/yyyy", .Width = 110}
         Private WithEvents cmdXem As New Button With {.Name = "cmdXem", .Text = "Xem"}
         Private ReadOnly sDanhSach As String
+        Protected sConnect As String
 
         Protected Sub New(ByVal sPhan As String, ByVal sDanhSach As String)
             Me.sDanhSach = sDanhSach
@@ -41,6 +42,7 @@ Namespace Salesoft
 
         Public Sub Init_Control(ByVal sConnect As String, ByVal iUser As Integer)
             GhiCaiDat("Init_Control", sConnect, iUser)
+            Me.sConnect = sConnect
             cboMa.DisplayMember = "Ten" : cboMa.ValueMember = "Ma"
             cboMa.DataSource = GetTable(sConnect, sDanhSach)
             phan.Init_Control()
@@ -59,24 +61,26 @@ Namespace Salesoft
 
     ''' <summary>
     ''' Debt ledger of one code: MaKhachHang, Loai (when the part has it), then Load_Data(SoCai.sTruong = the code,
-    ''' from, to, the debt at the day before the period as the program's debt template sMauSQL gives it).
+    ''' from, to, the debt before the period: the sum sDauKy of the same documents by the part's own rule).
     ''' </summary>
     Public MustInherit Class ScreenCongNo
         Inherits ScreenKyBaoCao
         Private ReadOnly sTruong As String
-        Private ReadOnly sMauSQL As String
+        Private ReadOnly sDauKy As String
         Private ReadOnly iLoai As Integer
+        ''' <summary>usChiTiet_CongNo's rule: PsCo − TraLai + TraKhach − PsNo − PhaiTra of its documents.</summary>
+        Protected Const DauKy_KhachHang As String = "SELECT SUM(ISNULL(SoCai.PsCo,0)-CASE WHEN DM_ChungTu.LoaiCT='ChiKhachHang' THEN 0 ELSE ISNULL(SoCai.PsNo,0) END-ISNULL(SoCai.PhaiTra,0)) FROM SoCai INNER JOIN DM_ChungTu ON SoCai.LoaiCT=DM_ChungTu.LoaiCT WHERE (DM_ChungTu.TangNo=1 OR DM_ChungTu.GiamNo=1)"
 
-        Protected Sub New(ByVal sPhan As String, ByVal sDanhSach As String, ByVal sTruong As String, ByVal sMauSQL As String, ByVal iLoai As Integer)
+        Protected Sub New(ByVal sPhan As String, ByVal sDanhSach As String, ByVal sTruong As String, ByVal sDauKy As String, ByVal iLoai As Integer)
             MyBase.New(sPhan, sDanhSach)
-            Me.sTruong = sTruong : Me.sMauSQL = sMauSQL : Me.iLoai = iLoai
+            Me.sTruong = sTruong : Me.sDauKy = sDauKy : Me.iLoai = iLoai
         End Sub
 
         Protected Overrides Sub Xem(ByVal sMa As String, ByVal dTuNgay As Date, ByVal dDenNgay As Date)
-            Dim dt As DataTable = GoiChuongTrinh("VeltaVo.MdlSaleSoft", "CongNoChungTu", sMauSQL, dTuNgay.AddDays(-1), sMa, sTruong)
+            Dim dt As DataTable = GetTable(sConnect, sDauKy & " AND SoCai.Ngay<@p0 AND SoCai." & sTruong & "=@p1", dTuNgay, sMa)
             phan.MaKhachHang = sMa
             If iLoai > 0 Then phan.Loai = iLoai
-            phan.Load_Data("SoCai." & sTruong & "=" & vt.InsSQL(sMa, True), vt.FormatDate(dTuNgay), vt.FormatDate(dDenNgay), vt.NullToNumber(dt.Compute("SUM(ConLai)", "")))
+            phan.Load_Data("SoCai." & sTruong & "=" & vt.InsSQL(sMa, True), vt.FormatDate(dTuNgay), vt.FormatDate(dDenNgay), vt.NullToNumber(dt.Rows(0)(0)))
         End Sub
     End Class
 
@@ -84,7 +88,7 @@ Namespace Salesoft
     Public Class usKhachHang_CongNo
         Inherits ScreenCongNo
         Public Sub New()
-            MyBase.New("VeltaVo.usChiTiet_CongNo", "SELECT Ma,Ten FROM DM_KhachHang WHERE LaKhachHang=1 ORDER BY Ma", "KhachHang", "BC_CongNoChungTu", 1)
+            MyBase.New("VeltaVo.usChiTiet_CongNo", "SELECT Ma,Ten FROM DM_KhachHang WHERE LaKhachHang=1 ORDER BY Ma", "KhachHang", DauKy_KhachHang, 1)
         End Sub
     End Class
 
@@ -92,7 +96,7 @@ Namespace Salesoft
     Public Class usCongNo_NhanVien
         Inherits ScreenCongNo
         Public Sub New()
-            MyBase.New("VeltaVo.usChiTiet_CongNo", "SELECT Ma,Ten FROM DM_NhanVien ORDER BY Ma", "NhanVien", "BC_CongNoChungTu", 2)
+            MyBase.New("VeltaVo.usChiTiet_CongNo", "SELECT Ma,Ten FROM DM_NhanVien ORDER BY Ma", "NhanVien", DauKy_KhachHang, 2)
         End Sub
     End Class
 
@@ -100,7 +104,7 @@ Namespace Salesoft
     Public Class usNhaCC_CongNo
         Inherits ScreenCongNo
         Public Sub New()
-            MyBase.New("VeltaVo.usChiTiet_CongNo_NhaCC", "SELECT Ma,Ten FROM DM_KhachHang WHERE LaNhaCungCap=1 ORDER BY Ma", "KhachHang", "BC_CongNoChungTu_NCC", 0)
+            MyBase.New("VeltaVo.usChiTiet_CongNo_NhaCC", "SELECT Ma,Ten FROM DM_KhachHang WHERE LaNhaCungCap=1 ORDER BY Ma", "KhachHang", "SELECT SUM(ISNULL(SoCai.PsNo,0)-ISNULL(SoCai.PsCo,0)) FROM SoCai INNER JOIN DM_KhachHang ON SoCai.KhachHang=DM_KhachHang.Ma INNER JOIN DM_ChungTu ON SoCai.LoaiCT=DM_ChungTu.LoaiCT WHERE (DM_ChungTu.TangNoNCC=1 OR DM_ChungTu.GiamNoNCC=1)", 0)
         End Sub
     End Class
 

@@ -97,11 +97,9 @@ CREATE TABLE SoCai_TamXuat (
 )
 GO
 
--- Quotation approval; ID = SoCai.ID of the quotation.
-CREATE TABLE SoCai_BaoGia (
-    ID int NOT NULL PRIMARY KEY,
-    Duyet bit NOT NULL DEFAULT 0
-)
+-- Quotation approval; ID = SoCai.ID of the quotation, Duyet = 1 once approved (SoCai.TinhTrang, usDuyetTinhTrang).
+CREATE VIEW SoCai_BaoGia AS
+SELECT ID, CASE WHEN TinhTrang=1 THEN 1 ELSE 0 END AS Duyet FROM SoCai WHERE LoaiCT='BaoGia'
 GO
 
 -- Outstanding-invoice snapshot. Filled by INSERT ... SELECT without a column list:

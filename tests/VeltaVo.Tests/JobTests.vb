@@ -594,8 +594,9 @@ Public Class JobTests
     Public Sub WholesaleInvoiceShowsTheVouchersProfitAndTakesAQuotationLine()
         fx.Exec("INSERT INTO DM_HangHoa (Ma,Ten,DVT) VALUES ('BB-H','But','Cai')")
         fx.ChungTu("BB-BG", "BaoGia", #3/1/2024#, sKhachHang:="BB-K", sHangHoa:="BB-H", dSoLuong:=10)
-        fx.Exec("INSERT INTO SoCai_BaoGia (ID,Duyet) SELECT ID,1 FROM SoCai WHERE Chung_Tu='BB-BG'")
+        fx.ChungTu("BB-BG0", "BaoGia", #3/3/2024#, sKhachHang:="BB-K", sHangHoa:="BB-H", dSoLuong:=10) ' newer, never approved
         fx.Exec("UPDATE SoCai_Detail SET DonGia=3800,KhuyenMai=5 WHERE Chung_Tu='BB-BG'")
+        DuyetBaoGia("BB-BG")
         fx.ChungTu("BB-HD", "HDBB", #3/5/2024#, sKhachHang:="BB-K", sHangHoa:="BB-H", dSoLuong:=10)
         fx.Exec("UPDATE SoCai_Detail SET DonGia=4000,ThanhTien=40000,GiaVon=34000 WHERE Chung_Tu='BB-HD'")
         Click("mnuBanBuon")
@@ -611,6 +612,15 @@ Public Class JobTests
         Assert.Equal("15.0 %", sTyLe)
         OnModal(Sub() Press(us, "cmdChonBaoGia"), Sub(f) Press(f, "cmdSave"))
         Assert.Equal("CT_ChonBaoGia: sMaHang=BB-H, dSoLuong=10, dDonGia=3800, dKhuyenMai=5", TraVe(us))
+        ' Its approval taken back (the password asked again), the pick lists none.
+        Vtsoft.VtS.TestAnswers.Enqueue("admin")
+        DuyetBaoGia("BB-BG")
+        Dim iDong As Integer = -1
+        OnModal(Sub() Press(us, "cmdChonBaoGia"), Sub(f)
+                                                      iDong = CType(f, CT_ChonBaoGia).grd.Rows.Count
+                                                      f.Close()
+                                                  End Sub)
+        Assert.Equal(0, iDong)
         ' The item's "::" menu lists its purchase prices, a discount amount as a percent of the line (money divides as money).
         fx.ChungTu("BB-MH", "HDMH", #3/2/2024#, sKhachHang:="BB-N", sHangHoa:="BB-H", dSoLuong:=100)
         fx.Exec("UPDATE SoCai_Detail SET DonGia=3000,KhuyenMai=15000 WHERE Chung_Tu='BB-MH'")
@@ -698,20 +708,25 @@ Public Class JobTests
         Assert.Equal("ChungTuKemTheo: bSaved=True, sSoPhieu=, dTongTien=3000000", TraVe(us))
     End Sub
 
-    <Fact>
-    Public Sub QuotationApprovalWritesTheQuotationsStatus()
-        fx.ChungTu("BG-D1", "BaoGia", #3/1/2024#)
+    ''' <summary>Presses the approval of quotation sChungTu in the quotation screen, document approval on; its caption before.</summary>
+    Private Function DuyetBaoGia(ByVal sChungTu As String) As String
         Start.clsSys.bDuyetChungTu = True
         Try
             Click("mnuBaoGia_KhachHang")
             Dim us As Control = LastTab("Báo giá", "usQLBaoGia")
-            Fill(us, "txtBaoGia", "BG-D1")
-            Assert.Equal("Chưa duyệt", us.Controls.Find("cmdPheDuyet", True)(0).Text)
+            Fill(us, "txtBaoGia", sChungTu)
+            DuyetBaoGia = us.Controls.Find("cmdPheDuyet", True)(0).Text
             Press(us, "cmdPheDuyet")
-            Assert.Equal(1, CInt(fx.Value("SELECT TinhTrang FROM SoCai WHERE Chung_Tu='BG-D1'")))
         Finally
             Start.clsSys.bDuyetChungTu = False
         End Try
+    End Function
+
+    <Fact>
+    Public Sub QuotationApprovalWritesTheQuotationsStatus()
+        fx.ChungTu("BG-D1", "BaoGia", #3/1/2024#)
+        Assert.Equal("Chưa duyệt", DuyetBaoGia("BG-D1"))
+        Assert.Equal(1, CInt(fx.Value("SELECT TinhTrang FROM SoCai WHERE Chung_Tu='BG-D1'")))
     End Sub
 
     <Fact>

@@ -64,13 +64,6 @@ Namespace Salesoft
             Return CType(Activator.CreateInstance(t), Control)
         End Function
 
-        ''' <summary>What a public member of one of the program's modules (e.g. "VeltaVo.MdlSaleSoft") returns for args.</summary>
-        Friend Function GoiChuongTrinh(ByVal sFullName As String, ByVal sMember As String, ByVal ParamArray args() As Object) As Object
-            Dim t As Type = KieuChuongTrinh(sFullName)
-            If t Is Nothing Then Return Nothing
-            Return t.InvokeMember(sMember, BindingFlags.InvokeMethod Or BindingFlags.Public Or BindingFlags.Static, Nothing, Nothing, args)
-        End Function
-
         ''' <summary>Opens the program's form sForm as its caller does: Giao (when given) hands it the caller's values, then
         ''' it is shown modally. The form, to read what it handed back; Nothing when there is no such form.</summary>
         Friend Function MoChoNguoiGoi(ByVal sForm As String, ByVal Giao As Action(Of Object)) As Form

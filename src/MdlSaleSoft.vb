@@ -102,13 +102,12 @@ Module MdlSaleSoft
 
     ''' <summary>
     ''' The documents of debt template sMauSQL (BC_CongNoChungTu, BC_CongNoChungTu_NCC) dated up to
-    ''' dteNgay, from the start, as TI_TinhHinhTaiChinh reads them; sKhachHang keeps one customer's (or, with
-    ''' sTruong "NhanVien", one employee's).
+    ''' dteNgay, from the start, as TI_TinhHinhTaiChinh reads them; sKhachHang keeps one customer's.
     ''' </summary>
-    Public Function CongNoChungTu(ByVal sMauSQL As String, ByVal dteNgay As Date, Optional ByVal sKhachHang As String = "", Optional ByVal sTruong As String = "KhachHang") As DataTable
+    Public Function CongNoChungTu(ByVal sMauSQL As String, ByVal dteNgay As Date, Optional ByVal sKhachHang As String = "") As DataTable
         Dim strSQL As String = ss.Get_SQL(vt.ConnectionString, sMauSQL, "")
         If vt.Rong(strSQL) Then Return New DataTable
-        strSQL = Replace(strSQL, "{strCondition1}", IIf(vt.Rong(sKhachHang), "", " AND SoCai." & sTruong & "=@p1") & " AND SoCai.Ngay<=@p0")
+        strSQL = Replace(strSQL, "{strCondition1}", IIf(vt.Rong(sKhachHang), "", " AND SoCai.KhachHang=@p1") & " AND SoCai.Ngay<=@p0")
         strSQL = Replace(strSQL, "AND SoCai.Ngay>={TuNgay}", "")
         strSQL = Replace(strSQL, "{DenNgay}", "@p0")
         Return GetTable_ThamSo(strSQL, dteNgay, sKhachHang)

@@ -332,9 +332,24 @@ Partial Public Class frmMain
                 ' The vouchers (SoCai, which Update_MaChungTuMoi skips) follow too; keyed on Chung_Tu, nothing clashes there.
                 If GetTable_ThamSo("SELECT Column_Name FROM INFORMATION_SCHEMA.Columns WHERE TABLE_NAME='SoCai' AND Column_Name=@p0", s).Rows.Count > 0 Then ExcuteSQL_ThamSo("UPDATE SoCai SET [" & s & "]=@p1 WHERE [" & s & "]=@p0", sCu, sMoi)
                 If Not bGop Then Continue For
-                ' Rows the update could not move (the target already has their key) go, in the update's tables.
+                ' In the update's tables, a table whose update failed (one row clashes with a row of the target) still holds
+                ' the old code: its rows move one by one, and only those the target already has (their key clashes) go.
                 For Each r As DataRow In GetTable_ThamSo("SELECT Table_Name FROM INFORMATION_SCHEMA.Columns WHERE TABLE_NAME<>'SoCai' AND Column_Name=@p0", s).Rows
-                    ExcuteSQL_ThamSo("DELETE FROM [" & r("Table_Name").ToString & "] WHERE [" & s & "]=@p0", sCu)
+                    Dim sBangCon As String = r("Table_Name").ToString
+                    For Each rCu As DataRow In GetTable_ThamSo("SELECT * FROM [" & sBangCon & "] WHERE [" & s & "]=@p0", sCu).Rows
+                        Dim lstGiaTri As New List(Of Object) From {sMoi}
+                        Dim lstDieuKien As New List(Of String)
+                        For Each c As DataColumn In rCu.Table.Columns
+                            If IsDBNull(rCu(c)) Then lstDieuKien.Add("[" & c.ColumnName & "] IS NULL") : Continue For
+                            lstDieuKien.Add("[" & c.ColumnName & "]=@p" & lstGiaTri.Count) : lstGiaTri.Add(rCu(c))
+                        Next
+                        Dim sDieuKien As String = " WHERE " & String.Join(" AND ", lstDieuKien)
+                        Try
+                            ExcuteSQL_ThamSo("UPDATE [" & sBangCon & "] SET [" & s & "]=@p0" & sDieuKien, lstGiaTri.ToArray)
+                        Catch
+                            ExcuteSQL_ThamSo("DELETE FROM [" & sBangCon & "]" & sDieuKien, lstGiaTri.ToArray)
+                        End Try
+                    Next
                 Next
             Next
             vt.Save_TranLog("HT_TranLog", IIf(bGop, "GopMa", "DoiMa"), IIf(bGop, "Gộp mã ", "Đổi mã ") & sBiDanh, sCu & " -> " & sMoi)

@@ -810,6 +810,7 @@ Public Class JobTests
         fx.Exec("INSERT INTO SoCai_Detail (Chung_Tu,HangHoa,So_Luong) VALUES ('ZJ-CT1','ZJ-CU',1)")
         fx.Exec("INSERT INTO BG_KhuyenMai (HangHoa,HangKhuyenMai,So_Luong) VALUES ('ZJ-LK','ZJ-CU',1)")
         fx.Exec("INSERT INTO DM_KhachHang_DonGia (KhachHang,HangHoa,DonGia) VALUES ('ZJ-KH','ZJ-CU',1000)")
+        fx.Exec("INSERT INTO DM_KhachHang_DonGia (KhachHang,HangHoa,DonGia) VALUES ('ZJ-KH2','ZJ-CU',3000)")
         fx.Exec("INSERT INTO DM_KhachHang_DonGia (KhachHang,HangHoa,DonGia) VALUES ('ZJ-KH','ZJ-GOP',2000)")
         Vtsoft.VtS.TestAnswers.Enqueue(RowOf("ZJ-CU"))
         Vtsoft.VtS.TestAnswers.Enqueue("ZJ-MOI")
@@ -819,7 +820,8 @@ Public Class JobTests
         Assert.Equal("ZJ-MOI", fx.Value("SELECT HangKhuyenMai FROM BG_KhuyenMai WHERE HangHoa='ZJ-LK'"))
         Assert.Equal(0, RowsOn("ZJ-CU", "HangHoa") + RowsOn("ZJ-CU", "HangKhuyenMai"))
 
-        ' Merge ZJ-MOI into ZJ-GOP, through the catalogue named by its alias: the customer price of ZJ-GOP stands.
+        ' Merge ZJ-MOI into ZJ-GOP, through the catalogue named by its alias: the customer price of ZJ-GOP stands,
+        ' and the one that clashes with nothing moves.
         Vtsoft.VtS.TestAnswers.Enqueue("DM_HangHoa")
         Vtsoft.VtS.TestAnswers.Enqueue(RowOf("ZJ-MOI"))
         Vtsoft.VtS.TestAnswers.Enqueue(RowOf("ZJ-GOP", sBo:="ZJ-MOI"))
@@ -829,6 +831,7 @@ Public Class JobTests
         Assert.Equal("ZJ-GOP", fx.Value("SELECT HangHoa FROM SoCai_Detail WHERE Chung_Tu='ZJ-CT1'"))
         Assert.Equal("ZJ-GOP", fx.Value("SELECT HangKhuyenMai FROM BG_KhuyenMai WHERE HangHoa='ZJ-LK'"))
         Assert.Equal(2000.0, CDbl(fx.Value("SELECT DonGia FROM DM_KhachHang_DonGia WHERE KhachHang='ZJ-KH'")))
+        Assert.Equal(3000.0, CDbl(fx.Value("SELECT DonGia FROM DM_KhachHang_DonGia WHERE KhachHang='ZJ-KH2' AND HangHoa='ZJ-GOP'")))
         Assert.Equal(0, RowsOn("ZJ-MOI", "HangHoa") + RowsOn("ZJ-MOI", "HangKhuyenMai"))
 
         ' Two positions with a bonus on the same item group: the target keeps its own.
@@ -853,6 +856,7 @@ Public Class JobTests
         fx.Exec("INSERT INTO DM_KhachHang (Ma,Ten) VALUES ('ZJ-K3','Gộp')")
         fx.Exec("INSERT INTO SoCai (Chung_Tu,LoaiCT,KhachHang) VALUES ('ZJ-BB1','BanBuon','ZJ-K1')")
         fx.Exec("INSERT INTO SoCai (Chung_Tu,LoaiCT,KhachHang) VALUES ('ZJ-DH1','DatHang','ZJ-K1')")
+        fx.Exec("INSERT INTO DM_KhachHang_DonGia (KhachHang,HangHoa,DonGia) VALUES ('ZJ-K1','ZJ-H1',1),('ZJ-K1','ZJ-H2',2),('ZJ-K3','ZJ-H1',5)")
         Vtsoft.VtS.TestAnswers.Enqueue("DM_KhachHang")
         Vtsoft.VtS.TestAnswers.Enqueue(RowOf("ZJ-K1", "DM_KhachHang"))
         Vtsoft.VtS.TestAnswers.Enqueue("ZJ-K9")
@@ -866,6 +870,9 @@ Public Class JobTests
         Click("mnuTI_GopDanhMuc")
         Assert.Equal(0, CInt(fx.Value("SELECT COUNT(*) FROM DM_KhachHang WHERE Ma='ZJ-K9'")) + RowsOn("ZJ-K9", "KhachHang"))
         Assert.Equal(2, CInt(fx.Value("SELECT COUNT(*) FROM SoCai WHERE KhachHang='ZJ-K3'")))
+        ' The target's own price stands; the merged customer's price for another item moves to it.
+        Assert.Equal(5.0, CDbl(fx.Value("SELECT DonGia FROM DM_KhachHang_DonGia WHERE KhachHang='ZJ-K3' AND HangHoa='ZJ-H1'")))
+        Assert.Equal(2.0, CDbl(fx.Value("SELECT DonGia FROM DM_KhachHang_DonGia WHERE KhachHang='ZJ-K3' AND HangHoa='ZJ-H2'")))
     End Sub
 
     <Fact>

@@ -209,7 +209,17 @@ Namespace Vtsoft
         Public Shared ReadOnly TestMessages As New List(Of String)
 
         Public Property ConnectionString As String = ""
+        Private iUserDat As Integer
+        ''' <summary>The logged-in user; the one set last is also the user whose catalogue field rights usDanhMuc follows.</summary>
         Public Property iUser As Integer
+            Get
+                Return iUserDat
+            End Get
+            Set(ByVal value As Integer)
+                iUserDat = value
+                usDanhMuc.iUserHienTai = value
+            End Set
+        End Property
         Public Property sUser As String = ""
         Public Property old_value As Object
 #End Region
@@ -728,7 +738,6 @@ Namespace Vtsoft
         Public Sub ThongTinNguoiDung(ByVal user As Integer, ByVal name As String)
             iUser = user
             sUser = name
-            usDanhMuc.iUserHienTai = user
         End Sub
 
         ''' <summary>Stands for the maker's product-registration service, which is not here: registration is never confirmed.</summary>

@@ -1,7 +1,7 @@
 ' Replaces the maker's Vtsoft catalogue grid usDanhMuc: written from the callers on System.Windows.Forms.
 ' The catalogue of an alias (sAlias = HT_DanhMuc.BiDanh) is its table HT_DanhMuc.TenBang with key TruongKhoa, filter
 ' DieuKien and order TruongSapXep; its columns are the HT_DanhMuc_ChiTiet rows (ORDER BY STT), a column with TuBang /
-' TruongLuu / TruongHienThi showing the looked-up name. Columns whose CamQuyenXem holds ",<user id>," are not read.
+' TruongLuu / TruongHienThi showing the looked-up name. Columns whose CamQuyenXem holds ",<user id>," are not read, nor edited in the edit dialog.
 Namespace Vtsoft
 
     Public Class usDanhMuc
@@ -12,8 +12,13 @@ Namespace Vtsoft
         ''' <summary>The current row changed: its key.</summary>
         Public Event Row_Change(ByVal sValue As String)
 
-        ''' <summary>Id of the signed-in user, for CamQuyenXem. Set by vt.ThongTinNguoiDung at login.</summary>
+        ''' <summary>Id of the signed-in user, for CamQuyenXem: the VtS.iUser the program set last (login, re-login).</summary>
         Friend Shared iUserHienTai As Integer
+
+        ''' <summary>True when a field row of HT_DanhMuc_ChiTiet forbids the signed-in user (CamQuyenXem holds ",&lt;id&gt;,").</summary>
+        Friend Shared Function CamXem(ByVal c As DataRow) As Boolean
+            Return c.Table.Columns.Contains("CamQuyenXem") AndAlso ("," & CtlData.NullStr(c("CamQuyenXem")) & ",").Contains("," & iUserHienTai & ",")
+        End Function
 
         Public Property ConnectionString As String
         Public Property sAlias As String = ""
@@ -72,7 +77,6 @@ Namespace Vtsoft
             sSapXep = If(dtDM.Columns.Contains("TruongSapXep"), CtlData.NullStr(r("TruongSapXep")), "")
 
             dtChiTiet = CtlData.GetTable(sConn, "SELECT * FROM HT_DanhMuc_ChiTiet WHERE BiDanh=@B ORDER BY STT", "@B", sAlias)
-            Dim sUser As String = "," & iUserHienTai & ","
             Dim sCot As String = "", sFrom As String = " FROM " & Q(sTenBang)
             lstTimKiem.Clear()
             Dim bKhoa As Boolean = False
@@ -80,7 +84,7 @@ Namespace Vtsoft
                 Dim sTruong As String = CtlData.NullStr(c("Truong"))
                 If sTruong = "" Then Continue For
                 If String.Equals(sTruong, sTruongKhoa, StringComparison.OrdinalIgnoreCase) Then bKhoa = True
-                If dtChiTiet.Columns.Contains("CamQuyenXem") AndAlso ("," & CtlData.NullStr(c("CamQuyenXem")) & ",").Contains(sUser) Then Continue For
+                If CamXem(c) Then Continue For
                 Dim sTuBang As String = Col(c, "TuBang"), sLuu As String = Col(c, "TruongLuu"), sHien As String = Col(c, "TruongHienThi")
                 If sTuBang <> "" AndAlso sLuu <> "" AndAlso sHien <> "" AndAlso Not String.Equals(sTruong, sTruongKhoa, StringComparison.OrdinalIgnoreCase) Then
                     Dim sAs As String = "vts_" & sTruong
@@ -340,6 +344,8 @@ Namespace Vtsoft
                     If dtCols.Select("COLUMN_NAME='" & sName.Replace("'", "''") & "'").Length = 0 Then Continue For
                     Dim sCap As String = sName, ctl As Control
                     Dim rCT() As DataRow = If(lstField.Count = 0, New DataRow() {}, dtCT.Select("Truong='" & sName.Replace("'", "''") & "'"))
+                    ' A field the grid leaves out for this user is neither shown nor saved.
+                    If rCT.Length > 0 AndAlso usDanhMuc.CamXem(rCT(0)) Then Continue For
                     If rCT.Length > 0 AndAlso dtCT.Columns.Contains("TenHienThi") AndAlso CtlData.NullStr(rCT(0)("TenHienThi")) <> "" Then sCap = CtlData.NullStr(rCT(0)("TenHienThi"))
                     Dim sTuBang As String = If(rCT.Length > 0 AndAlso dtCT.Columns.Contains("TuBang"), CtlData.NullStr(rCT(0)("TuBang")), "")
                     If sTuBang <> "" Then

@@ -282,7 +282,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub UserDeclarationSavesTheUsersCustomerGroupsAndCatalogueFieldRights()
-        fx.Exec("INSERT INTO HT_Users (Key1,TenDangNhap,Ten) VALUES (5,N'thu',N'Người thử')")
+        fx.Exec("INSERT INTO HT_Users (Key1,TenDangNhap,Ten,MatKhau) VALUES (5,N'thu',N'Người thử',@p0)", Start.vt.PasswordCode("thu"))
         fx.Exec("INSERT INTO DM_NhomKH (Ma,Ten,STT,QuyenXem) VALUES ('NK1',N'Nhóm 1',1,',1,')")
         fx.Exec("INSERT INTO DM_NhomKH (Ma,Ten,STT,QuyenXem) VALUES ('NK2',N'Nhóm 2',2,',5,')")
         Click("mnuKhaiBaoNguoiDung")
@@ -330,6 +330,29 @@ Public Class JobTests
         Assert.Equal({"Ten"}, lstTick)
         Assert.Equal(",5,", fx.Value("SELECT CamQuyenXem FROM HT_DanhMuc_ChiTiet WHERE BiDanh='DM_HangHoa' AND Truong='Ten'"))
         Assert.Equal(0, CInt(fx.Value("SELECT COUNT(*) FROM HT_DanhMuc_ChiTiet WHERE BiDanh='DM_HangHoa' AND CamQuyenXem LIKE '%,5,%' AND Truong<>'Ten'")))
+
+        ' Logged in again as that user (the password is the login name), the item catalogue leaves the field out, in
+        ' the grid and in the edit dialog, so an edit keeps it; logged in again as admin, it shows.
+        fx.Exec("INSERT INTO DM_HangHoa (Ma,Ten,GiaLe) VALUES ('PQ-H1',N'Tên giữ',1)")
+        Dim DanhMucHangHoa = Function(sUser As String) As Vtsoft.usDanhMuc
+                                 OnModal(Sub() Click("tlsLogin"), Sub(f)
+                                                                      Dim frmLogin As Us_Login = TryCast(f, Us_Login)
+                                                                      If frmLogin Is Nothing Then Exit Sub
+                                                                      frmLogin.txtUserName.Text = sUser
+                                                                      frmLogin.txtPassword.Text = sUser
+                                                                      frmLogin.cmdOK.PerformClick()
+                                                                  End Sub)
+                                 frm.mnuBangDanhMuc.DropDownItems("mnuBDM_DM_HangHoa").PerformClick()
+                                 Return CType(LastTab("Danh mục hàng hóa", "usDanhMuc"), Vtsoft.usDanhMuc)
+                             End Function
+        Dim usDM As Vtsoft.usDanhMuc = DanhMucHangHoa("thu")
+        Assert.False(usDM.grd.Columns.Contains("Ten"), Messages())
+        usDM.grd.CurrentCell = usDM.grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Ma").Value) = "PQ-H1").Cells("Ma")
+        fx.Answer("Ten=Đổi;GiaLe=7")
+        usDM.Edit_Record()
+        Assert.Equal("Tên giữ", fx.Value("SELECT Ten FROM DM_HangHoa WHERE Ma='PQ-H1'"))
+        Assert.Equal(7.0, CDbl(fx.Value("SELECT GiaLe FROM DM_HangHoa WHERE Ma='PQ-H1'")))
+        Assert.True(DanhMucHangHoa("admin").grd.Columns.Contains("Ten"))
     End Sub
 
     ' Jobs whose code had no menu item: the item frmMain's designer now places opens them in a tab.

@@ -63,7 +63,7 @@ Namespace Salesoft
                 If dt.Rows.Count = 0 Then Exit Sub
                 iUsers = iUser
                 FillFields(Me, dt.Rows(0), Cot)
-                oUser = Me : vt.iUser = iUsers : vt.sUser = sTen
+                oUser = Me
             Catch ex As Exception : vt.Msg1(ex.Message)
             End Try
         End Sub

@@ -120,6 +120,12 @@ Namespace Vtsoft
             If sSapXep <> "" Then sSQL &= " ORDER BY " & sSapXep
             dtData = CtlData.GetTable(sConn, sSQL, "@Tim", "%" & sTim & "%")
             grd.DataSource = dtData
+            RaiseRowChange()
+        End Sub
+
+        ''' <summary>Header texts, the key column's visibility and the saved widths, each time the grid makes its columns
+        ''' (again when it gets its binding context in the program's tab).</summary>
+        Private Sub grd_DataBindingComplete(ByVal sender As Object, ByVal e As DataGridViewBindingCompleteEventArgs) Handles grd.DataBindingComplete
             For Each c As DataRow In dtChiTiet.Rows
                 Dim sTruong As String = Col(c, "Truong")
                 If grd.Columns.Contains(sTruong) AndAlso Col(c, "TenHienThi") <> "" Then grd.Columns(sTruong).HeaderText = Col(c, "TenHienThi")
@@ -128,7 +134,6 @@ Namespace Vtsoft
                 grd.Columns(sTruongKhoa).Visible = dtChiTiet.Select("Truong='" & sTruongKhoa.Replace("'", "''") & "'").Length > 0
             End If
             Load_KichThuocCot()
-            RaiseRowChange()
         End Sub
 
         ''' <summary>Key of the current row ("" when none).</summary>

@@ -334,25 +334,39 @@ Public Class JobTests
         ' Logged in again as that user (the password is the login name), the item catalogue leaves the field out, in
         ' the grid and in the edit dialog, so an edit keeps it; logged in again as admin, it shows.
         fx.Exec("INSERT INTO DM_HangHoa (Ma,Ten,GiaLe) VALUES ('PQ-H1',N'Tên giữ',1)")
+        Dim DangNhap = Sub(sUser As String) OnModal(Sub() Click("tlsLogin"), Sub(f)
+                                                                               Dim frmLogin As Us_Login = TryCast(f, Us_Login)
+                                                                               If frmLogin Is Nothing Then Exit Sub
+                                                                               frmLogin.txtUserName.Text = sUser
+                                                                               frmLogin.txtPassword.Text = sUser
+                                                                               frmLogin.cmdOK.PerformClick()
+                                                                           End Sub)
         Dim DanhMucHangHoa = Function(sUser As String) As Vtsoft.usDanhMuc
-                                 OnModal(Sub() Click("tlsLogin"), Sub(f)
-                                                                      Dim frmLogin As Us_Login = TryCast(f, Us_Login)
-                                                                      If frmLogin Is Nothing Then Exit Sub
-                                                                      frmLogin.txtUserName.Text = sUser
-                                                                      frmLogin.txtPassword.Text = sUser
-                                                                      frmLogin.cmdOK.PerformClick()
-                                                                  End Sub)
+                                 DangNhap(sUser)
                                  frm.mnuBangDanhMuc.DropDownItems("mnuBDM_DM_HangHoa").PerformClick()
                                  Return CType(LastTab("Danh mục hàng hóa", "usDanhMuc"), Vtsoft.usDanhMuc)
                              End Function
-        Dim usDM As Vtsoft.usDanhMuc = DanhMucHangHoa("thu")
+        Dim usDM As Vtsoft.usDanhMuc = Nothing
+        Dim Sua = Sub(sTraLoi As String)
+                      usDM.grd.CurrentCell = usDM.grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Ma").Value) = "PQ-H1").Cells("Ma")
+                      fx.Answer(sTraLoi)
+                      usDM.Edit_Record()
+                  End Sub
+        usDM = DanhMucHangHoa("thu")
         Assert.False(usDM.grd.Columns.Contains("Ten"), Messages())
-        usDM.grd.CurrentCell = usDM.grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Ma").Value) = "PQ-H1").Cells("Ma")
-        fx.Answer("Ten=Đổi;GiaLe=7")
-        usDM.Edit_Record()
+        Sua("Ten=Đổi;GiaLe=7")
         Assert.Equal("Tên giữ", fx.Value("SELECT Ten FROM DM_HangHoa WHERE Ma='PQ-H1'"))
         Assert.Equal(7.0, CDbl(fx.Value("SELECT GiaLe FROM DM_HangHoa WHERE Ma='PQ-H1'")))
-        Assert.True(DanhMucHangHoa("admin").grd.Columns.Contains("Ten"))
+        usDM = DanhMucHangHoa("admin")
+        Assert.True(usDM.grd.Columns.Contains("Ten"))
+
+        ' The user locked, a login as that user is refused and the rights stay admin's in Sửa of the open catalogue.
+        fx.Exec("UPDATE HT_Users SET DaXoa=1 WHERE Key1=5")
+        DangNhap("thu")
+        Assert.Contains("đã bị khóa", Messages())
+        Sua("Ten=Admin đổi")
+        Assert.Equal("Admin đổi", fx.Value("SELECT Ten FROM DM_HangHoa WHERE Ma='PQ-H1'"))
+        DangNhap("admin")
     End Sub
 
     ' Jobs whose code had no menu item: the item frmMain's designer now places opens them in a tab.
@@ -428,6 +442,15 @@ Public Class JobTests
         Click("mnuHT_ChungTu")
         us = CType(LastTab("Cấu hình chứng từ", "usDanhMuc"), Vtsoft.usDanhMuc)
         Assert.Contains(CType(us.grd.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) CStr(r("LoaiCT")) = "CDKT")
+        ' An item catalogue, from its first opening (its grid made on screen), shows the names its definition gives and
+        ' the widths saved.
+        fx.Exec("INSERT INTO HT_Registry (Khoa,GiaTri) VALUES ('usDanhMuc.DM_HangHoa.Cot','Ten=234;')")
+        frm.Load_Menu_DanhMuc()
+        frm.mnuBangDanhMuc.DropDownItems("mnuBDM_DM_HangHoa").PerformClick()
+        us = CType(LastTab("Danh mục hàng hóa", "usDanhMuc"), Vtsoft.usDanhMuc)
+        Assert.NotEqual(IntPtr.Zero, us.grd.Handle)
+        Assert.Equal({"Mã hàng", "Tên hàng"}, {us.grd.Columns("Ma").HeaderText, us.grd.Columns("Ten").HeaderText})
+        Assert.Equal(234, us.grd.Columns("Ten").Width)
     End Sub
 
     ' The website jobs open on the website database of the setting (here a database on this machine).

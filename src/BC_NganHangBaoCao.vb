@@ -2,10 +2,12 @@ Imports System.Data.SqlClient
 Public Class BC_NganHangBaoCao
 
     Public Sub Load_GroupReport()
+        Dim dtr As SqlDataReader = Nothing
+        Dim dtrChild As SqlDataReader = Nothing
         Try
             tvwMain.Nodes.Clear()
             Dim strSQL As String = "SELECT Ma,Ten,Icon FROM RB_Main WHERE ISNULL(NhomBC,'')='' ORDER BY TT"
-            Dim dtr As SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, strSQL, "", True)
+            dtr = vt.GetFieldsFromSQL(vt.ConnectionString, strSQL, "", True)
 
             Dim nodes As TreeNode
             Dim i As Integer
@@ -23,7 +25,7 @@ Public Class BC_NganHangBaoCao
                 ' reports with OK=1 are listed, ordered by TT.
                 strSQL = "SELECT Ma,Ten,Icon FROM RB_Main WHERE NhomBC=" & vt.InsSQL(dtr("Ma"), True)
                 strSQL += " AND OK=1 ORDER BY TT"
-                Dim dtrChild As SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, strSQL, "", True)
+                dtrChild = vt.GetFieldsFromSQL(vt.ConnectionString, strSQL, "", True)
                 While dtrChild.Read
                     ' Nodes(i) must be the group node just added. This holds because the tree is
                     ' cleared first and i rises once per group in read order.
@@ -43,6 +45,9 @@ Public Class BC_NganHangBaoCao
 
         Catch ex As Exception
             vt.Msg1(ex.Message)
+        Finally
+            If dtrChild IsNot Nothing AndAlso Not dtrChild.IsClosed Then dtrChild.Close()
+            If dtr IsNot Nothing AndAlso Not dtr.IsClosed Then dtr.Close()
         End Try
     End Sub
 
@@ -57,9 +62,9 @@ Public Class BC_NganHangBaoCao
                 Exit Sub
             End If
             ' ToList copies the collection first, because disposing a control removes it from
-            ' Panel1.Controls during the loop. Every control is disposed, including PictureBox1.
+            ' Panel1.Controls during the loop. Every control is disposed except the picture box.
             For Each c As Windows.Forms.Control In SplitContainer1.Panel1.Controls.Cast(Of Windows.Forms.Control)().ToList()
-                c.Dispose()
+                If Not TypeOf c Is Windows.Forms.PictureBox Then c.Dispose()
             Next
             Dim vtsRBView As New Vtsoft.vtsRB_View
 
@@ -72,6 +77,7 @@ Public Class BC_NganHangBaoCao
             vtsRBView.Refresh()
             vtsRBView.Visible = True
             SplitContainer1.Panel1.Controls.Add(vtsRBView)
+            vtsRBView.BringToFront()
 
         Catch ex As Exception
             vt.Msg(ex.Message, 1)

@@ -117,6 +117,7 @@ Public Class BH_TongHop_CuaHang
                 vt.Msg(obj, 1)
             Next i
         Catch ex As Exception
+            vt.Msg1(ex.Message)
         End Try
     End Sub
 #End Region
@@ -187,7 +188,7 @@ Public Class BH_TongHop_CuaHang
     ''' leaves it empty.
     ''' </summary>
     Private Sub Load_Data_Detail()
-        Dim objDr As SqlDataReader
+        Dim objDr As SqlDataReader = Nothing
         Dim sNhom As String
         Dim sSQL As String
         Dim View As ColumnView = CType(grd.MainView, ColumnView)
@@ -224,7 +225,7 @@ Public Class BH_TongHop_CuaHang
                 Case 4
                     sNhom = "SoCai.LoaiCT IN ('HDXTL')"
                 Case 5
-                    sNhom = "DM_ChungTu.TangTienMat=1"
+                    sNhom = "DM_ChungTu.TangTienMat=1 AND ISNULL(DM_ChungTu.BanHang,0)<>1 AND SoCai.LoaiCT NOT IN ('HHTL','HDMH','HDXTL')"
                 Case 6
                     sNhom = "DM_ChungTu.GiamTienMat=1"
                 Case 7
@@ -244,6 +245,7 @@ Public Class BH_TongHop_CuaHang
             sSQL = Replace(sSQL, "Example Trading Co", clsSys.TenDonVi)
             ' An empty sNhom adds no group filter.
             sSQL = Replace(sSQL, "{strCondition1}", IIf(vt.Rong(sNhom), "", " AND " & sNhom))
+            If Not vt.Rong(cboLoaiTien.Text) Then sSQL &= " AND ISNULL(SoCai.LoaiTien,N'VNĐ')=" & vt.InsSQL(cboLoaiTien.Value, True)
 
             objDr = vt.GetFieldsFromSQL(vt.ConnectionString, sSQL, "", True)
 
@@ -254,6 +256,8 @@ Public Class BH_TongHop_CuaHang
 
         Catch ex As Exception
             vt.Msg1(ex.Message)
+        Finally
+            If objDr IsNot Nothing Then objDr.Close()
         End Try
     End Sub
 #End Region

@@ -118,11 +118,12 @@ Public Class CK_TinhGiaVon
             Dim dr As SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, ss, "", True)
             logTong = vt.CountRecordFromSQL(vt.ConnectionString, ss, "")
             If logTong = 0 Then
+                dr.Close()
                 Exit Sub
             End If
-            ' Total quantity issued before the start date, summed from raw So_Luong. A null sum
-            ' becomes 0.
-            ss = "SELECT SUM(Socai_Detail.So_Luong) AS So_Luong"
+            ' Total quantity issued before the start date, in base units (So_Luong*SL_QuiDoi). A
+            ' null sum becomes 0.
+            ss = "SELECT SUM(ISNULL(Socai_Detail.So_Luong,0)*ISNULL(Socai_Detail.SL_QuiDoi,0)) AS So_Luong"
             ss &= " FROM Socai_Detail INNER JOIN Socai ON Socai_Detail.Chung_Tu=Socai.Chung_tu "
             ss &= " INNER JOIN DM_ChungTu ON SoCai.LoaiCT=DM_ChungTu.LoaiCT"
             ss &= " WHERE DM_ChungTu.GiamKho = 1 AND DM_ChungTu.TinhGiaVon=1"
@@ -176,9 +177,15 @@ Public Class CK_TinhGiaVon
                 slUsed = vt.NullToNumber(red("So_Luong"))
                 While datu = False
                     ' slTon = 0 means the current receipt is used up, so the next one is read.
-                    ' With no receipt left, the method leaves at once.
+                    ' With no receipt left, the readers are closed, the statements collected so far
+                    ' are run and the method leaves.
                     If slTon = 0 Then
                         If dr.Read() = False Then
+                            red.Close()
+                            dr.Close()
+                            red = Nothing
+                            dr = Nothing
+                            If Not vt.Rong(s) Then vt.ExcuteSQL(cmd, s) : s = ""
                             Exit Sub
                         End If
                         slTon = vt.NullToNumber(dr("So_Luong"))
@@ -221,7 +228,7 @@ Public Class CK_TinhGiaVon
                         slTon -= slUsed
                         giaVon += slUsed * vt.NullToNumber(dr("DonGia"))
                         s &= vbCr & "UPDATE Socai_Detail SET GiaVon=" & vt.SQLNumber(giaVon, -1, 5)
-                        s &= ",SL_GiaVon=" & vt.SQLNumber(slUsed, -1, 5)
+                        s &= ",SL_GiaVon=" & vt.SQLNumber(vt.NullToNumber(red("So_Luong")), -1, 5)
                         s &= " WHERE SoCai_Detail.ID = " & red("ID")
                         giaVon = 0
                         datu = True
@@ -263,6 +270,7 @@ Public Class CK_TinhGiaVon
                 s &= " FROM SoCai_Detail INNER JOIN SoCai ON SoCai_Detail.Chung_Tu=SoCai.Chung_Tu"
                 s &= " WHERE SoCai_Detail.HangHoa=" + vt.InsSQL(sMaHang, True)
                 s &= " AND SoCai.Ngay>= " + vt.SQLDate(dtpNgay.Value)
+                vt.ExcuteSQL(cmd, s)
             End If
             slTon = 0
             slDau = 0
@@ -297,17 +305,19 @@ Public Class CK_TinhGiaVon
             Dim rds As SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, ss, "", True)
             Dim log As Double = vt.CountRecordFromSQL(vt.ConnectionString, ss, "")
             pgbXuLy.Maximum = (IIf(log = 0, 1, log))
+            Dim conDong As Boolean = dr.Read()
 
             While rds.Read()
                 pgbXuLy.Value = rds("STT")
                 slDau = vt.NullToNumber(rds("So_Luong"))
                 datu = False
-                While dr.Read() And datu = False
+                While conDong And datu = False
                     If dr("Ngay") <= rds("Ngay") Then
                         slTon += vt.NullToNumber(dr("So_Luong"))
                         ' The running value is built from ThanhTien, not from the taxed DonGia
                         ' column selected above.
                         thanhTienDau += vt.NullToNumber(dr("ThanhTien"))
+                        conDong = dr.Read()
                     Else
                         datu = True
                     End If
@@ -455,6 +465,8 @@ Public Class CK_TinhGiaVon
                 End If
             Else
                 Timer1.Enabled = False
+                dr.Close()
+                dr = Nothing
                 cmdTamDung.Enabled = False
                 cmdExcute.Enabled = True
                 cmdClose.Enabled = True

@@ -21,7 +21,7 @@ Public Class CT_ChietKhauHoaDon
     End Property
     Private Sub cboChuongTrinh_Choice() Handles cboChuongTrinh.Choice
         Try
-            enuSoTienQuyetToan.Text = "" : enuSoTienQuyetToan.Text = ""
+            enuSoTienQuyetToan.Text = "" : enuDaThanhToan.Text = "" : enuSoTien.Text = ""
             If Start.vt.Rong(cboChuongTrinh.Text) Then Exit Sub
             Dim sWhere As String
             sWhere = "SoCai.LoaiCT='QTCKM' "

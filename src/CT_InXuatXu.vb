@@ -28,7 +28,7 @@ Public Class CT_InXuatXu
             ' Para and Value are parallel "#"-separated lists. Each name pairs with the value at
             ' the same position, so both must gain the same number of entries per row.
             Dim Para As String = "KhachHang#DienThoai#DiaChi#GhiChu"
-            Dim Value As String = etxKhachHang.Text & "#" & txtDienThoai.Text & "#" & txtDiaChi.Text & "#" & txtGhiChu.Text
+            Dim Value As String = Replace(etxKhachHang.Text, "#", " ") & "#" & Replace(txtDienThoai.Text, "#", " ") & "#" & Replace(txtDiaChi.Text, "#", " ") & "#" & Replace(txtGhiChu.Text, "#", " ")
             For Each r As DataGridViewRow In grd.Rows
                 ' "+" binds tighter than "&", so row 0 yields "SanPham1". With two rows, the names
                 ' run SanPham1#SoLuong1#DVT1#SanPham2#SoLuong2#DVT2.

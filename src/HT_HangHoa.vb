@@ -87,6 +87,8 @@ Public Class HT_HangHoa
                     ' rule replaces the column price.
                     dbl = MdlSaleSoft.Get_DonGia_HangHoa(ma, sKhachHang)
             End Select
+            rd.Close()
+            rd = Nothing
             sSL = vt.ESP_Input("Xin vui lòng nhập số lượng", "Nhập số lượng", 1, "", Vtsoft.VtS.TypeControl.TextBox, 0)
             ' A cancelled or non-numeric entry leaves quietly, while a zero quantity is reported
             ' to the user.
@@ -95,8 +97,6 @@ Public Class HT_HangHoa
                 vt.Msg1("Số lượng không hợp lệ")
                 Exit Sub
             End If
-            rd.Close()
-            rd = Nothing
             ' Either target, both or neither may be set. The item is added to each one that is
             ' set.
             If ctrHangHoa Is Nothing Then

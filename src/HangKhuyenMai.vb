@@ -73,13 +73,17 @@ Partial Public Class HangKhuyenMai
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Try
+            Dim dSoLuong(grd.Rows.Count - 1) As Double
+            For Each R As DataGridViewRow In grd.Rows
+                ' So_Luong is editable, so CDbl throws on blank or non-numeric text. Every row is
+                ' converted before any is added to frm, and the dialog stays open.
+                dSoLuong(R.Index) = CDbl(R.Cells("So_Luong").Value)
+            Next
+            For Each R As DataGridViewRow In grd.Rows
+                frm.ThemHangVaoLuoi(CStr(R.Cells("Ma").Value), CStr(R.Cells("Ten").Value), CStr(R.Cells("NhomHang").Value), dSoLuong(R.Index), CStr(R.Cells("DVT").Value), vt.NullToNumber(R.Cells("DonGia").Value), vt.NullToNumber(R.Cells("DonGia").Value), 0, "")
+            Next
             ' bChapNhan is True only after accepting.
             bChapNhan = True
-            For Each R As DataGridViewRow In grd.Rows
-                ' So_Luong is editable, so CDbl throws on blank or non-numeric text. Rows before
-                ' the failing one are already added to frm, and the dialog stays open.
-                frm.ThemHangVaoLuoi(CStr(R.Cells("Ma").Value), CStr(R.Cells("Ten").Value), CStr(R.Cells("NhomHang").Value), CDbl(R.Cells("So_Luong").Value), CStr(R.Cells("DVT").Value), vt.NullToNumber(R.Cells("DonGia").Value), vt.NullToNumber(R.Cells("DonGia").Value), 0, "")
-            Next
             Me.Dispose()
         Catch ex As Exception
             vt.Msg(ex.Message, MsgBoxStyle.OkCancel)

@@ -10,7 +10,7 @@ Imports Microsoft.Office.Interop
 Module M_VtSoft
 #Region "Func"
     Public Sub PopAllView(ByVal ConnectionString As String)
-        Dim dr As SqlDataReader
+        Dim dr As SqlDataReader = Nothing
         Try
             ' INFORMATION_SCHEMA.Columns has one row per column, hence DISTINCT, so each view is
             ' dropped once.
@@ -23,7 +23,7 @@ Module M_VtSoft
             ' The first reader is closed before cmd runs a second query, because ADO.NET allows
             ' one open reader per command.
             dr.Close()
-            strSQL = "SELECT  DISTINCT TABLE_NAME  FROM INFORMATION_SCHEMA.Columns  WHERE TABLE_NAME LIKE 'tmp_%'"
+            strSQL = "SELECT  DISTINCT TABLE_NAME  FROM INFORMATION_SCHEMA.Columns  WHERE TABLE_NAME LIKE 'tmp[_]%'"
             cmd.CommandText = strSQL
             dr = cmd.ExecuteReader
             Do While dr.Read
@@ -31,6 +31,7 @@ Module M_VtSoft
             Loop
             dr.Close()
         Catch ex As Exception
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
             vt.Msg(ex.Message, MsgBoxStyle.OkCancel)
         End Try
     End Sub
@@ -94,6 +95,7 @@ Module M_VtSoft
                  & " FROM INFORMATION_SCHEMA.Columns" _
                  & " WHERE TABLE_NAME<>'SoCai' AND Column_Name=" & vt.InsSQL(strField1, True)
         Dim dr As SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, strSQL, "", True)
+        If dr Is Nothing Then Exit Sub
         Do While dr.Read
             strSQL = "UPDATE [" & dr("Table_Name") & "] SET " _
                 & strField1 & "=" _
@@ -297,6 +299,7 @@ Module M_VtSoft
                 frm.Show()
             Else
                 frm.ShowDialog()
+                frm.Dispose()
                 frm = Nothing
             End If
         Catch ex As Exception
@@ -443,6 +446,7 @@ Module M_VtSoft
                 If iDonHang > 0 Then
                     If bHienThiDonHang_Website Then Return
                     bHienThiDonHang_Website = True
+                    Try
                     If vt.Msg("Có " & iDonHang & " chưa được xử lý" & vbCr & "Bạn có muốn xử lý đơn hàng mới không?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
                         bHienThiDonHang_Website = False : Return
                     End If
@@ -455,7 +459,9 @@ Module M_VtSoft
                     End If
                     us.Init_Control(IIf(clsSys.Web_Salesoft_Save_Data, vt.ConnectionString, clsSys.ConnectWebsite), clsUs.iUsers, strCond)
                     vt.ShowForm(us, "Danh sách đơn hàng", True, 100, 0, 500, Screen.PrimaryScreen.WorkingArea.Width)
+                    Finally
                     bHienThiDonHang_Website = False
+                    End Try
                 End If
             End If
         Catch ex As Exception

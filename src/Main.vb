@@ -14,10 +14,11 @@ Module Main
                 If bExists Then System.IO.File.Delete("Connect.bin")
 
 
-                Dim myStreamConnect As Stream = File.OpenRead("ConnectSalesoft.bin")
-                Dim myBinaryFormatConnect As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                Start.clsConnect = CType(myBinaryFormatConnect.Deserialize(myStreamConnect), Vtsoft.Connect)
-                myStreamConnect.Close()
+                Using myStreamConnect As Stream = File.OpenRead("ConnectSalesoft.bin")
+                    Dim myBinaryFormatConnect As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                    Start.clsConnect = CType(myBinaryFormatConnect.Deserialize(myStreamConnect), Vtsoft.Connect)
+                    myStreamConnect.Close()
+                End Using
                 Start.myConnectionString = Start.myConnectionString & "Data Source=" & Start.vt.PasswordDeCode(Start.clsConnect.ServerName) & ";"
                 Start.myConnectionString = Start.myConnectionString & "Initial Catalog=" & Start.vt.PasswordDeCode(Start.clsConnect.Database) & ";"
                 Start.myConnectionString = Start.myConnectionString & "User ID=" & Start.vt.PasswordDeCode(Start.clsConnect.UserName) & ";"

@@ -101,7 +101,9 @@ Module MdlFont
             End If
             If Not vt.Rong(filename) Then
                 ' Image.FromFile keeps the file locked until the image is disposed.
+                Dim oldImage As Image = img.Image
                 img.Image = Image.FromFile(filename)
+                If oldImage IsNot Nothing Then oldImage.Dispose()
             End If
         Catch ex As Exception
             vt.Msg1(ex.Message)

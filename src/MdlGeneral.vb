@@ -231,6 +231,7 @@ Module MdlGeneral
             nTien = (vt.NullToNumber(vt.GetValueFromSQL(vt.ConnectionString, sSQL, "SoTien", "", True)))
             Return nTien
         Catch ex As Exception
+            vt.Msg1(ex.Message)
             Return nTien
         End Try
     End Function
@@ -276,6 +277,7 @@ Module MdlGeneral
             Dim nTien As Double = vt.NullToNumber(vt.GetValueFromSQL(vt.ConnectionString, sSQL, "SoTien", "", True))
             Return nTien
         Catch ex As Exception
+            vt.Msg1(ex.Message)
             Return 0
         End Try
     End Function
@@ -384,6 +386,7 @@ Module MdlGeneral
             Dim nTon As Double = vt.NullToNumber(vt.GetValueFromSQL(vt.ConnectionString, sSQL, "Ton", "", True))
             Return nTon
         Catch ex As Exception
+            vt.Msg1(ex.Message)
             Return 0
         End Try
     End Function
@@ -404,12 +407,12 @@ Module MdlGeneral
     End Function
     'Tim do dai lon nhat cua 1 truong trong bang
     Public Function MaxLen(ByVal strTable As String, ByVal strField As String, Optional ByVal strCondition As String = "")
-        Dim strSQL As String = " SELECT MAX(Len(" & strField & ")) FROM " & strTable
+        Dim strSQL As String = " SELECT MAX(Len(" & strField & ")) AS MaxLen FROM " & strTable
         If Not vt.Rong(strCondition) Then
             strSQL = strSQL & " WHERE " & strCondition
         End If
         If vt.Rong(strSQL) Then Return ""
-        Return vt.NullToNumber(vt.GetValue(vt.ConnectionString, strTable, strField, "", True))
+        Return vt.NullToNumber(vt.GetValueFromSQL(vt.ConnectionString, strSQL, "MaxLen", "", True))
     End Function
 
     Public Function TonNganHangDauKy(ByVal strTuNgay As String, Optional ByVal sNganHang As String = "", Optional ByVal idCuaHang As Integer = 0) As Double
@@ -509,6 +512,7 @@ Module MdlGeneral
     Public Sub ExportWord(ByVal ConnectionString As String, ByVal sTable As String, ByVal sSQL1 As String, ByVal sWordFile As String)
         Dim sw As DataTable = New DataTable()
         Dim da As SqlDataAdapter = New SqlDataAdapter
+        Dim Cnn As Connection = Nothing
         Try
             If UCase(Right(sWordFile, 4)) <> UCase(".doc") Then sWordFile = sWordFile & ".doc"
             Dim sTen As String = sWordFile
@@ -526,7 +530,6 @@ Module MdlGeneral
 
             sDB = "C:\WordTemp.mdb"
             IO.File.Copy(sTemp, sDB, True)
-            Dim Cnn As Connection
             Cnn = New Connection
             Cnn.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sDB & ";Persist Security Info=False")
             Cnn.Execute("DELETE FROM " & sTable)
@@ -569,6 +572,8 @@ Module MdlGeneral
 
         Catch ex As Exception
             vt.Msg(ex.Message, 1)
+        Finally
+            If Cnn IsNot Nothing AndAlso Cnn.State <> ObjectStateEnum.adStateClosed Then Cnn.Close()
         End Try
     End Sub
 

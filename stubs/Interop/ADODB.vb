@@ -57,7 +57,18 @@ Namespace ADODB
         Public Sub Close()
             If cnn IsNot Nothing Then cnn.Dispose() : cnn = Nothing
         End Sub
+
+        Public ReadOnly Property State As ObjectStateEnum
+            Get
+                Return If(cnn Is Nothing, ObjectStateEnum.adStateClosed, ObjectStateEnum.adStateOpen)
+            End Get
+        End Property
     End Class
+
+    Public Enum ObjectStateEnum
+        adStateClosed = 0
+        adStateOpen = 1
+    End Enum
 
     ''' <summary>One column of the current record.</summary>
     Public Class Field

@@ -25,7 +25,10 @@ Public Class RibbonMainForm
             Dim Info As New AlertInfo("Đăng nhập", "Người dùng " & vt.Squarebracket(Ten) & " đăng nhập từ máy " & vt.Squarebracket(TenMayTram))
             AlertControl1.Show(Me, Info)
         Catch ex As Exception
+            Dim dangChay As Boolean = Time_ThongBaoDangNhap.Enabled
+            Time_ThongBaoDangNhap.Stop()
             vt.Msg1(ex.Message)
+            If dangChay Then Time_ThongBaoDangNhap.Start()
         End Try
     End Sub
 

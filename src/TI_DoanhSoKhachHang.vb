@@ -72,12 +72,14 @@ Public Class TI_DoanhSoKhachHang
     Private Sub TI_DoanhSoKhachHang_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             vt.SetFormPro(Me, vt.ConnectionString, 0, 0)
-            If chkAutoExit.Checked = True Then
-                Timer1.Enabled = True
-            End If
             ' Setting Checked in code raises CheckedChanged, not Click, so chkAutoExit_Click does
             ' not run here.
             chkAutoExit.Checked = vt.BToI(Start.clsUs.bTatManHinhLoiNhuan)
+            If chkAutoExit.Checked = True Then
+                Timer1.Enabled = True
+            Else
+                Timer1.Enabled = False
+            End If
             Load_Data()
         Catch ex As Exception
             vt.Msg1(ex.Message)

@@ -74,7 +74,7 @@ Public Class TI_NhaCC_DonGia
                 strSQL = strSQL & vbCr & "INNER JOIN SoCai ON SoCai_Detail.Chung_Tu=SoCai.Chung_tu"
                 strSQL = strSQL & vbCr & "INNER JOIN DM_HangHoa ON SoCai_Detail.HangHoa=DM_HangHoa.Ma "
                 strSQL = strSQL & vbCr & "LEFT OUTER JOIN DM_KhachHang ON SoCai.KhachHang=DM_KhachHang.Ma"
-                strSQL = strSQL & vbCr & "WHERE Socai.LoaiCT='HDMH' AND SoCai_Detail.HangHoa=" & vt.InsSQL(etxHangHoa.Value, True)
+                strSQL = strSQL & vbCr & "WHERE Socai.LoaiCT IN ('HDBB','HDBL') AND SoCai_Detail.HangHoa=" & vt.InsSQL(etxHangHoa.Value, True)
             End If
             dtbLSDonGia = vt.GetFieldsFromSQL(vt.ConnectionString, strSQL, "", True)
             While dtbLSDonGia.Read

@@ -75,6 +75,8 @@ Public Class TI_TinhHinhTaiChinh
             frm.ShowDialog()
         Catch ex As Exception
             vt.Msg1(ex.Message)
+        Finally
+            frm.Dispose()
         End Try
     End Sub
 
@@ -85,6 +87,8 @@ Public Class TI_TinhHinhTaiChinh
             frm.ShowDialog()
         Catch ex As Exception
             vt.Msg1(ex.Message)
+        Finally
+            frm.Dispose()
         End Try
     End Sub
 
@@ -95,6 +99,8 @@ Public Class TI_TinhHinhTaiChinh
             frm.ShowDialog()
         Catch ex As Exception
             vt.Msg1(ex.Message)
+        Finally
+            frm.Dispose()
         End Try
     End Sub
 End Class

@@ -44,10 +44,10 @@ Public Class TraCuu_DatHang_NhaCungCap
             Select Case cboPhamVi.SelectedIndex - 1
                 Case 0
                     If Not vt.Rong(sDK) Then sDK += " AND "
-                    sDK += " ISNULL(SoCai.PsCo,0)<=ISNULL(SoCai_DaGiao.SoTien,0)"
+                    sDK += " ISNULL(SoCai.PsNo,0)<=ISNULL(SoCai_DaGiao.SoTien,0)"
                 Case 1
                     If Not vt.Rong(sDK) Then sDK += " AND "
-                    sDK += " ISNULL(SoCai.PsCo,0)>ISNULL(SoCai_DaGiao.SoTien,0) AND ISNULL(SoCai_DaGiao.SoTien,0)>0 "
+                    sDK += " ISNULL(SoCai.PsNo,0)>ISNULL(SoCai_DaGiao.SoTien,0) AND ISNULL(SoCai_DaGiao.SoTien,0)>0 "
                 Case 2
                     If Not vt.Rong(sDK) Then sDK += " AND "
                     sDK += " ISNULL(SoCai_DaGiao.SoTien,0)=0"

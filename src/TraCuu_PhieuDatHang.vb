@@ -59,10 +59,10 @@ Public Class TraCuu_PhieuDatHang
                 Select Case cboPhamVi.SelectedIndex - 1
                     Case 0 'Hoan thanh
                         If Not .Rong(sSQL) Then sSQL += " AND "
-                        sSQL += " ISNULL(SoCai.PsNo,0)<=ISNULL(SoCai_DaGiao.SoTien,0)"
+                        sSQL += " ISNULL(SoCai.PsCo,0)<=ISNULL(SoCai_DaGiao.SoTien,0)"
                     Case 1 'Chua xong
                         If Not .Rong(sSQL) Then sSQL += " AND "
-                        sSQL += " ISNULL(SoCai.PsNo,0)>ISNULL(SoCai_DaGiao.SoTien,0) AND ISNULL(SoCai_DaGiao.SoTien,0)>0 "
+                        sSQL += " ISNULL(SoCai.PsCo,0)>ISNULL(SoCai_DaGiao.SoTien,0) AND ISNULL(SoCai_DaGiao.SoTien,0)>0 "
                     Case 2 'Chua giao
                         If Not .Rong(sSQL) Then sSQL += " AND "
                         sSQL += " ISNULL(SoCai_DaGiao.SoTien,0)=0"

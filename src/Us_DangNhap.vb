@@ -60,9 +60,12 @@ Public Class Us_DangNhap
             ' current directory before the password is checked. They are kept even when the login
             ' then fails.
             Dim str As Stream = File.Create("ConnectSaleSoft.bin")
-            Dim bf As New BinaryFormatter
-            bf.Serialize(str, clsConnect)
-            str.Close()
+            Try
+                Dim bf As New BinaryFormatter
+                bf.Serialize(str, clsConnect)
+            Finally
+                str.Close()
+            End Try
 
             If clsUs.F_DangNhap(vt.ConnectionString, txtUserName.Text, txtPassword.Text) = False Then
                 txtPassword.Select() : Exit Sub
@@ -211,6 +214,7 @@ Public Class Us_DangNhap
                 vt.Save_TranLog("HT_TranLog", "KhoaSo", "Khóa sổ tự động", "")
             End If
         Catch ex As Exception
+            vt.Msg(ex.Message, 1)
         End Try
     End Sub
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
@@ -227,6 +231,7 @@ Public Class Us_DangNhap
         Try
             ss.ConnectData2014("")
         Catch ex As Exception
+            Throw
         End Try
     End Sub
     Private Sub lblServer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblServer.Click
@@ -285,6 +290,7 @@ Public Class Us_DangNhap
                 rs.Close() : rs = Nothing
             End If
         Catch ex As Exception
+            vt.Msg1(ex.Message)
         End Try
     End Sub
     Private Sub imgLogin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imgLogin.Click

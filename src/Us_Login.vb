@@ -202,10 +202,11 @@ Public Class Us_Login
         End Try
     End Sub
     Private Sub AutoRunSQL()
+        Dim r As SqlClient.SqlDataReader = Nothing
         Try
             Dim sSQL As String
             sSQL = "SELECT * FROM AutoRun "
-            Dim r As SqlClient.SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, sSQL)
+            r = vt.GetFieldsFromSQL(vt.ConnectionString, sSQL)
             Do While r.Read
                 sSQL = r("SQLString").ToString
                 If Not vt.Rong(sSQL) Then
@@ -217,6 +218,7 @@ Public Class Us_Login
             Loop
             r.Close()
         Catch ex As Exception
+            If r IsNot Nothing Then r.Close()
             vt.Msg(ex.Message)
         End Try
     End Sub
@@ -239,6 +241,7 @@ Public Class Us_Login
                 vt.Save_TranLog("HT_TranLog", "KhoaSo", "Khóa sổ tự động")
             End If
         Catch ex As Exception
+            vt.Msg1(ex.Message)
         End Try
     End Sub
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
@@ -254,6 +257,7 @@ Public Class Us_Login
         Try
             ss.ConnectData2014()
         Catch ex As Exception
+            Throw
         End Try
     End Sub
     Private Sub lblServer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblServer.Click
@@ -292,6 +296,7 @@ Public Class Us_Login
         End Try
     End Sub
     Private Sub TuDongBoSungQuyen()
+        Dim r As SqlClient.SqlDataReader = Nothing
         Try
             If Not ss.CoQuyen(False) And clsUs.bCamXemGiaVon Then
                 Dim sSQL As String = "SELECT BiDanh,Truong,CamQuyenXem FROM HT_DanhMuc_ChiTiet"
@@ -299,7 +304,7 @@ Public Class Us_Login
                 ' User ids are matched with commas on both sides. Rows already holding ",id," are
                 ' skipped, so repeated logins add the id only once.
                 sSQL &= vbCr & "AND ISNULL(CamQuyenXem,'') NOT LIKE " & vt.SqlLike("," & clsUs.iUsers & ",")
-                Dim r As SqlClient.SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, sSQL)
+                r = vt.GetFieldsFromSQL(vt.ConnectionString, sSQL)
                 Dim sCamQuyen As String
                 Do While r.Read
                     sCamQuyen = r("CamQuyenXem").ToString
@@ -313,6 +318,8 @@ Public Class Us_Login
                 r = Nothing
             End If
         Catch ex As Exception
+            If r IsNot Nothing Then r.Close()
+            vt.Msg1(ex.Message)
         End Try
     End Sub
 End Class

@@ -133,7 +133,7 @@ Public Class Us_Login2
     Private Sub AutoRunSQL()
         Try
             Dim sSQLcmd As String = "SELECT * FROM AutoRun "
-            Dim myReader As SqlClient.SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, sSQLcmd, "", True)
+            Using myReader As SqlClient.SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, sSQLcmd, "", True)
             While myReader.Read
                 sSQLcmd = myReader("SQLString").ToString
                 If Not vt.Rong(sSQLcmd) Then
@@ -143,7 +143,7 @@ Public Class Us_Login2
                     vt.ExcuteSQL(vt.ConnectionString, sSQLcmd, False, False)
                 End If
             End While
-            myReader.Close()
+            End Using
         Catch ex As Exception
             vt.Msg(ex.Message, 1)
         End Try
@@ -172,6 +172,7 @@ Public Class Us_Login2
                 vt.Save_TranLog("HT_TranLog", "KhoaSo", "Khóa sổ tự động", "")
             End If
         Catch ex As Exception
+            vt.Msg(ex.Message, 1)
         End Try
     End Sub
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
@@ -235,7 +236,7 @@ Public Class Us_Login2
                 ' sides. This keeps repeated logins from adding the user again, and user 5 does
                 ' not match 15.
                 sSQL &= vbCr & "AND ISNULL(CamQuyenXem,'') NOT LIKE " & vt.SqlLike("," & clsUs.iUsers & ",")
-                Dim Datareader As SqlClient.SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, sSQL, "", True)
+                Using Datareader As SqlClient.SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, sSQL, "", True)
                 While Datareader.Read()
                     Dim CamQuyenXem As String = Datareader("CamQuyenXem").ToString
                     CamQuyenXem = vt.AddStr(CamQuyenXem, clsUs.iUsers)
@@ -244,10 +245,10 @@ Public Class Us_Login2
                     sSQL &= " AND Truong=" & vt.InsSQL(Datareader("Truong"), True)
                     vt.ExcuteSQL(vt.ConnectionString, sSQL, True, False)
                 End While
-                Datareader.Close()
-                Datareader = Nothing
+                End Using
             End If
         Catch ex As Exception
+            vt.Msg1(ex.Message)
         End Try
     End Sub
 

@@ -15,7 +15,8 @@ Public Class clsHangHoa
             sSql &= vbCr & "FROM DM_HangHoa"
             sSql &= vbCr & "WHERE DM_HangHoa.Ma=" & vt.InsSQL(sMaHang, True)
             Dim cm As New SqlCommand
-            cm.Connection = New SqlConnection(myConnectionString)
+            Using cn As New SqlConnection(myConnectionString)
+            cm.Connection = cn
             cm.Connection.Open()
             cm.CommandText = sSql
             Dim rdr As SqlDataReader = cm.ExecuteReader
@@ -45,6 +46,7 @@ Public Class clsHangHoa
             cm.Connection.Dispose()
             cm.Dispose()
             cm = Nothing
+            End Using
         Catch ex As Exception
             vt.Msg1(ex.Message)
         End Try
@@ -59,7 +61,8 @@ Public Class clsHangHoa
             sSql = "SELECT DonGia,KhuyenMai,GiaMua,KhuyenMaiMua FROM DM_KhachHang_DonGia"
             sSql &= vbCr & "WHERE " & sCondition
             Dim cm As New SqlCommand
-            cm.Connection = New SqlConnection(myConnectionString)
+            Using cn As New SqlConnection(myConnectionString)
+            cm.Connection = cn
             cm.Connection.Open()
             cm.CommandText = sSql
             Dim rdr As SqlDataReader = cm.ExecuteReader
@@ -75,6 +78,7 @@ Public Class clsHangHoa
             cm.Connection.Dispose()
             cm.Dispose()
             cm = Nothing
+            End Using
         Catch ex As Exception
             vt.Msg1(ex.Message)
         End Try

@@ -2,6 +2,7 @@ Public Class clsNhomKhachHang
     Public Ten, QuyenXem As String
     Public Sub Load_NhomKhachHang(ByVal sMa As String)
         Try
+            Ten = ""
             QuyenXem = ""
             Dim rd As SqlClient.SqlDataReader = vt.GetFields(vt.ConnectionString, "DM_NhomKH", "Ma=" & vt.InsSQL(sMa, True))
             While rd.Read

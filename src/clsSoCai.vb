@@ -12,6 +12,7 @@ Public Class clsSoCai
             IDCuaHang = 0
             Chung_Tu = ""
             Kho = ""
+            NhanVien = ""
             Dim sSql As String
             sSql = "SELECT ID,IDCuaHang,Chung_Tu,Kho,NhanVien FROM SoCai"
             sSql &= vbCr & "WHERE " & sCond1

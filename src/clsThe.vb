@@ -24,7 +24,7 @@ Public Class clsThe
             End If
             Dim sql As String
             sql = "SELECT * FROM DM_The WHERE " & sCond
-            Dim rd As SqlClient.SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, sql, "", True)
+            Using rd As SqlClient.SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, sql, "", True)
             While rd.Read
                 SoThe = rd("SoThe").ToString
                 LoaiThe = CBool(rd("LoaiThe"))
@@ -36,6 +36,7 @@ Public Class clsThe
                 SoLan = CInt(vt.NullToNumber(rd("SoLan")))
                 MucKhuyenMai = vt.NullToNumber(rd("KhuyenMai"))
             End While
+            End Using
         Catch ex As Exception
             vt.Msg1(ex.Message)
         End Try

@@ -38,6 +38,7 @@ Partial Public Class frmMain
         Try
 
             us.ShowDialog()
+            us.Dispose()
             us = Nothing
             ' Menus are reloaded whatever the login dialog returned, including when it was
             ' cancelled.

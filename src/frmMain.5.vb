@@ -101,11 +101,12 @@ Partial Public Class frmMain
     Private Sub mnuNhapHopDong_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNhapHopDong.Click
         Dim us As New Salesoft.usHopDong1
         Try
-            ' Init_Control takes no connection or user here. Errors are swallowed without a
-            ' message, unlike the lookup screen.
+            ' Init_Control takes no connection or user here. Errors are reported with a
+            ' message, like the lookup screen.
             us.Init_Control()
             AddNewTab(tab, us, "Nhập hợp đồng")
         Catch ex As Exception
+            vt.Msg1(ex.Message)
         End Try
     End Sub
 
@@ -193,7 +194,7 @@ Partial Public Class frmMain
     Private Sub mnuHT_PhanHeSuDung_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHT_PhanHeSuDung.Click
         Try
             ' Without the right, the menu does nothing and shows no message. Later exceptions are
-            ' also swallowed silently.
+            ' reported with a message.
             If Not ss.CoQuyen(True) Then Exit Sub
 
             Dim us As New Salesoft.usThamSoHeThong
@@ -204,6 +205,7 @@ Partial Public Class frmMain
 
             AddNewTab(tab, us, "Tham số hệ thống")
         Catch ex As Exception
+            vt.Msg1(ex.Message)
         End Try
     End Sub
 
@@ -274,7 +276,9 @@ Partial Public Class frmMain
                 Else
                     ' After a removal, the next page moves down into index y, and y still advances
                     ' past it.
-                    tab.TabPages.Remove(tab.TabPages.Item(y))
+                    Dim pageRemoved As DevExpress.XtraTab.XtraTabPage = tab.TabPages.Item(y)
+                    tab.TabPages.Remove(pageRemoved)
+                    pageRemoved.Dispose()
                 End If
             End If
         Next
@@ -319,6 +323,7 @@ Partial Public Class frmMain
                 AddNewTab(tab, us, "Xuất nhập nội bộ")
             End If
         Catch ex As Exception
+            vt.Msg(ex.Message, 1)
         End Try
     End Sub
 
@@ -613,7 +618,8 @@ Partial Public Class frmMain
     End Sub
     Private Sub ChamCong_HRM()
         Try
-            ' A failed HRM connection, or any exception, leaves no tab and shows no message.
+            ' A failed HRM connection leaves no tab and shows no message. Any exception is
+            ' reported with a message.
             If Start.ss.ConnectHRM(False) Then
 
                 Dim us As New HRM.usChamCong
@@ -621,6 +627,7 @@ Partial Public Class frmMain
                 AddNewTab(tab, us, "Chấm công")
             End If
         Catch ex As Exception
+            vt.Msg(ex.Message, 1)
         End Try
     End Sub
 End Class

@@ -89,6 +89,7 @@ Partial Public Class frmMain
             Controller.Init_Control(IIf(clsSys.Web_Salesoft_Save_Data, vt.ConnectionString, clsSys.ConnectWebsite), clsUs.iUsers, sZZZ_Where)
             AddNewTab(tab, Controller, "Đơn hàng trên website")
         Catch ex As Exception
+            vt.Msg(ex.Message, 1)
         End Try
     End Sub
 
@@ -139,6 +140,7 @@ Partial Public Class frmMain
             End If
             AddNewTab(tab, bController, "Quản lý công việc")
         Catch ex As System.Exception
+            vt.Msg(ex.Message, 1)
         End Try
     End Sub
 
@@ -158,6 +160,7 @@ Partial Public Class frmMain
             bController.Init_Control(vt.ConnectionString, clsUs.iUsers)
             AddNewTab(tab, bController, "Chi Hoa hồng")
         Catch ex As System.Exception
+            vt.Msg(ex.Message, 1)
         End Try
     End Sub
 
@@ -307,6 +310,7 @@ Partial Public Class frmMain
             bController.Init_Control(clsSys.ConnectHRM, 0)
             AddNewTab(tab, bController, "Bảng lương")
         Catch ex As Exception
+            vt.Msg(ex.Message, 1)
         End Try
 
     End Sub
@@ -338,6 +342,7 @@ Partial Public Class frmMain
                 AddNewTab(tab, bController, "Khóa sổ")
             End If
         Catch ex As Exception
+            vt.Msg(ex.Message, 1)
         End Try
     End Sub
 
@@ -513,6 +518,7 @@ Partial Public Class frmMain
             bController.Init_Control(clsSys.ConnectWebsite, clsUs.iUsers)
             AddNewTab(tab, bController, "Tình trạng hàng hóa")
         Catch ex As Exception
+            vt.Msg(ex.Message, 1)
         End Try
     End Sub
 

@@ -40,6 +40,7 @@ Partial Public Class frmMain
             us.Init_control(clsSys.ConnectWebsite)
             AddNewTab(tab, us, "Hàng khuyến mãi")
         Catch ex As Exception
+            vt.Msg(ex.Message, 1)
         End Try
     End Sub
     Private Sub mnuHangHoa_ComBo1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHangHoa_ComBo1.Click
@@ -150,6 +151,7 @@ Partial Public Class frmMain
                 End If
             Next
         Catch ex As Exception
+            vt.Msg1(ex.Message)
         End Try
     End Sub
     Private Sub InsertMenu(ByVal ctrMenu As ToolStripMenuItem, ByVal dtMenu As DataTable, ByVal iLeve As Int16)
@@ -185,6 +187,7 @@ Partial Public Class frmMain
                 End If
             Next
         Catch ex As Exception
+            vt.Msg1(ex.Message)
         End Try
     End Sub
     Private Sub mnuMarketingAutomation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMarketingAutomation.Click
@@ -303,6 +306,7 @@ Partial Public Class frmMain
         Try
             clsSys.FTP_DownLoad_Report()
         Catch ex As Exception
+            vt.Msg1(ex.Message)
         End Try
     End Sub
     Private Sub mnuNhatKy_CongViec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNhatKy_CongViec.Click
@@ -311,6 +315,7 @@ Partial Public Class frmMain
             If vt.Rong(clsSys.ConnectWebsite) Then
                 us = Nothing
                 vt.Msg1("Bạn chưa khai báo kết nối website")
+                Exit Sub
             End If
             us.Init_Control(clsSys.ConnectWebsite, clsUs.iUsers)
             us.Load_Data(False)

@@ -22,12 +22,12 @@ Partial Public Class frmMain
         End Try
     End Sub
     ''' <summary>
-    ''' Opens the task list as a tab. Any exception is caught and dropped here, so a failure shows
-    ''' no message and opens no tab.
+    ''' Opens the task list as a tab. Any exception is caught here, so a failure shows a message
+    ''' and opens no tab.
     ''' </summary>
     Private Sub DanhSach_CongViec()
         Try
-            If Not vt.Rong(clsSys.ConnectWebsite) Or vt.Rong(clsUs.sEmail) Then
+            If Not (vt.Rong(clsSys.ConnectWebsite) Or vt.Rong(clsUs.sEmail)) Then
                 Dim _cong_viec As New Website.usCongViec
                 ' Users without the general right see only tasks whose NhanVien and NguoiGiao both
                 ' match their own email, with status Mới selected by default. Users with the right
@@ -49,6 +49,7 @@ Partial Public Class frmMain
                 AddNewTab(tab, _cong_viec, "Công việc")
             End If
         Catch ex As Exception
+            vt.Msg1(ex.Message)
 
         End Try
 
@@ -243,6 +244,7 @@ Partial Public Class frmMain
             bCanhBaoThanhToan = uscs.bCanhBaoThanhToan
             AddNewTab(Me.tab, uscs, "Hệ thống cảnh báo")
         Catch ex As Exception
+            vt.Msg1(ex.Message)
 
         End Try
     End Sub
@@ -262,10 +264,11 @@ Partial Public Class frmMain
             vt.Save_Reg_System(vt.ConnectionString, "HT.ThangLuong", Thang, "")
             vt.Save_Reg_System(vt.ConnectionString, "HT.NamLuong", Nam, "")
             ' The in-memory values change only after both saves return. An exception from either
-            ' save is swallowed and leaves clsSys as it was.
+            ' save is reported and leaves clsSys as it was.
             clsSys.iThangLuong = Thang
             clsSys.iNamLuong = Nam
         Catch ex As Exception
+            vt.Msg1(ex.Message)
 
         End Try
     End Sub
@@ -579,6 +582,8 @@ mnuPhanHeTaiChinh.MouseLeave
             frm.ShowDialog()
         Catch ex As Exception
             vt.Msg1(ex.ToString)
+        Finally
+            frm.Dispose()
         End Try
     End Sub
 

@@ -142,6 +142,7 @@ Public Class usChiTiet_CongNo_NhaCC
 
     Private Sub grd_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grd.CellClick
         Try
+            If e.ColumnIndex < 0 Then Exit Sub
             Dim sColName As String = grd.Columns(e.ColumnIndex).Name
             Select Case sColName
                 Case "cmdXem"
@@ -188,7 +189,7 @@ Public Class usChiTiet_CongNo_NhaCC
             ' count. DiaChi is appended to both lists together.
             Dim sFieldNames As String = "TuNgay#DenNgay#NoDau#NoCuoi#BangChu"
             Dim sFieldValues As String = sTuNgay & "#" & sDenNgay & "#" & vt.FormatNumber1(dNoDauKy, -1) & "#" & vt.FormatNumber1(dNoCuoiKy, -1)
-            sFieldValues &= "#" & vt.BangChu(grd.CurrentRow.Cells("CuoiKy").Value, "đồng")
+            sFieldValues &= "#" & vt.BangChu(dNoCuoiKy, "đồng")
 
             Dim sReportName As String = "BC_CongNo_NhaCC_ChungTu"
 

@@ -15,6 +15,7 @@ Public Class usChiTiet_MuaHang
         End Try
     End Sub
     Public Sub Load_Data(ByVal sCond1 As String)
+        Dim dr As SqlClient.SqlDataReader = Nothing
         Try
             grd.Rows.Clear()
             Dim strSQL As String = "SELECT TOP 100 PERCENT Row_Number() Over(ORDER BY SoCai.Ngay, SoCai.Chung_Tu) AS STT," & _
@@ -48,7 +49,7 @@ Public Class usChiTiet_MuaHang
             strSQL = Replace(strSQL, "{strCondition1}", IIf(vt.Rong(sCond1), "", " AND " & sCond1))
 
             'Lấy dữ liệu đổ vào lưới
-            Dim dr As SqlClient.SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, strSQL, "", True)
+            dr = vt.GetFieldsFromSQL(vt.ConnectionString, strSQL, "", True)
             Do While dr.Read
                 Dim row As String() = vt.AddItemToGrid(dr("STT").ToString, vt.FormatDate(dr("Ngay")), dr("Chung_Tu").ToString, dr("KhachHang").ToString, _
                                                        dr("SoHoaDon").ToString, vt.FormatDate(dr("NgayHoaDon")), dr("Ma").ToString, dr("Ten").ToString, dr("NhomHang").ToString, dr("SoLo").ToString, _
@@ -73,6 +74,8 @@ Public Class usChiTiet_MuaHang
             dr.Close() : dr = Nothing
         Catch ex As Exception
             vt.Msg1(ex.Message)
+        Finally
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
         End Try
     End Sub
     Private Sub cmdExcel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdExcel.Click

@@ -75,6 +75,7 @@ Public Class usChucVu
             dta.Close()
             dta = Nothing
         Catch ex As Exception
+            vt.Msg1(ex.Message)
         End Try
     End Sub
     Private Sub cmdSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSave.Click
@@ -94,10 +95,10 @@ Public Class usChucVu
             End If
             If vt.Rong(txtTen.Text) Then
                 Dim sErr As String = "Bạn chưa nhập tên chức vụ"
-                ErrorProvider1.SetError(txtMa, sErr)
+                ErrorProvider1.SetError(txtTen, sErr)
                 Exit Sub
             Else
-                ErrorProvider1.SetError(txtMa, "")
+                ErrorProvider1.SetError(txtMa, "") : ErrorProvider1.SetError(txtTen, "")
             End If
             ' The rate statements are appended to the position statement and run as one batch
             ' below. sCond is still empty here for a new position, so the position is inserted.
@@ -118,14 +119,14 @@ Public Class usChucVu
                     sSQL &= vbCr & vt.SQLNumber(dr.Cells("MucThuong").Value, -1, 5) & ")"
                 End If
             Next
-            ' From now on, saving again updates this position instead of inserting a duplicate.
-            If vt.Rong(sCond) Then sCond = "DM_ChucVu.Ma=" & vt.InsSQL(txtMa.Text, True)
-            ' sCond is keyed on the code, so the code is locked once the position exists.
-            txtMa.Enabled = False
             If Not vt.Rong(sSQL) Then
                 vt.ExcuteSQL(Start.cmd, sSQL)
                 Load_Data()
             End If
+            ' From now on, saving again updates this position instead of inserting a duplicate.
+            If vt.Rong(sCond) Then sCond = "DM_ChucVu.Ma=" & vt.InsSQL(txtMa.Text, True)
+            ' sCond is keyed on the code, so the code is locked once the position exists.
+            txtMa.Enabled = False
         Catch ex As Exception
             vt.Msg1(ex.Message)
         End Try

@@ -69,7 +69,7 @@ Public Class ChucVuTests
         Assert.Equal("Kế toán", db.Value("SELECT Ten FROM DM_ChucVu WHERE Ma='CV9'"))
         us.txtMa.Text = "CV8" : us.txtTen.Text = ""
         us.cmdSave.PerformClick()
-        Assert.Equal("Bạn chưa nhập tên chức vụ", us.ErrorProvider1.GetError(us.txtMa))
+        Assert.Equal("Bạn chưa nhập tên chức vụ", us.ErrorProvider1.GetError(us.txtTen))
         Assert.Equal(0, CInt(db.Value("SELECT COUNT(*) FROM DM_ChucVu WHERE Ma IN ('CV8','')")))
     End Sub
 

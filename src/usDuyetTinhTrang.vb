@@ -42,13 +42,14 @@ Public Class usDuyetTinhTrang
             Dim sSQL As String
             If vt.Rong(sCond1) Then vt.Msg1("Chứng từ không tồn tại !") : Exit Sub
             ' Only taking back an approval asks for the password again. Approving does not.
-            If iTinhTrang = 1 Then If Not vt.ReCheckPassword(vt.ConnectionString, "") Then Exit Sub
+            If iTinhTrang <> 0 Then If Not vt.ReCheckPassword(vt.ConnectionString, "") Then Exit Sub
 
 
             ' Writes 1 when the status is 0, and 0 for any nonzero status.
             sSQL = "UPDATE SoCai SET TinhTrang=" & IIf(iTinhTrang = 0, 1, 0)
             sSQL &= vbCr & "WHERE " & sCond1
             vt.ExcuteSQL(cmd, sSQL)
+            iTinhTrang = CSng(IIf(iTinhTrang = 0, 1, 0))
 
             XemTinhTrang()
             ' The button's parent is this control, so this disposes the container that hosts it.

@@ -28,10 +28,11 @@ Public Class usHangTon
         Dim fr As New TI_NhaCC_DonGia
         Try
             ' fr is created before this check, so it is also released on the empty path.
-            If vt.Rong(sMaHang) Then vt.Msg("Bạn phải chọn mã hàng cần xem chiết khấu", 1) : fr = Nothing : Exit Sub
+            If vt.Rong(sMaHang) Then vt.Msg("Bạn phải chọn mã hàng cần xem chiết khấu", 1) : fr.Dispose() : fr = Nothing : Exit Sub
             fr.sMaHang = sMaHang
             fr.bHoaDonMua = True
             fr.ShowDialog()
+            fr.Dispose()
             fr = Nothing
         Catch ex As Exception
             vt.Msg1(ex.Message)

@@ -156,18 +156,18 @@ Public Class usQL_TMDT
             s += vbCr & "SoCai_TMDT.VanChuyen,SoCai_TMDT.TenHang,SoCai_TMDT.MauSac,SoCai_TMDT.GiaGoc,SoCai_TMDT.KhuyenMai,"
             s += vbCr & "SoCai_TMDT.TroGia,SoCai_TMDT.GiaBan,SoCai_TMDT.SoLuong,SoCai_TMDT.TienHang,SoCai_TMDT.Phi_GiaoDich,"
             s += vbCr & "SoCai_TMDT.Phai_ThanhToan,SoCai_TMDT.KhachHang,SoCai_TMDT.DienThoai,SoCai_TMDT.DiaChi,SoCai_TMDT.TinhTrang,"
-            ' The CASE has no branch for 0, so orders in ChuanBiHang show an empty TrangThai after
-            ' loading. The in-place patch below writes "Chuẩn bị hàng" instead.
-            s += vbCr & "SoCai_TMDT.HT_ThanhToan,CASE SoCai_TMDT.TinhTrang WHEN 1 THEN N'Giao vận chuyển' WHEN 2 THEN N'Giao khách hàng'"
+            ' The CASE has a branch for every status, including 0 (ChuanBiHang). The in-place
+            ' patch below writes the same labels.
+            s += vbCr & "SoCai_TMDT.HT_ThanhToan,CASE SoCai_TMDT.TinhTrang WHEN 0 THEN N'Chuẩn bị hàng' WHEN 1 THEN N'Giao vận chuyển' WHEN 2 THEN N'Giao khách hàng'"
             s += vbCr & "WHEN 3 THEN N'Đã thanh toán' WHEN 4 THEN N'Đã hủy' WHEN 5 THEN N'Đã trả hàng' ELSE '' END AS TrangThai,"
             s += vbCr & "DM_TMDT.Ten AS SanTMDT,HT_Users.Ten AS User1,SoCai_TMDT.Date1,HT_User2.Ten AS User2,SoCai_TMDT.Date2"
             s += vbCr & "FROM SoCai_TMDT LEFT OUTER JOIN DM_TMDT ON DM_TMDT.Ma=SoCai_TMDT.MaSan"
             s += vbCr & "LEFT OUTER JOIN HT_Users ON SoCai_TMDT.user1=HT_Users.Key1"
             s += vbCr & "LEFT OUTER JOIN HT_Users HT_User2 ON SoCai_TMDT.user2=HT_User2.Key1"
             ' The end bound is pushed one day past DenNgay so orders sent on the last day are
-            ' included. For example, DenNgay 15/03 keeps rows up to 16/03 00:00. The range applies
+            ' included. For example, DenNgay 15/03 keeps rows before 16/03 00:00. The range applies
             ' to NgayGui, not NgayDat, and rows with a NULL NgayGui never satisfy the comparison.
-            s += vbCr & "WHERE SoCai_TMDT.NgayGui>={TuNgay} AND NgayGui<=DATEADD(DAY,1,{DenNgay}) {strCondition1}"
+            s += vbCr & "WHERE SoCai_TMDT.NgayGui>={TuNgay} AND NgayGui<DATEADD(DAY,1,{DenNgay}) {strCondition1}"
             Return s
         Catch ex As Exception
             Return ""

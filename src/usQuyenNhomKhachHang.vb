@@ -80,7 +80,7 @@ Public Class usQuyenNhomKhachHang
 
     ''' <summary>
     ''' Saves one UPDATE per grid row, so Load_Data must have filled the grid first. Any failure
-    ''' ends the loop silently, and rows already written stay changed.
+    ''' ends the loop and its message is shown, and rows already written stay changed.
     ''' </summary>
     Public Sub Save_Data(ByVal UserID As Integer)
         Dim o As New clsNhomKhachHang
@@ -107,6 +107,7 @@ Public Class usQuyenNhomKhachHang
             Next
             o = Nothing
         Catch ex As Exception
+            vt.Msg1(ex.Message)
         End Try
     End Sub
 

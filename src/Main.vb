@@ -28,10 +28,11 @@ Module Main
             Else
                 Dim bExists As Boolean = System.IO.File.Exists("Connect.bin")
                 If bExists Then
-                    Dim myStreamConnect As Stream = File.OpenRead("Connect.bin")
-                    Dim myBinaryFormatConnect As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
-                    Start.clsConnect = CType(myBinaryFormatConnect.Deserialize(myStreamConnect), Vtsoft.Connect)
-                    myStreamConnect.Close()
+                    Using myStreamConnect As Stream = File.OpenRead("Connect.bin")
+                        Dim myBinaryFormatConnect As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                        Start.clsConnect = CType(myBinaryFormatConnect.Deserialize(myStreamConnect), Vtsoft.Connect)
+                        myStreamConnect.Close()
+                    End Using
                 End If
 
 
@@ -88,6 +89,7 @@ Module Main
 
             Dim us As New Us_Login
             us.ShowDialog()
+            us.Dispose()
             us = Nothing
             If Start.clsUs.iUsers = 0 Then
                 Start.vt.Msg("Lỗi đăng nhập,bạn hãy chạy bằng file " & Start.clsSys.ApplicationName, 1)

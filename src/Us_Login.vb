@@ -106,9 +106,12 @@ Public Class Us_Login
             ' pre-fills it next time. The file goes to the current working directory, not the
             ' program folder.
             Dim fs As Stream = File.Create("ConnectSalesoft.bin")
-            Dim bf As BinaryFormatter = New BinaryFormatter()
-            bf.Serialize(fs, clsConnect)
-            fs.Close()
+            Try
+                Dim bf As BinaryFormatter = New BinaryFormatter()
+                bf.Serialize(fs, clsConnect)
+            Finally
+                fs.Close()
+            End Try
             ' A failed check leaves the user on the password box. Any message is shown inside
             ' F_DangNhap, not here.
             If Not clsUs.F_DangNhap(vt.ConnectionString, txtUserName.Text, txtPassword.Text) Then        'Đăng nhập

@@ -45,9 +45,12 @@ Public Class Us_Login2
             ' The connection settings and user name are written before the password is checked, so
             ' a failed login still saves the typed user name.
             Dim File As System.IO.Stream = System.IO.File.Create("ConnectSaleSoft.bin")
-            Dim serializer1 As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-            serializer1.Serialize(File, clsConnect)
-            File.Close()
+            Try
+                Dim serializer1 As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                serializer1.Serialize(File, clsConnect)
+            Finally
+                File.Close()
+            End Try
 
             If Not clsUs.F_DangNhap(vt.ConnectionString, txtUserName.Text, txtPassword.Text) Then txtPassword.Select() : Exit Sub
             clsUs.Load_Users(vt.ConnectionString, clsUs.iUsers)

@@ -319,6 +319,7 @@ Module M_VtSoft
                 frm.Show()
             Else
                 frm.ShowDialog()
+                frm.Dispose()
                 frm = Nothing
             End If
         Catch ex As Exception

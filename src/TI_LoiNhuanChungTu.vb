@@ -31,10 +31,12 @@ Public Class TI_LoiNhuanChungTu
     Private Sub TI_LoiNhuanChungTu_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             vt.SetFormPro(Me, vt.ConnectionString)
+            chkAutoExit.Checked = vt.BToI(clsUs.bTatManHinhLoiNhuan)
             If chkAutoExit.Checked = True Then
                 Timer1.Enabled = True
+            Else
+                Timer1.Enabled = False
             End If
-            chkAutoExit.Checked = vt.BToI(clsUs.bTatManHinhLoiNhuan)
             Load_Data()
         Catch ex As Exception
             vt.Msg1(ex.Message)

@@ -77,7 +77,7 @@ Public Class HT_HangHoa
             sql = "SELECT " & sDonGia & " AS DonGia, Ma,Ten,DVT,KhuyenMaiBanBuon AS KhuyenMai FROM DM_HangHoa"
             sql += " WHERE DM_HangHoa.Ma=" & vt.InsSQL(ma, True)
             rd = vt.GetFieldsFromSQL(vt.ConnectionString, sql, "", True)
-            If Not rd.Read Then Exit Sub
+            If Not rd.Read Then rd.Close() : Exit Sub
             ten = rd.Item("Ten").ToString
             sDvt = rd.Item("DVT").ToString
             dbl = vt.NullToNumber(rd("DonGia"))

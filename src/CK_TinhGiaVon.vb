@@ -478,6 +478,7 @@ Public Class CK_TinhGiaVon
             Timer1.Enabled = False
             ' After an error the reader reference is dropped and the timer stopped, so the run
             ' cannot resume.
+            If dr IsNot Nothing Then dr.Close()
             dr = Nothing
         End Try
     End Sub

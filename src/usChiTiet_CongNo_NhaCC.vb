@@ -23,6 +23,7 @@ Public Class usChiTiet_CongNo_NhaCC
     End Sub
 
     Public Sub Load_Data(ByVal sCond1 As String, ByVal TuNgay As String, ByVal DenNgay As String, ByVal dTonDau As Double)
+        Dim rs As SqlClient.SqlDataReader = Nothing
         Try
             grd.Rows.Clear()
             ' dNoCuoiKy starts at the opening balance, so if the query returns no rows the closing
@@ -51,7 +52,6 @@ Public Class usChiTiet_CongNo_NhaCC
             sSQL1 = Replace(sSQL1, "{strCondition1}", IIf(vt.Rong(sCond1), "", " AND " & sCond1), 1, -1, CompareMethod.Binary)
             ' vbCr puts the opening balance on a second header line.
             grd.Columns("DauKy").HeaderText = "Đầu kỳ" & vbCr & vt.FormatNumber1(dTonDau, clsSys.dDonGiaThapPhan)
-            Dim rs As SqlClient.SqlDataReader
             rs = vt.GetFieldsFromSQL(vt.ConnectionString, sSQL1)
             While rs.Read
                 ' Running balance: closing = opening + purchases − returns − payments. For
@@ -76,6 +76,8 @@ Public Class usChiTiet_CongNo_NhaCC
             grd.Columns("CuoiKy").HeaderText = "Cuối kỳ" & vbCr & vt.FormatNumber1(dNoCuoiKy, clsSys.dDonGiaThapPhan)
         Catch ex As Exception
             vt.Msg1(ex.Message)
+        Finally
+            If rs IsNot Nothing AndAlso Not rs.IsClosed Then rs.Close()
         End Try
     End Sub
 

@@ -53,6 +53,7 @@ Public Class usChucVu
         End Try
     End Function
     Private Sub Load_MucThuong_DoanhSo()
+        Dim dta As SqlClient.SqlDataReader = Nothing
         Try
             Dim sDieuKien As String = sCond
             grdThuong.Rows.Clear()
@@ -66,7 +67,7 @@ Public Class usChucVu
             sSQL &= vbCr & "FROM DM_ChucVu_MucThuong AS MucThuong"
             sSQL &= vbCr & "INNER JOIN DM_ChucVu ON MucThuong.ChucVu=DM_ChucVu.Ma"
             sSQL &= vbCr & "WHERE " & sDieuKien & ") AS MucThuong ON DM_LoaiHang.Ma=MucThuong.LoaiHang"
-            Dim dta As SqlClient.SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, sSQL, "", True)
+            dta = vt.GetFieldsFromSQL(vt.ConnectionString, sSQL, "", True)
             While dta.Read
                 ' A zero or missing rate is shown blank; other rates are shown with two decimals.
                 Dim cArr() As String = vt.AddItemToGrid(dta("STT").ToString, dta("Ma").ToString, dta("Ten").ToString, IIf(vt.NullToNumber(dta("MucThuong")) = 0, "", vt.FormatNumber1(dta("MucThuong"), 2)))
@@ -76,6 +77,8 @@ Public Class usChucVu
             dta = Nothing
         Catch ex As Exception
             vt.Msg1(ex.Message)
+        Finally
+            If dta IsNot Nothing AndAlso Not dta.IsClosed Then dta.Close()
         End Try
     End Sub
     Private Sub cmdSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSave.Click

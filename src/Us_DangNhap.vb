@@ -174,9 +174,10 @@ Public Class Us_DangNhap
         End Try
     End Sub
     Private Sub AutoRunSQL()
+        Dim rs As SqlDataReader = Nothing
         Try
             Dim sSQL As String = "SELECT * FROM AutoRun "
-            Dim rs As SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, sSQL, "", True)
+            rs = vt.GetFieldsFromSQL(vt.ConnectionString, sSQL, "", True)
             Do While rs.Read
                 sSQL = rs("SQLString").ToString
                 If vt.Rong(sSQL) = False Then
@@ -188,6 +189,7 @@ Public Class Us_DangNhap
             Loop
             rs.Close()
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
             vt.Msg(ex.Message, 1)
         End Try
     End Sub
@@ -268,6 +270,7 @@ Public Class Us_DangNhap
         End Try
     End Sub
     Private Sub TuDongBoSungQuyen()
+        Dim rs As SqlDataReader = Nothing
         Try
             ' This only runs for users without full rights who are barred from seeing cost price.
             ' It then hides GiaNhap and GiaNhap_USD for them.
@@ -278,7 +281,7 @@ Public Class Us_DangNhap
                 ' Rows whose list already holds ",id," are skipped, so repeated logins never add
                 ' the same user twice.
                 sSQL &= vbCr & "AND ISNULL(CamQuyenXem,'') NOT LIKE " & vt.SqlLike("," & clsUs.iUsers & ",")
-                Dim rs As SqlDataReader = vt.GetFieldsFromSQL(vt.ConnectionString, sSQL, "", True)
+                rs = vt.GetFieldsFromSQL(vt.ConnectionString, sSQL, "", True)
                 Do While rs.Read
                     s = rs("CamQuyenXem").ToString
                     s = vt.AddStr(s, clsUs.iUsers)
@@ -290,6 +293,7 @@ Public Class Us_DangNhap
                 rs.Close() : rs = Nothing
             End If
         Catch ex As Exception
+            If rs IsNot Nothing Then rs.Close()
             vt.Msg1(ex.Message)
         End Try
     End Sub

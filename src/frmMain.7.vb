@@ -207,6 +207,7 @@ Partial Public Class frmMain
             us.Init_Control(vt.ConnectionString, clsUs.iUsers)
             AddNewTab(tab, us, "Kiểm kho")
         Catch ex As Exception
+            vt.Msg1(ex.Message)
         End Try
     End Sub
     Private Sub mnuChepDuLieuBanHang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuChepDuLieuBanHang.Click
@@ -219,6 +220,7 @@ Partial Public Class frmMain
             us.Init_Control(vt.ConnectionString, clsUs.iUsers)
             AddNewTab(tab, us, "Chép dữ liệu bán hàng")
         Catch ex As Exception
+            vt.Msg1(ex.Message)
         End Try
     End Sub
     Private Sub mnuInMaVach_CMH_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInMaVach_CMH.Click
@@ -321,6 +323,7 @@ Partial Public Class frmMain
             us.Load_Data(False)
             AddNewTab(tab, us, "Nhật ký công việc")
         Catch ex As Exception
+            vt.Msg1(ex.Message)
         End Try
     End Sub
     Private Sub mnuDanhSach_KhachHang_ChamSoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

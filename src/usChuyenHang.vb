@@ -137,7 +137,7 @@ Public Class usChuyenHang
             Dim s As String
             s = vt.ViewSourceSQL(sSQL1, "Transfer data", True, "", Vtsoft.VtS.SourceType.Source_SQL, "Chấp nhận").ToString
             If vt.Rong(s) = False Then
-                vt.Save_Reg_System("Sys.TranferData", s, "", "")
+                vt.Save_Reg_System(vt.ConnectionString, "Sys.TranferData", s, "")
                 sSQL1 = s
             End If
         Catch ex As Exception

@@ -632,6 +632,22 @@ Public Class JobTests
             f.Close()
         Next
         Assert.Equal(New String() {"TI_TinhHinhTaiChinh", "BH_TongHop_CuaHang", "CK_TinhGiaVon"}, lstTen.ToArray())
+        ' First in, first out for one item: receipts of 5 at 100 and 10 at 110, issues of 8, 7 and 1 (no stock left).
+        fx.Exec("INSERT INTO DM_HangHoa (Ma,Ten) VALUES ('GV-H','Gao')")
+        For Each o() As Object In {New Object() {"GV-N1", "HDMH", 5, 500}, New Object() {"GV-N2", "HDMH", 10, 1100}, New Object() {"GV-X1", "HDBB", 8, 0}, New Object() {"GV-X2", "HDBB", 7, 0}, New Object() {"GV-X3", "HDBB", 1, 0}}
+            fx.ChungTu(CStr(o(0)), CStr(o(1)), #4/1/2024#, sHangHoa:="GV-H", dSoLuong:=CDbl(o(2)))
+            fx.Exec("UPDATE SoCai SET MucThue=0 WHERE Chung_Tu=@p0", o(0))
+            fx.Exec("UPDATE SoCai_Detail SET ThanhTien=@p1 WHERE Chung_Tu=@p0", o(0), o(3))
+        Next
+        Click("mnuCK_TinhGiaVon_NhapTruoc")
+        Dim ck As CK_TinhGiaVon = frm.MdiChildren.OfType(Of CK_TinhGiaVon)().Single()
+        ck.MdiParent = fx.Show(New Form With {.IsMdiContainer = True}) ' frmMain is not shown here
+        ck.Show()
+        ck.dtpNgay.Value = #4/1/2024# : ck.dtpDenNgay.Value = #4/30/2024#
+        ck.etxHangHoa.Value = "GV-H"
+        ck.cmdExcute.PerformClick()
+        ' The costs found before the stock ran out are written, each issue costed in full.
+        Assert.Equal("830|8|770|7|0|0", String.Join("|", fx.Table("SELECT ISNULL(GiaVon,0),ISNULL(SL_GiaVon,0) FROM SoCai_Detail WHERE Chung_Tu LIKE 'GV-X%' ORDER BY Chung_Tu").Rows.Cast(Of DataRow)().SelectMany(Function(r) {CDbl(r(0)), CDbl(r(1))})))
     End Sub
 
     ' The voucher screens host first-commit dialogs and controls (issue 23): the stand-in hands the program's form the
@@ -788,17 +804,30 @@ Public Class JobTests
             btnLoc.PerformClick()
             lstSo.Add(String.Join(",", f.grd.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("Chung_Tu").Value)))
         Next
+        ' LC-2 is half delivered: listed as not finished (index 2), not as finished (index 1).
+        fx.ChungTu("LC-BB", "HDBB", #11/21/2024#, dPsCo:=100)
+        fx.Exec("UPDATE SoCai SET PhieuDatHang='LC-2' WHERE Chung_Tu='LC-BB'")
+        f.dtpTuNgay.Value = #11/1/2024# : f.dtpDenNgay.Value = #11/30/2024#
+        For Each i As Integer In {1, 2}
+            f.cboPhamVi.SelectedIndex = i
+            btnLoc.PerformClick()
+            lstSo.Add(String.Join(",", f.grd.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("Chung_Tu").Value)))
+        Next
         CloseForms(Of TraCuu_PhieuDatHang)()
-        Assert.Equal(New String() {"LC-1", "LC-2,LC-1", ""}, lstSo.ToArray())
+        Assert.Equal(New String() {"LC-1", "LC-2,LC-1", "", "", "LC-2"}, lstSo.ToArray())
     End Sub
 
     <Fact>
     Public Sub MarketplaceMenuListsTheOrdersAndChangesAStatusOnlyWithThePassword()
         fx.Exec("INSERT INTO SoCai_TMDT (MaDonHang,TenHang,MaSan,NgayGui,TinhTrang) VALUES ('TM-1',N'Áo','SHOPEE',@p0,0)", Today)
+        ' Sent at the first moment of the day after the period: outside it.
+        fx.Exec("INSERT INTO SoCai_TMDT (MaDonHang,TenHang,MaSan,NgayGui,TinhTrang) VALUES ('TM-2',N'Mũ','SHOPEE',@p0,0)", Today.AddDays(1))
         Click("mnuSanTMDT")
         Dim us As usQL_TMDT = CType(LastTab("Sàn TMĐT", "usQL_TMDT"), usQL_TMDT)
-        ' The only order, so the focused row.
+        ' The only order of the period, so the focused row.
         Assert.True(TestDb.RowOf(us.grdView, "MaDonHang", "TM-1") = 0, Messages())
+        Assert.Equal(-1, TestDb.RowOf(us.grdView, "MaDonHang", "TM-2"))
+        Assert.Equal("Chuẩn bị hàng", us.grdView.GetRowCellValue(0, "TrangThai"))
         fx.Answer("sai")
         us.mnuGiaoVanChuyen.PerformClick()
         Assert.Contains("Mật khẩu bạn vào không hợp lệ", Messages())

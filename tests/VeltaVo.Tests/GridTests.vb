@@ -40,8 +40,13 @@ Public Class GridTests
         db.ChungTu("G-PT1", "PhieuThu", Today, dPsNo:=300)
         db.ChungTu("G-BG1", "BaoGia", Today, dPsCo:=7000)
         db.ChungTu("G-BL0", "HDBL", Today.AddDays(-10), dPsCo:=9000)
+        db.ChungTu("G-BL3", "HDBL", Today, dPsCo:=2)
+        db.Exec("UPDATE SoCai SET LoaiTien='USD' WHERE Chung_Tu='G-BL3'")
         Dim frm As New BH_TongHop_CuaHang
         db.Show(frm)
+        ' In VNĐ (the totals reload with the period), the USD sale is in neither the total nor the entries.
+        frm.cboLoaiTien.Value = "VNĐ"
+        frm.dtpDenNgay.Value = Today.AddDays(1)
         Dim view As DevExpress.XtraGrid.Views.Grid.GridView = frm.grdViewKeHoach
         Assert.Equal(2, view.RowCount)
         Dim iBan As Integer = TestDb.RowOf(view, "Nhom", 1)

@@ -1,4 +1,4 @@
-' The jobs of frmMain's menu items, tool buttons and timer (issue 11): each is clicked as the user
+' The jobs of frmMain's menu items, tool buttons and timer: each is clicked as the user
 ' clicks it, on a frmMain that is not shown (its Load would run the start-up), with the administrator
 ' logged in as Us_Login logs in, against the SQL Server stand-in.
 Imports System.Data.SqlClient
@@ -650,7 +650,7 @@ Public Class JobTests
         Assert.Equal("830|8|770|7|0|0", String.Join("|", fx.Table("SELECT ISNULL(GiaVon,0),ISNULL(SL_GiaVon,0) FROM SoCai_Detail WHERE Chung_Tu LIKE 'GV-X%' ORDER BY Chung_Tu").Rows.Cast(Of DataRow)().SelectMany(Function(r) {CDbl(r(0)), CDbl(r(1))})))
     End Sub
 
-    ' The voucher screens host first-commit dialogs and controls (issue 23): the stand-in hands the program's form the
+    ' The voucher screens host first-commit dialogs and controls: the stand-in hands the program's form the
     ' caller's values, the form computes, and what it hands back shows on the screen.
     <Fact>
     Public Sub WholesaleInvoiceShowsTheVouchersProfitAndTakesAQuotationLine()

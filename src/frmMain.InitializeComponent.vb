@@ -1,5 +1,5 @@
 ' The designer part of frmMain that the other frmMain files use: it creates the menu, tool bar,
-' status bar, timer and tab control declared in frmMain.vb, frmMain.2.vb ... frmMain.5.Designer.vb.
+' status bar, timer and tab control declared in the other frmMain files.
 Partial Class frmMain
     Inherits System.Windows.Forms.Form
 
@@ -59,7 +59,7 @@ Partial Class frmMain
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
-        ' Menu items of the frmMain jobs that had no item (their handlers are in frmMain.5 ... frmMain.12).
+        ' Menu items of the frmMain jobs that had no item (their handlers are in the other frmMain files).
         Me.mnuDM_LoaiTS = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuDM_LoaiTS.Name = "mnuDM_LoaiTS"
         Me.mnuDM_LoaiTS.Text = "Danh mục loại hình tài sản"

@@ -99,7 +99,7 @@ Namespace Salesoft
                 Next
                 ' Connection strings may be stored coded (PasswordCode); a plain one is kept as it is.
                 ConnectWebsite = vt.PasswordDeCode(ConnectWebsite) : ConnectHRM = vt.PasswordDeCode(ConnectHRM)
-                ' Values the program itself saves under its own keys (frmMain.6 website link, frmMain.8 payroll month).
+                ' Values the program itself saves under its own keys (frmMain: website link, payroll month).
                 If ConnectWebsite = "" AndAlso reg.ContainsKey("ConnectWebsite") Then ConnectWebsite = vt.PasswordDeCode(NzS(reg("ConnectWebsite")))
                 If iThangLuong = 0 AndAlso reg.ContainsKey("HT.ThangLuong") Then iThangLuong = CInt(Val(NzS(reg("HT.ThangLuong"))))
                 If iNamLuong = 0 AndAlso reg.ContainsKey("HT.NamLuong") Then iNamLuong = CInt(Val(NzS(reg("HT.NamLuong"))))

@@ -177,7 +177,7 @@ Namespace Vtsoft
     End Class
 End Namespace
 
-' Imported by the program (frmMain.6.vb, frmMain.8.vb) but nothing in them is used.
+' Imported by the program (frmMain.CashFinanceAndWebsite.vb, frmMain.TasksAssetsAndAccounting.vb) but nothing in them is used.
 Namespace Vtsoft.ValueConvert
     Friend Module Zz_ValueConvert
     End Module

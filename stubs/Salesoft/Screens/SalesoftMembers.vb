@@ -5,9 +5,9 @@
 Namespace Salesoft
 
 #Region " Forms "
-    ''' <summary>Barcode printing window (frmMain.7 mnuIn_MaVach: New, Show).</summary>
+    ''' <summary>Barcode printing window (frmMain mnuIn_MaVach: New, Show).</summary>
     Public Class CT_MaVach : Inherits FormStandIn : End Class
-    ''' <summary>Asset hand-over slip (frmMain.8 mnuPhieuBanGiaoTaiSan: New, ShowDialog).</summary>
+    ''' <summary>Asset hand-over slip (frmMain mnuPhieuBanGiaoTaiSan: New, ShowDialog).</summary>
     Public Class frmPhieuBanGiaoTaiSan : Inherits FormStandIn : End Class
 #End Region
 
@@ -106,7 +106,7 @@ Namespace Salesoft
         Public Source As LoaiDoiTuong
     End Class
 
-    ''' <summary>New customer profile (frmMain.9 mnuHoSoKhachHang: Init_Control(iUser, conn), then KhoiTaoKhachhang).</summary>
+    ''' <summary>New customer profile (frmMain mnuHoSoKhachHang: Init_Control(iUser, conn), then KhoiTaoKhachhang).</summary>
     Public Class usKhachHang
         Inherits UserConnScreen
         Public Sub KhoiTaoKhachhang()
@@ -235,7 +235,7 @@ Namespace Salesoft
         Public bNhaCungCap As Boolean
     End Class
 
-    ''' <summary>Internal sale; frmMain.9 renames it through its title label lblTenPhieu.</summary>
+    ''' <summary>Internal sale; frmMain renames it through its title label lblTenPhieu.</summary>
     Public Class usBanHang_NoiBo
         Inherits StandardScreen
         Public lblTenPhieu As New Label

@@ -72,14 +72,10 @@ Public Class TI_DoanhSoKhachHang
     Private Sub TI_DoanhSoKhachHang_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             vt.SetFormPro(Me, vt.ConnectionString, 0, 0)
-            ' Setting Checked in code raises CheckedChanged, not Click, so chkAutoExit_Click does
-            ' not run here.
+            ' Setting Checked in code raises CheckedChanged, not Click, so chkAutoExit_Click is
+            ' called to set the timer.
             chkAutoExit.Checked = vt.BToI(Start.clsUs.bTatManHinhLoiNhuan)
-            If chkAutoExit.Checked = True Then
-                Timer1.Enabled = True
-            Else
-                Timer1.Enabled = False
-            End If
+            chkAutoExit_Click(chkAutoExit, EventArgs.Empty)
             Load_Data()
         Catch ex As Exception
             vt.Msg1(ex.Message)

@@ -32,11 +32,7 @@ Public Class TI_LoiNhuanChungTu
         Try
             vt.SetFormPro(Me, vt.ConnectionString)
             chkAutoExit.Checked = vt.BToI(clsUs.bTatManHinhLoiNhuan)
-            If chkAutoExit.Checked = True Then
-                Timer1.Enabled = True
-            Else
-                Timer1.Enabled = False
-            End If
+            chkAutoExit_Click(chkAutoExit, EventArgs.Empty)
             Load_Data()
         Catch ex As Exception
             vt.Msg1(ex.Message)

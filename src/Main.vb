@@ -17,7 +17,6 @@ Module Main
                 Using myStreamConnect As Stream = File.OpenRead("ConnectSalesoft.bin")
                     Dim myBinaryFormatConnect As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
                     Start.clsConnect = CType(myBinaryFormatConnect.Deserialize(myStreamConnect), Vtsoft.Connect)
-                    myStreamConnect.Close()
                 End Using
                 Start.myConnectionString = Start.myConnectionString & "Data Source=" & Start.vt.PasswordDeCode(Start.clsConnect.ServerName) & ";"
                 Start.myConnectionString = Start.myConnectionString & "Initial Catalog=" & Start.vt.PasswordDeCode(Start.clsConnect.Database) & ";"
@@ -31,7 +30,6 @@ Module Main
                     Using myStreamConnect As Stream = File.OpenRead("Connect.bin")
                         Dim myBinaryFormatConnect As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
                         Start.clsConnect = CType(myBinaryFormatConnect.Deserialize(myStreamConnect), Vtsoft.Connect)
-                        myStreamConnect.Close()
                     End Using
                 End If
 

@@ -42,8 +42,6 @@ Public Class clsHangHoa
             End While
             rdr.Close()
             rdr = Nothing
-            cm.Connection.Close()
-            cm.Connection.Dispose()
             cm.Dispose()
             cm = Nothing
             End Using
@@ -74,8 +72,6 @@ Public Class clsHangHoa
             End While
             rdr.Close()
             rdr = Nothing
-            cm.Connection.Close()
-            cm.Connection.Dispose()
             cm.Dispose()
             cm = Nothing
             End Using

@@ -349,7 +349,7 @@ Public Class usChiTiet_CongNo
         End Set
     End Property
 
-    Private Sub grd_DoubleClick1(ByVal sender As Object, ByVal e As System.EventArgs) Handles grd.DoubleClick
+    Private Sub grd_DoubleClick1(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             If grd.Rows.Count = 0 Then Exit Sub
             cmdXemChungTu_Click(sender, e)

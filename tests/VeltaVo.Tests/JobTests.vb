@@ -229,6 +229,10 @@ Public Class JobTests
         Assert.Equal(500.0, So(grd, 0, "DauKy"))
         Assert.Equal(2500.0, So(grd, 0, "CuoiKy"))
         Assert.Equal(1500.0, So(grd, 3, "CuoiKy"))
+        ' A double click on a line opens its voucher once.
+        Vtsoft.VtS.TestMessages.Clear()
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grd, {EventArgs.Empty})
+        Assert.Single(Vtsoft.VtS.TestMessages, Function(m) m.Contains(CStr(grd.CurrentRow.Cells("Chung_Tu").Value)))
         ' From the middle: the documents before it, an unlinked receipt and a return among them, make the opening.
         grd = XemBaoCao("mnuKhachHang_CongNo", "CN-K1", dTuNgay:=#11/8/2024#)
         Assert.Equal(2000.0, So(grd, 0, "DauKy"))

@@ -172,7 +172,7 @@ Public Class usNhapExcel
                 Return CStr(intCol1)
             Case 2
                 strKytu = Mid(strCol, 1, 1)
-                intCol1 = ((Asc(strKytu) - intKytu) * intNumCols) + (Asc(strKytu) - intKytu - 1)
+                intCol1 = (Asc(strKytu) - intKytu) * intNumCols
                 strKytu = Mid(strCol, 2, 1)
                 intCol2 = Asc(strKytu) - intKytu
                 Return CStr(intCol1 + intCol2)
@@ -192,7 +192,7 @@ Public Class usNhapExcel
         intKytu = 64
         intNumCols = 26
 
-        intDu = intExp Mod intNumCols
+        intDu = (intExp - 1) Mod intNumCols + 1
 
         Select Case intExp
             Case 1 To 26
@@ -279,6 +279,8 @@ Public Class usNhapExcel
                 Select Case Me.cboFont.SelectedIndex
                     Case 1
                         strData = Convert1.ChuyenMa(strData, 2, 4)
+                    Case 2
+                        strData = Convert1.ChuyenMa(strData, 1, 4)
                 End Select
                 strArrData(intCol) = strData
             Next
@@ -604,10 +606,11 @@ Public Class usNhapExcel
     End Function
 
     ''' <summary>
-    ''' Re-runs GetSourceExcel, which reads the mapping of SanTMDT.
+    ''' Takes the chosen marketplace as SanTMDT and re-runs GetSourceExcel, which reads its mapping.
     ''' </summary>
     Private Sub cboTMDT_Choice() Handles cboTMDT.Choice
         Try
+            SanTMDT = CStr(cboTMDT.Value)
             Call GetSourceExcel()
         Catch ex As Exception
             vt.Msg1(ex.Message)

@@ -67,6 +67,12 @@ Public Class ImportExportTests
         Assert.Equal(3, CInt(db.Value("SELECT COUNT(*) FROM SoCai_TMDT")))
         Assert.Equal(50000.0, CDbl(db.Value("SELECT TienHang FROM SoCai_TMDT WHERE MaDonHang='O2'")))
 
+        ' Picking another marketplace loads its own pairing, which the next run saves back under it.
+        db.Exec("UPDATE DM_TMDT SET ArrField='MaDonHang#TenHang#MauSac',ArrExcel='0#1#2' WHERE Ma='TIKI'")
+        Dim cbo As ComboBox = CType(us.cboTMDT.Controls(0), ComboBox)
+        cbo.SelectedIndex = cbo.Items.IndexOf("Tiki")
+        Assert.Equal("MaDonHang#TenHang#MauSac", us.lblField.Text)
+
         ' "Trở về" closes the import window.
         us.cmdClose.PerformClick()
         Assert.True(frmHost.IsDisposed)
@@ -80,6 +86,31 @@ Public Class ImportExportTests
         Import(us, Workbook("MaDonHang,TenHang,GiaBan", New Object() {"T1", "Ghế", 10.0}), True)
         Assert.Contains("Bạn chưa chọn đủ", db.Messages)
         Assert.Equal(0, CInt(db.Value("SELECT COUNT(*) FROM SoCai_TMDT WHERE MaSan='TIKI'")))
+    End Sub
+
+    <Fact>
+    Public Sub NhapExcelLoadsEveryColumnOfTheSheetAndConvertsVniRows()
+        Dim us As New usNhapExcel With {.SanTMDT = "TIKI", .TinhTrangNhap = "0"}
+        db.Show(us)
+        us.Init_Control(db.Conn)
+        us.cboFont.SelectedIndex = 2
+        ' The end column found from the header row is read up to it, at AZ and past it.
+        For Each n As Integer In {52, 54}
+            Dim sCols As String = "MaDonHang", row As New List(Of Object) From {"x"}
+            For i As Integer = 2 To n
+                sCols &= ",K" & i
+                row.Add("x")
+            Next
+            db.Answer(Workbook(sCols, row.ToArray()))
+            us.cmdChonFile.PerformClick()
+            us.cmdLoad.PerformClick()
+            Assert.Equal("K" & n, us.grd.Columns(us.grd.Columns.Count - 1).HeaderText)
+        Next
+        ' A VNI file's rows are converted as its headers are.
+        db.Answer(Workbook("MaDonHang,TenHang,MauSac", New Object() {"V1", "AÙo", "ñoû"}))
+        us.cmdChonFile.PerformClick()
+        us.cmdLoad.PerformClick()
+        Assert.Equal("Áo|đỏ", us.grd.Rows(0).Cells(1).Value & "|" & us.grd.Rows(0).Cells(2).Value)
     End Sub
 
     <Fact>

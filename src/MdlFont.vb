@@ -3,37 +3,37 @@ Option Explicit On
 Module MdlFont
 
     Public Structure NONCLIENTMETRICS
-        Dim cbSize As Long
-        Dim iBorderWidth As Long
-        Dim iScrollWidth As Long
-        Dim iScrollHeight As Long
-        Dim iCaptionWidth As Long
-        Dim iCaptionHeight As Long
+        Dim cbSize As Integer
+        Dim iBorderWidth As Integer
+        Dim iScrollWidth As Integer
+        Dim iScrollHeight As Integer
+        Dim iCaptionWidth As Integer
+        Dim iCaptionHeight As Integer
         Dim lfCaptionFont As LOGFONT
-        Dim iSMCaptionWidth As Long
-        Dim iSMCaptionHeight As Long
+        Dim iSMCaptionWidth As Integer
+        Dim iSMCaptionHeight As Integer
         Dim lfSMCaptionFont As LOGFONT
-        Dim iMenuWidth As Long
-        Dim iMenuHeight As Long
+        Dim iMenuWidth As Integer
+        Dim iMenuHeight As Integer
         Dim lfMenuFont As LOGFONT
         Dim lfStatusFont As LOGFONT
         Dim lfMessageFont As LOGFONT
     End Structure
 
     Public Structure ICONMETRICS
-        Dim cbSize As Long
-        Dim iHorzSpacing As Long
-        Dim iVertSpacing As Long
-        Dim iTitleWrap As Long
+        Dim cbSize As Integer
+        Dim iHorzSpacing As Integer
+        Dim iVertSpacing As Integer
+        Dim iTitleWrap As Integer
         Dim lfFont As LOGFONT
     End Structure
 
     Public Structure LOGFONT
-        Dim lfHeight As Long
-        Dim lfWidth As Long
-        Dim lfEscapement As Long
-        Dim lfOrientation As Long
-        Dim lfWeight As Long
+        Dim lfHeight As Integer
+        Dim lfWidth As Integer
+        Dim lfEscapement As Integer
+        Dim lfOrientation As Integer
+        Dim lfWeight As Integer
         Dim lfItalic As Byte
         Dim lfUnderline As Byte
         Dim lfStrikeOut As Byte
@@ -42,14 +42,14 @@ Module MdlFont
         Dim lfClipPrecision As Byte
         Dim lfQuality As Byte
         Dim lfPitchAndFamily As Byte
-        Dim lfFaceName() As Byte
+        <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.ByValArray, SizeConst:=32)> Dim lfFaceName() As Byte
     End Structure
 
     Private Declare Function GetLocaleInfo Lib "kernel32" Alias "GetLocaleInfoA" (ByVal Locale As Long, ByVal LCType As Long, ByVal lpLCData As String, ByVal cchData As Long) As Long
     Public Declare Function GetUserDefaultLCID Lib "kernel32" () As Long
     Public Declare Function PostMessage Lib "user32" Alias "PostMessageA" (ByVal hwnd As Long, ByVal wMsg As Long, ByVal wParam As Long, ByVal lParam As Long) As Long
-    Public Declare Function SystemParametersInfo Lib "user32" Alias "SystemParametersInfoA" (ByVal uAction As Long, ByVal uParam As Long, ByVal lpvParam As NONCLIENTMETRICS, ByVal fuWinIni As Long) As Long
-    Public Declare Function SystemParametersInfoIcon Lib "user32" Alias "SystemParametersInfoA" (ByVal uAction As Long, ByVal uParam As Long, ByVal lpvParam As ICONMETRICS, ByVal fuWinIni As Long) As Long
+    Public Declare Function SystemParametersInfo Lib "user32" Alias "SystemParametersInfoA" (ByVal uAction As Integer, ByVal uParam As Integer, ByRef lpvParam As NONCLIENTMETRICS, ByVal fuWinIni As Integer) As Integer
+    Public Declare Function SystemParametersInfoIcon Lib "user32" Alias "SystemParametersInfoA" (ByVal uAction As Integer, ByVal uParam As Integer, ByRef lpvParam As ICONMETRICS, ByVal fuWinIni As Integer) As Integer
     Public Declare Function SetLocaleInfo Lib "kernel32.dll" Alias "SetLocaleInfoA" (ByVal Locale As Long, ByVal LCType As Long, ByVal lpLCData As String) As Boolean
 
     ''' <summary>

@@ -178,7 +178,7 @@ Public Class usChiTiet_CongNo
         End Try
     End Sub
 
-    Private Sub grd_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grd.DoubleClick
+    Private Sub grd_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             If grd.Rows.Count = 0 Then Exit Sub
             clsCT.XemChungTu(vt.ConnectionString, clsUs.iUsers, clsChungTu.LoaiChungTu.DMNull, "Socai.Chung_Tu=" & vt.InsSQL(grd.CurrentRow.Cells("Chung_Tu").Value, True), 0, False)
@@ -349,7 +349,7 @@ Public Class usChiTiet_CongNo
         End Set
     End Property
 
-    Private Sub grd_DoubleClick1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub grd_DoubleClick1(ByVal sender As Object, ByVal e As System.EventArgs) Handles grd.DoubleClick
         Try
             If grd.Rows.Count = 0 Then Exit Sub
             cmdXemChungTu_Click(sender, e)

@@ -67,7 +67,7 @@ Public Class ImportExportTests
         Assert.Equal(3, CInt(db.Value("SELECT COUNT(*) FROM SoCai_TMDT")))
         Assert.Equal(50000.0, CDbl(db.Value("SELECT TienHang FROM SoCai_TMDT WHERE MaDonHang='O2'")))
 
-        ' Picking another marketplace loads its own pairing, which the next run saves back under it.
+        ' Picking another marketplace loads its own pairing.
         db.Exec("UPDATE DM_TMDT SET ArrField='MaDonHang#TenHang#MauSac',ArrExcel='0#1#2' WHERE Ma='TIKI'")
         Dim cbo As ComboBox = CType(us.cboTMDT.Controls(0), ComboBox)
         cbo.SelectedIndex = cbo.Items.IndexOf("Tiki")
